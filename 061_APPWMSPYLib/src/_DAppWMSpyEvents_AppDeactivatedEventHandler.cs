@@ -1,0 +1,9 @@
+using System.Runtime.InteropServices;
+
+namespace APPWMSPYLib;
+
+/// <summary>
+/// Handler for AppDeactivated. It takes no arguments because the notice carries no data.
+/// </summary>
+[ComVisible(false)]
+public delegate void _DAppWMSpyEvents_AppDeactivatedEventHandler();

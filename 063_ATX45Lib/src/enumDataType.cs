@@ -1,0 +1,15 @@
+namespace ATX45Lib
+{
+    /// <summary>
+    /// Values 0 to 5. The declaration order fixes the numbers.
+    /// </summary>
+    public enum enumDataType
+    {
+        Text_format,
+        AllText_special_format,
+        AllText_full_format,
+        Rich_Text_format,
+        User_defined,
+        HTML_format
+    }
+}

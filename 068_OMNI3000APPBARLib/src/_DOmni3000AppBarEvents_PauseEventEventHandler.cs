@@ -1,0 +1,9 @@
+namespace OMNI3000APPBARLib {
+    using System.Runtime.InteropServices;
+    
+    /// <summary>
+    /// Managed handler for PauseEvent; not exposed to COM.
+    /// </summary>
+    [ComVisible(false)]
+    public delegate void _DOmni3000AppBarEvents_PauseEventEventHandler();
+}

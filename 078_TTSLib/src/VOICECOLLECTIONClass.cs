@@ -1,0 +1,26 @@
+using System;
+using System.Reflection;
+using System.Runtime.CompilerServices;
+using System.Runtime.InteropServices;
+
+namespace TTSLib
+{
+	/// <summary>
+	/// Coclass for IVoiceCollection; DefaultMember lets late-bound code index it directly.
+	/// </summary>
+	[Guid("B3074C81-C5EF-11D0-9C97-444553540000")]
+	[ClassInterface(ClassInterfaceType.None)]
+	[TypeLibType(TypeLibTypeFlags.FCanCreate)]
+	[DefaultMember("Item")]
+	[ComImport]
+	public class VOICECOLLECTIONClass : IVoiceCollection, VOICECOLLECTION
+	{
+		/// <summary>
+		/// Returns IDispatch, so each voice must be cast to IVoice by the caller.
+		/// </summary>
+		[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+		[DispId(0)]
+		[return: MarshalAs(UnmanagedType.IDispatch)]
+		public virtual extern object Item(int index);
+	}
+}
