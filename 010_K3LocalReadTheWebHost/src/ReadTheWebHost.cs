@@ -749,7 +749,7 @@ namespace K3LocalReadTheWebHost
                     Log(LogWriter.LogEventType.VERBOSE, "K3 Response Received : {0}", GetMessageActionAndId(incomingMessage));
                     Log(LogWriter.LogEventType.DEBUG, "Message : " + incomingMessage.ToLogString());
                     
-                    if (!incomingMessage.HasError && incomingMessage.messageEvent != MessageEvent.None)
+                    if (!incomingMessage.HasError && incomingMessage.messageEvent != MessageEvent.Unsupported)
                     {
                         incomingMessage.ValidateMessage();
                         if (incomingMessage.HasError)
@@ -860,8 +860,8 @@ namespace K3LocalReadTheWebHost
                 return "Supplied Message Is Null";
             }
 
-            var actual = msg.messageAction != MessageAction.None ? msg.action : msg.eventId;
-            var messageId = msg.messageAction != MessageAction.None ? msg.messageId : msg.eventId;
+            var actual = msg.messageAction != MessageAction.Unsupported ? msg.action : msg.eventId;
+            var messageId = msg.messageAction != MessageAction.Unsupported ? msg.messageId : msg.eventId;
 
             return String.Format("{0} - {1}", actual, messageId);
         }
