@@ -50,7 +50,7 @@ namespace OCRINTERFACELib {
         /// SuppressFinalize runs after the cleanup so the finalizer does not repeat it later.
         /// </summary>
         public void Dispose() {
-            Finalize();
+            Unadvise();
             GC.SuppressFinalize(this);
         }
     }
@@ -568,7 +568,7 @@ namespace OCRINTERFACELib {
         /// SuppressFinalize runs after the cleanup so the finalizer does not repeat it later.
         /// </summary>
         public void Dispose() {
-            Finalize();
+            Unadvise();
             GC.SuppressFinalize(this);
         }
     }

@@ -8,7 +8,7 @@ namespace OCRINTERFACELib
     /// Dispatch-only control interface. DispId -552 is the standard dispatch ID for AboutBox.
     /// </summary>
     [ComImport, Guid("4080A381-AD8D-11CF-9C96-444553540000"), TypeLibType((short) 0x1010), InterfaceType((short) 2)]
-    public interface _DOCRInterface
+    public partial interface _DOCRInterface
     {
         [DispId(9), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         void SaveText([MarshalAs(UnmanagedType.BStr)] string filename);

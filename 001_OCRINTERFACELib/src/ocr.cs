@@ -311,7 +311,7 @@ namespace OCRINTERFACELib
     /// "\0\0" must stay when editing the name.
     /// </summary>
     [ComImport, TypeLibType((TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FLicensed | TypeLibTypeFlags.FControl)), Guid("4080A383-AD8D-11CF-9C96-444553540000"), ComSourceInterfaces("OCRINTERFACELib._DOCRInterfaceEvents\0\0"), ClassInterface(ClassInterfaceType.None)]
-    public class OCRInterfaceClass : _DOCRInterface, OCRInterface, _DOCRInterfaceEvents_Event
+    public partial class OCRInterfaceClass : _DOCRInterface, OCRInterface, _DOCRInterfaceEvents_Event
     {
         [DispId(9), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         public virtual extern void SaveText([MarshalAs(UnmanagedType.BStr)] string filename);

@@ -67,7 +67,7 @@ namespace DCMANIPULATORLib
 		/// </summary>
 		public void Dispose()
 		{
-			Finalize();
+			Unadvise();
 			GC.SuppressFinalize(this);
 		}
 	}
@@ -81,7 +81,7 @@ namespace DCMANIPULATORLib
 	[TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FLicensed | TypeLibTypeFlags.FControl)]
 	[ComSourceInterfaces("DCMANIPULATORLib._DDCManipulatorEvents\0\0")]
 	[ComImport]
-	public class DCManipulatorClass : _DDCManipulator, DCManipulator, _DDCManipulatorEvents_Event
+	public partial class DCManipulatorClass : _DDCManipulator, DCManipulator, _DDCManipulatorEvents_Event
 	{
 		/// <summary>
 		/// Each DispId here must equal the one on the same member of _DDCManipulator; a mismatch
@@ -186,7 +186,7 @@ namespace DCMANIPULATORLib
 	[Guid("6688A6C9-6ED7-11D0-9EDD-444553540000")]
 	[ComImport]
 	[InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
-	public interface _DDCManipulator
+	public partial interface _DDCManipulator
 	{
 		[MethodImpl(MethodImplOptions.InternalCall | MethodImplOptions.PreserveSig)]
 		[return: ComAliasName("stdole.IPictureDisp")]

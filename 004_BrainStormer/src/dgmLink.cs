@@ -102,7 +102,7 @@ namespace BrainStormer {
                         this.Parent.Invalidate(this.Bounds);
                     }
                     // Reported on both select and deselect.
-                    NotifyParent(DgmControlAction.LinkSelected, null);
+                    NotifyParent(DgmControlAction.SelectionChanged, null);
                 }
             }
         }
@@ -279,7 +279,7 @@ namespace BrainStormer {
                 gr.FillRectangle(SystemBrushes.Control, r);
             }
 
-            Control.ControlCollection controls = this.Parent.Controls;
+            Control.ControlCollection controls = this.Parent != null ? this.Parent.Controls : new Control.ControlCollection(this);
             // Controls index 0 is the top of the z-order. Walking from the last index back to this
             // link paints only the siblings beneath it, from the back forward, so the bitmap shows
             // what would be visible through the transparent areas.
@@ -403,7 +403,7 @@ namespace BrainStormer {
                 if (_Parent != null) {
                     // Unhandled clicks are forwarded in container coordinates.
                     MouseEventArgs mea = new MouseEventArgs(e.Button, e.Clicks, e.X + this.Left, e.Y + this.Top, e.Delta);
-                    NotifyParent(DgmControlAction.MouseClick, mea);
+                    NotifyParent(DgmControlAction.LinkMouseClick, mea);
                 }
             }
         }
@@ -446,7 +446,7 @@ namespace BrainStormer {
 
             if (_Parent != null) {
                 MouseEventArgs mea = new MouseEventArgs(e.Button, e.Clicks, e.X + this.Left, e.Y + this.Top, e.Delta);
-                NotifyParent(DgmControlAction.MouseDown, mea);
+                NotifyParent(DgmControlAction.LinkMouseDown, mea);
             }
         }
 
@@ -498,7 +498,7 @@ namespace BrainStormer {
 
             if (_Parent != null) {
                 MouseEventArgs mea = new MouseEventArgs(e.Button, e.Clicks, e.X + this.Left, e.Y + this.Top, e.Delta);
-                NotifyParent(DgmControlAction.MouseMove, mea);
+                NotifyParent(DgmControlAction.LinkMouseMove, mea);
             }
         }
 
@@ -515,13 +515,13 @@ namespace BrainStormer {
                 if (_MovingChild) {
                     if (dn != _dnC) {
                         // changes the child node
-                        NotifyParent(DgmControlAction.InterNodeLinkChanged, dn);
+                        NotifyParent(DgmControlAction.ChangeChild, dn);
                         return;
                     }
                 } else {
                     if (dn != _dnP) {
                         // changes the parent node
-                        NotifyParent(DgmControlAction.InterNodeLinkSourceChanged, dn);
+                        NotifyParent(DgmControlAction.ChangeParent, dn);
                         return;
                     }
                 }
@@ -540,7 +540,7 @@ namespace BrainStormer {
 
             if (_Parent != null) {
                 MouseEventArgs mea = new MouseEventArgs(e.Button, e.Clicks, e.X + this.Left, e.Y + this.Top, e.Delta);
-                NotifyParent(DgmControlAction.MouseUp, mea);
+                NotifyParent(DgmControlAction.LinkMouseUp, mea);
             }
         }
 
@@ -566,7 +566,7 @@ namespace BrainStormer {
         }
 
         private void dgmLink_KeyPress(object sender, KeyPressEventArgs e) {
-            NotifyParent(DgmControlAction.KeyPress, e);
+            NotifyParent(DgmControlAction.LinkKeyPress, e);
         }
 
         private void dgmLink_KeyDown(object sender, KeyEventArgs e) {
@@ -581,9 +581,9 @@ namespace BrainStormer {
                 _dnP.DeleteChildDeeply(_dnC);
 
                 // Do this after deleting the child, because links are deleted in the child's dispose method.
-                // (So DiagramChildAction(... LinkRemove) won't happen... so we do it explicitly)
+                // (So DiagramChildAction(... LinkDeleted) won't happen... so we do it explicitly)
                 if (saveParent != null) {
-                    saveParent.DiagramChildAction(this, DgmControlAction.LinkRemove, null);
+                    saveParent.DiagramChildAction(this, DgmControlAction.LinkDeleted, null);
                 }
 
                 // SuppressKeyPress keeps the Delete key from also arriving as a KeyPress that
@@ -591,7 +591,7 @@ namespace BrainStormer {
                 e.SuppressKeyPress = true;
                 e.Handled = true;
             } else {
-                NotifyParent(DgmControlAction.KeyDown, e);
+                NotifyParent(DgmControlAction.LinkKeyDown, e);
             }
         }
 

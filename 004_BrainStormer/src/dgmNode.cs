@@ -172,7 +172,7 @@ namespace BrainStormer
             set
             {
                 // Deselecting commits any caption edit. Every change is reported with
-                // dcaUpdateModel so the parent can refresh the properties view.
+                // NodeSelect so the parent can refresh the properties view.
                 if (_Selected != value)
                 {
                     _Selected = value;
@@ -191,7 +191,7 @@ namespace BrainStormer
                     UpdateButtons();
                     BringToFront(); // make sure we are on top, even after deselection of a big node
                     Invalidate();
-                    NotifyParent(DgmControlAction.dcaUpdateModel, null); // tell the parent that we are selected
+                    NotifyParent(DgmControlAction.NodeSelect, null); // tell the parent that we are selected
                                                                          // because it has to tell the Properties window.
                 }
             }
@@ -364,7 +364,7 @@ namespace BrainStormer
             {
                 // The rectangle is drawn inset by sizeReduction from the top, so its bottom lies
                 // lower by that amount.
-                if (Node.Shape == NodeShape.nsRectangle)
+                if (Node.Shape == NodeShape.Rectangle)
                 {
                     return Top + sizeReduction + ImageHeight;
                 }
@@ -432,7 +432,7 @@ namespace BrainStormer
             // shapes.
             get
             {
-                return sizeReduction + btnNote.Width + (Node.Shape == NodeShape.nsRectangle ? 24 : 12) + 1;
+                return sizeReduction + btnNote.Width + (Node.Shape == NodeShape.Rectangle ? 24 : 12) + 1;
             }
         }
 
@@ -440,7 +440,7 @@ namespace BrainStormer
         {
             get
             {
-                return Node.Shape == NodeShape.nsRectangle ? 25 : 19;
+                return Node.Shape == NodeShape.Rectangle ? 25 : 19;
             }
         }
 
@@ -710,7 +710,7 @@ namespace BrainStormer
             get
             {
                 return Width - sizeReduction -
-                    btnNote.Width - (Node.Shape == NodeShape.nsRectangle ? sizeReduction * 2 : 0);
+                    btnNote.Width - (Node.Shape == NodeShape.Rectangle ? sizeReduction * 2 : 0);
             }
         }
 
@@ -718,7 +718,7 @@ namespace BrainStormer
         {
             get
             {
-                return Height - sizeReduction - (Node.Shape == NodeShape.nsRectangle ? sizeReduction : 0);
+                return Height - sizeReduction - (Node.Shape == NodeShape.Rectangle ? sizeReduction : 0);
             }
         }
 
@@ -726,7 +726,7 @@ namespace BrainStormer
         {
             get
             {
-                return Node.Shape == NodeShape.nsRectangle ? sizeReduction : 0;
+                return Node.Shape == NodeShape.Rectangle ? sizeReduction : 0;
             }
         }
 
@@ -755,7 +755,7 @@ namespace BrainStormer
 
         public void OpenOrCloseNote()
         {
-            NotifyParent(DgmControlAction.dcaModelUpdate, null); // tell the parent that Children has changed
+            NotifyParent(DgmControlAction.SetUndoPoint, null); // tell the parent that Children has changed
                                                                  // because they need to load it to save to file!
             if (dNote == null)
             {
@@ -893,7 +893,7 @@ namespace BrainStormer
         {
             // not sure if this is preferable, or wait for focus to be lost
             // also, note the comment at the top of the ConceptNode.Caption option
-            // and the associated comment for DgmControlAction.dcaUpdateModel
+            // and the associated comment for DgmControlAction.NodeSelect
             if (_cn != null) // can trigger before initialisation
             {
                 _cn.Caption = rtbCaption.Rtf;
@@ -934,7 +934,7 @@ namespace BrainStormer
         /// </summary>
         private void OpenNoteForNode()
         {
-            NotifyParent(DgmControlAction.dcaModelUpdate, null); // tell the parent that Children has changed
+            NotifyParent(DgmControlAction.SetUndoPoint, null); // tell the parent that Children has changed
                                                                  // because they need to load it to save to file!
             if (dNote == null)
             {
@@ -1116,7 +1116,7 @@ namespace BrainStormer
         /// </summary>
         private void RapidFireStateChange()
         {
-            NotifyParent(DgmControlAction.dcaUpdateToolbar, null); // tell the parent that a selection
+            NotifyParent(DgmControlAction.RapidFireStateChanged, null); // tell the parent that a selection
                                                                    // is (not) being made, so that the
                                                                    // toolbar can know about it!
             if (RapidFire)
@@ -1187,7 +1187,7 @@ namespace BrainStormer
 
         protected override void OnPaint(PaintEventArgs e)
         {
-            if (_cn == null) return; // can occur on load
+            if (_cn == null || _Parent == null) return; // can occur on load, or after removal from the diagram
             if (!_cn.HasPosition) return;	// a weird first condition situation makes no sense!
                                             // this may now be no longer true. It theoretically is okay to
                                             // have no position - it will be generated
@@ -1213,7 +1213,7 @@ namespace BrainStormer
             // Each shape draws its shadow first, offset by shadowOffset, then its outline, then
             // its fill. The fill comes after the outline and covers the inner part of the pen
             // stroke.
-            if (_cn.Shape == NodeShape.nsOval)
+            if (_cn.Shape == NodeShape.Oval)
             {
                 // Draw the shadow
                 g.FillEllipse(bs, shadowOffset, shadowOffset, ImageWidth, ImageHeight);
@@ -1223,7 +1223,7 @@ namespace BrainStormer
                 g.FillEllipse(bf, 0, 0, ImageWidth, ImageHeight);
             }
 
-            if (_cn.Shape == NodeShape.nsRectangle)
+            if (_cn.Shape == NodeShape.Rectangle)
             {
                 // Draw the shadow box
                 g.FillRectangle(bs, sizeReduction + shadowOffset,
@@ -1236,7 +1236,7 @@ namespace BrainStormer
                     ImageWidth, ImageHeight);
             }
 
-            if (_cn.Shape == NodeShape.nsDiamond)
+            if (_cn.Shape == NodeShape.Diamond)
             {
                 Point[] pts = new Point[4];
                 pts[0].X = ImageOffsetInNode + ImageWidth / 2;
@@ -1260,7 +1260,7 @@ namespace BrainStormer
                 g.FillPolygon(bf, pts);
             }
 
-            if (_cn.Shape == NodeShape.nsRoundRectangle)
+            if (_cn.Shape == NodeShape.RoundedRectangle)
             {
                 Rectangle r = new Rectangle(ImageOffsetInNode, ImageOffsetInNode, ImageWidth, ImageHeight);
                 r.Offset(shadowOffset, shadowOffset);
@@ -1372,7 +1372,7 @@ namespace BrainStormer
 
             // Iterate the controls collection of the 
             // underlying control to paint its background
-            Control.ControlCollection cc = Parent.Controls;
+            Control.ControlCollection cc = Parent != null ? Parent.Controls : new Control.ControlCollection(this);
             // Controls are walked from the back of the z-order (highest index) towards the front,
             // stopping at this node. Only the controls behind it are drawn, and they are drawn
             // back to front, so nearer siblings overwrite farther ones.
@@ -1473,7 +1473,7 @@ namespace BrainStormer
         /// </summary>
         private void ResizeCaption()
         {
-            if (_cn.Shape == NodeShape.nsOval)
+            if (_cn.Shape == NodeShape.Oval)
             {
                 // determine size of maximum inscribed rectangle in ellipse
                 // determine size of ellipse
@@ -1492,7 +1492,7 @@ namespace BrainStormer
                 captionRect.Height = dy + dy;
                 rtbCaption.Bounds = captionRect;
             }
-            else if (_cn.Shape == NodeShape.nsRectangle)
+            else if (_cn.Shape == NodeShape.Rectangle)
             {
                 captionRect.X = ImageOffsetInNode + 1;
                 captionRect.Y = ImageOffsetInNode + 1;
@@ -1500,7 +1500,7 @@ namespace BrainStormer
                 captionRect.Height = ImageHeight - penWidth;
                 rtbCaption.Bounds = captionRect;
             }
-            else if (_cn.Shape == NodeShape.nsDiamond)
+            else if (_cn.Shape == NodeShape.Diamond)
             {
                 // The middle half of the diamond in each direction is used, starting a quarter of
                 // the way in.
@@ -1510,7 +1510,7 @@ namespace BrainStormer
                 captionRect.Height = ImageHeight / 2;
                 rtbCaption.Bounds = captionRect;
             }
-            else if (_cn.Shape == NodeShape.nsRoundRectangle)
+            else if (_cn.Shape == NodeShape.RoundedRectangle)
             {
                 // The box is inset by half the corner radius (8 pixels) on each side, so the text
                 // stays clear of the rounded corners.
@@ -1535,28 +1535,28 @@ namespace BrainStormer
         private void ResizeNodeFromCaption()
         {
             Size s = Size;
-            if (_cn.Shape == NodeShape.nsOval)
+            if (_cn.Shape == NodeShape.Oval)
             {
                 s.Width = (int)(rtbCaption.Width * Math.Sqrt(2));
                 s.Width += sizeReduction + btnNote.Width;
                 s.Height = (int)(rtbCaption.Height * Math.Sqrt(2));
                 s.Height += sizeReduction;
             }
-            else if (_cn.Shape == NodeShape.nsRectangle)
+            else if (_cn.Shape == NodeShape.Rectangle)
             {
                 s.Width = rtbCaption.Width + penWidth;
                 s.Width += sizeReduction + btnNote.Width + sizeReduction * 2;
                 s.Height = rtbCaption.Height + penWidth;
                 s.Height += sizeReduction * 2;
             }
-            else if (_cn.Shape == NodeShape.nsDiamond)
+            else if (_cn.Shape == NodeShape.Diamond)
             {
                 s.Width = rtbCaption.Width * 2;
                 s.Width += sizeReduction + btnNote.Width;
                 s.Height = rtbCaption.Height * 2;
                 s.Height += sizeReduction;
             }
-            else if (_cn.Shape == NodeShape.nsRoundRectangle)
+            else if (_cn.Shape == NodeShape.RoundedRectangle)
             {
                 s.Width = rtbCaption.Width + RoundRadius;
                 s.Width += sizeReduction + btnNote.Width;
@@ -1685,7 +1685,7 @@ namespace BrainStormer
             }
             if (_Parent != null)
             {
-                if (_Parent.DiagramChildAction(this, DgmControlAction.dcaSelect, bSingleSelect))
+                if (_Parent.DiagramChildAction(this, DgmControlAction.MouseClick, bSingleSelect))
                 {
                     Selected = true;
                 }
@@ -1718,7 +1718,7 @@ namespace BrainStormer
                     oldCursor = Cursor;
                     Cursor = Cursors.SizeAll;
                     oldBounds = Bounds;
-                    NotifyParent(DgmControlAction.dcaModelUpdate, null); // tell the parent that Children has changed
+                    NotifyParent(DgmControlAction.SetUndoPoint, null); // tell the parent that Children has changed
                                                                          // because they need to load it to save to file!
                 }
             }
@@ -1746,7 +1746,7 @@ namespace BrainStormer
             {
                 oldDgmBounds = Parent.Bounds;
             }
-            NotifyParent(DgmControlAction.dcaModelUpdate, null); // tell the parent that Children has changed
+            NotifyParent(DgmControlAction.SetUndoPoint, null); // tell the parent that Children has changed
                                                                  // because they need to load it to save to file!
         }
         private void NotifyParent(DgmControlAction dca, object details)
@@ -1803,7 +1803,7 @@ namespace BrainStormer
                 {
                     _bDrawBorder = true;
                     Invalidate();
-                    _Parent.DiagramChildAction(this, DgmControlAction.dcaLink, null);
+                    _Parent.DiagramChildAction(this, DgmControlAction.LinkCandidateChanged, null);
                 }
             }
             if (Resizing)
@@ -1852,7 +1852,7 @@ namespace BrainStormer
             {
                 // The move is reported to the parent in parent coordinates.
                 MouseEventArgs e2 = new MouseEventArgs(e.Button, e.Clicks, e.X + Left, e.Y + Top, e.Delta);
-                NotifyParent(DgmControlAction.dcaMouseMove, e2);
+                NotifyParent(DgmControlAction.LinkMouseMove, e2);
             }
         }
 
@@ -1898,11 +1898,11 @@ namespace BrainStormer
                     if (r != Bounds)
                     {
                         // With several nodes selected, this node does not move itself. It reports
-                        // the delta with dcaMove, and the parent moves the whole selection.
+                        // the delta with MoveSelection, and the parent moves the whole selection.
                         if (Selected && _Parent.SelectionCount() > 1)
                         {
                             Point pt = new Point(r.X - Bounds.X, r.Y - Bounds.Y);
-                            NotifyParent(DgmControlAction.dcaMove, pt);
+                            NotifyParent(DgmControlAction.MoveSelection, pt);
                         }
                         else
                         {
@@ -1937,13 +1937,13 @@ namespace BrainStormer
             {
                 e.Handled = true;
                 e.SuppressKeyPress = true;
-                NotifyParent(DgmControlAction.dcaDelete, null);
+                NotifyParent(DgmControlAction.DeleteNode, null);
             }
             else if ((e.Modifiers & Keys.Control) != 0 && e.KeyCode == Keys.Z)
             {
                 e.Handled = true;
                 e.SuppressKeyPress = true;
-                NotifyParent(DgmControlAction.dcaUndo, null);
+                NotifyParent(DgmControlAction.Undo, null);
             }
             else if (e.KeyCode == Keys.Return)
             {
@@ -1951,7 +1951,7 @@ namespace BrainStormer
                 {
                     if (_Parent != null)
                     {
-                        if (_Parent.DiagramChildAction(this, DgmControlAction.dcaSelect, true))
+                        if (_Parent.DiagramChildAction(this, DgmControlAction.MouseClick, true))
                         {
                             Selected = true;
                         }
@@ -1976,7 +1976,7 @@ namespace BrainStormer
                 {
                     if (_Parent != null)
                     {
-                        if (_Parent.DiagramChildAction(this, DgmControlAction.dcaSelect, true))
+                        if (_Parent.DiagramChildAction(this, DgmControlAction.MouseClick, true))
                         {
                             Selected = true;
                         }
@@ -1991,7 +1991,7 @@ namespace BrainStormer
             }
             else
             {
-                NotifyParent(DgmControlAction.dcaKeyDown, e);
+                NotifyParent(DgmControlAction.KeyDown, e);
             }
         }
 
@@ -2000,15 +2000,15 @@ namespace BrainStormer
             base.OnKeyPress(e);
             if (rtbCaption.ReadOnly)
             {
-                NotifyParent(DgmControlAction.dcaKeyPress, e);
+                NotifyParent(DgmControlAction.KeyPress, e);
             }
         }
 
         #endregion
 
         /// <summary>
-        /// Every drag or resize begins with dcaModelUpdate. This ends it with dcaCancelModelUpdate
-        /// when the bounds did not change, or with dcaMoveComplete when they did, so each start has
+        /// Every drag or resize begins with SetUndoPoint. This ends it with UnsetUndoPoint
+        /// when the bounds did not change, or with SelectionMoved when they did, so each start has
         /// exactly one matching end.
         /// </summary>
         private void StopMoving()
@@ -2017,11 +2017,11 @@ namespace BrainStormer
             MoveOccurred = false;
             if (oldBounds == Bounds)
             {
-                NotifyParent(DgmControlAction.dcaCancelModelUpdate, null);
+                NotifyParent(DgmControlAction.UnsetUndoPoint, null);
             }
             else
             {
-                NotifyParent(DgmControlAction.dcaMoveComplete, null);
+                NotifyParent(DgmControlAction.SelectionMoved, null);
             }
         }
 
@@ -2114,7 +2114,7 @@ namespace BrainStormer
             if (!rtbCaption.ReadOnly)
             {
                 RapidFire = false;
-                NotifyParent(DgmControlAction.dcaModelUpdate, null); // tell the parent that Children has changed
+                NotifyParent(DgmControlAction.SetUndoPoint, null); // tell the parent that Children has changed
                                                                      // because they need to load it to save to file!
                 _cn.Caption = rtbCaption.Rtf;
                 rtbCaption.BorderStyle = BorderStyle.None;
@@ -2122,7 +2122,7 @@ namespace BrainStormer
                 ResetCaptionHeight();
                 CenterCaption();
                 rtbCaption.ReadOnly = true;
-                NotifyParent(DgmControlAction.dcaCaptionEditComplete, null);
+                NotifyParent(DgmControlAction.RTBLeft, null);
             }
         }
 
@@ -2202,7 +2202,7 @@ namespace BrainStormer
             {
                 if (_Parent != null)
                 {
-                    if (_Parent.DiagramChildAction(this, DgmControlAction.dcaSelect, true))
+                    if (_Parent.DiagramChildAction(this, DgmControlAction.MouseClick, true))
                     {
                         Selected = true;
                     }
@@ -2218,7 +2218,7 @@ namespace BrainStormer
                 }
                 if (_Parent != null)
                 {
-                    if (_Parent.DiagramChildAction(this, DgmControlAction.dcaSelect, bSingleSelect))
+                    if (_Parent.DiagramChildAction(this, DgmControlAction.MouseClick, bSingleSelect))
                     {
                         Selected = true;
                     }
@@ -2235,7 +2235,7 @@ namespace BrainStormer
             rtbCaption.HideSelection = false; // temporary
             rtbCaption.ReadOnly = false;
             rtbCaption.Focus();
-            NotifyParent(DgmControlAction.dcaNodeSelectionChange, null);
+            NotifyParent(DgmControlAction.RTBCaretMoved, null);
         }
 
         private void btnNote_Click(object sender, EventArgs e)
@@ -2287,7 +2287,7 @@ namespace BrainStormer
                     rtbCaption.SelectionStart = RapidFireSelStart;
                 }
                 // Return or Tab ends one entry. The text after the marker is cut out as RTF,
-                // handed to the parent with dcaRapidFire, and the caption is left ending at the
+                // handed to the parent with RapidFireText, and the caption is left ending at the
                 // marker, ready for the next entry. Nothing is sent when nothing has been typed
                 // after the marker.
                 if (e.KeyCode == Keys.Return || e.KeyCode == Keys.Tab)
@@ -2298,14 +2298,14 @@ namespace BrainStormer
                         rtbCaption.SelectionLength = rtbCaption.TextLength - RapidFireSelStart + 1;
                         string strText = rtbCaption.SelectedRtf;
                         rtbCaption.SelectedText = "";
-                        NotifyParent(DgmControlAction.dcaRapidFire, strText);
+                        NotifyParent(DgmControlAction.RapidFireText, strText);
                     }
                     e.Handled = true;
                     e.SuppressKeyPress = true;
                 }
                 else if (e.KeyCode == Keys.Q && (e.Modifiers & Keys.Control) != 0 && (e.Modifiers & Keys.Shift) != 0) // startup rapid typing
                 {
-                    NotifyParent(DgmControlAction.dcaKeyDown, e);
+                    NotifyParent(DgmControlAction.KeyDown, e);
                 }
                 else if (e.KeyCode == Keys.Escape)
                 {
@@ -2328,7 +2328,7 @@ namespace BrainStormer
             }
             else if (e.KeyCode == Keys.Q && (e.Modifiers & Keys.Control) != 0 && (e.Modifiers & Keys.Shift) != 0) // startup rapid typing
             {
-                NotifyParent(DgmControlAction.dcaKeyDown, e);
+                NotifyParent(DgmControlAction.KeyDown, e);
             }
 
             if (e.KeyCode == Keys.Escape)
@@ -2352,7 +2352,7 @@ namespace BrainStormer
                     {
                         if (_Parent != null)
                         {
-                            if (_Parent.DiagramChildAction(this, DgmControlAction.dcaSelect, true))
+                            if (_Parent.DiagramChildAction(this, DgmControlAction.MouseClick, true))
                             {
                                 Selected = true;
                             }
@@ -2371,7 +2371,7 @@ namespace BrainStormer
                     {
                         if (_Parent != null)
                         {
-                            if (_Parent.DiagramChildAction(this, DgmControlAction.dcaSelect, true))
+                            if (_Parent.DiagramChildAction(this, DgmControlAction.MouseClick, true))
                             {
                                 Selected = true;
                             }
@@ -2386,7 +2386,7 @@ namespace BrainStormer
                 }
                 else
                 {
-                    NotifyParent(DgmControlAction.dcaKeyDown, e);
+                    NotifyParent(DgmControlAction.KeyDown, e);
                 }
             }
             else
@@ -2442,7 +2442,7 @@ namespace BrainStormer
                         e.SuppressKeyPress = true;
                     }
                 }
-                NotifyParent(DgmControlAction.dcaKeyUp, e);
+                NotifyParent(DgmControlAction.RTBKeyDown, e);
             }
         }
 
@@ -2496,12 +2496,12 @@ namespace BrainStormer
                 }
                 else
                 {
-                    NotifyParent(DgmControlAction.dcaKeyPress, e);
+                    NotifyParent(DgmControlAction.KeyPress, e);
                 }
             }
             else
             {
-                NotifyParent(DgmControlAction.dcaMainCaptionKeyPress, e);
+                NotifyParent(DgmControlAction.RTBKeyPress, e);
             }
         }
 
@@ -2509,13 +2509,13 @@ namespace BrainStormer
         {
             if (!rtbCaption.ReadOnly)
             {
-                NotifyParent(DgmControlAction.dcaNodeSelectionChange, null);
+                NotifyParent(DgmControlAction.RTBCaretMoved, null);
             }
         }
 
         private void rtbCaption_DoubleClick(object sender, EventArgs e)
         {
-            NotifyParent(DgmControlAction.dcaToggleNote, null);
+            NotifyParent(DgmControlAction.RTBDoubleClick, null);
         }
 
         /// <summary>
@@ -2524,7 +2524,7 @@ namespace BrainStormer
         private void rtbCaption_Enter(object sender, EventArgs e)
         {
             // allow "Add Children" to know that this was the node that the mouse was last over or clicked on.
-            NotifyParent(DgmControlAction.dcaNeedFocus, null);
+            NotifyParent(DgmControlAction.ChildEntered, null);
         }
     }
 }

@@ -85,7 +85,7 @@ namespace PribeRex
             if ( null == Logger.Log )
             {
                 Logger.Log = new FileLogger( Logger.DefaultLogDirectory, "K3000Access.log",
-                    LoggingLevel.Info, LoggingFormat.TimeIdentifierMessageStackTrace, 2048, 5, false, true, null, false );
+                    LoggingLevel.Info, LoggingFormat.ThreadLogLevelTimeMessage, 2048, 5, false, true, null, false );
             }
 
             Logger.LogInfo("------------------ K3000Access  Start ------------------");
@@ -1432,7 +1432,7 @@ namespace PribeRex
         /// </summary>
         private static bool UserIsAStudentPredicate(LORNETIXUser i_User)
         {
-            return (i_User.Role == LORNETIXRoleType.LORNETIXRole_Student);
+            return (i_User.Role == LORNETIXRoleType.Student);
         }
 
         /// <summary>

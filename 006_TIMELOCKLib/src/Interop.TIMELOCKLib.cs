@@ -147,7 +147,7 @@ namespace TIMELOCKLib {
         }
 
         public void Dispose() {
-            this.Finalize();
+            this.Unadvise();
             System.GC.SuppressFinalize(this);
         }
     }
@@ -157,7 +157,7 @@ namespace TIMELOCKLib {
     [ComSourceInterfaces("TIMELOCKLib._DTimeLockEvents\0\0")]
     [TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FLicensed | TypeLibTypeFlags.FControl)]
     [Guid("0ADD7A03-9491-11D0-9C96-444553540000")]
-    public class TimeLockClass : _DTimeLock, TimeLock, _DTimeLockEvents_Event {
+    public partial class TimeLockClass : _DTimeLock, TimeLock, _DTimeLockEvents_Event {
         
         /// <summary>
         /// These dispatch IDs must stay the same as those declared on _DTimeLock for the same

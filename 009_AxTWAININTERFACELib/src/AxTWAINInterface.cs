@@ -807,13 +807,14 @@ namespace AxTWAININTERFACELib
 			ocx.DropScan();
 		}
 
-		// method get_Sources2
-		public virtual System.String get_Sources2(System.Int16 index)
-		{
+		// indexed property Sources2 (its getter is get_Sources2), read by callers as Sources2(i)
+		[System.Runtime.CompilerServices.IndexerName("Sources2")]
+		public virtual System.String this[System.Int16 index]
+		{ get {
 			if(ocx == null)
 				throw new AxHost.InvalidActiveXStateException("get_Sources2", AxHost.ActiveXInvokeKind.MethodInvoke);
 			return ocx.get_Sources2(index);
-		}
+		} }
 
 		// method UseAsObject
 		public virtual void UseAsObject()

@@ -8,7 +8,7 @@ namespace TWAININTERFACELib
     /// control's type library, while member order and names do not affect binding.
     /// </summary>
     [ComImport, Guid("5DD3CAE1-FB6A-11CF-9C96-444553540000"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FHidden)]
-    public interface _DTWAINInterface
+    public partial interface _DTWAINInterface
     {
         [DispId(12), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         void Acquire();
@@ -83,7 +83,7 @@ namespace TWAININTERFACELib
     /// hookup.
     /// </summary>
     [ComImport, ClassInterface(ClassInterfaceType.None), Guid("5DD3CAE3-FB6A-11CF-9C96-444553540000"), TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FLicensed | TypeLibTypeFlags.FControl), ComSourceInterfaces("TWAININTERFACELib._DTWAINInterfaceEvents\0\0")]
-    public class TWAINInterfaceClass : _DTWAINInterface, TWAINInterface, _DTWAINInterfaceEvents_Event
+    public partial class TWAINInterfaceClass : _DTWAINInterface, TWAINInterface, _DTWAINInterfaceEvents_Event
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(12)]
         public virtual extern void Acquire();
@@ -128,7 +128,11 @@ namespace TWAININTERFACELib
         /// 100 sits apart from the 0 to 4 range, so it should not be treated as the next value in
         /// sequence.
         /// </summary>
-        STIUnknownCommand = 100
+        STIUnknownCommand = 100,
+        // The names the scan test's button dialog uses for the three launch commands.
+        TI_SCAN = STIScanCommand,
+        TI_PRINT = STIScanAndPrintCommand,
+        TI_FAX = STIScanAndFaxCommand
     }
 
     /// <summary>

@@ -945,7 +945,7 @@ namespace TWAININTERFACELib
         /// </summary>
         public void Dispose()
         {
-            Finalize();
+            Unadvise();
             GC.SuppressFinalize(this);
         }
     }

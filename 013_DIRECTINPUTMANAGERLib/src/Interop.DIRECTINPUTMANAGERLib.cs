@@ -104,7 +104,7 @@ namespace DIRECTINPUTMANAGERLib
     /// Every added handler gets its own sink and Advise cookie, and all sinks share one connection
     /// point.
     /// </summary>
-    internal sealed class _DDirectInputManagerEvents_EventProvider : _DDirectInputManagerEvents_Event, IDisposable
+    internal sealed partial class _DDirectInputManagerEvents_EventProvider : _DDirectInputManagerEvents_Event, IDisposable
     {
         /// <summary>
         /// This IConnectionPointContainer is the connection point container of

@@ -240,7 +240,7 @@ namespace BrainStormer
             else
             {
                 wordStart = CMUtil.GetWordStart(rtb.Text, rtb.SelectionStart);
-                if (CMUtil.GetNextWord(rtb.Text, wordStart, ref stPos, ref ndPos, ref wPlus1Start))
+                if (CMUtil.GetNextWord(rtb.Text, wordStart, out stPos, out ndPos, out wPlus1Start))
                 {
                     // ndPos is inclusive, e.g. stPos 4 and ndPos 7 give 4 characters.
                     str = rtb.Text.Substring(stPos, ndPos - stPos + 1);
@@ -262,7 +262,7 @@ namespace BrainStormer
                 {
                     wordStart -= 1;
                 }
-                if (CMUtil.GetNextWord(rtb.Text, wordStart, ref StartPosHighlight, ref EndPosHighlight, ref wPlus1Start))
+                if (CMUtil.GetNextWord(rtb.Text, wordStart, out StartPosHighlight, out EndPosHighlight, out wPlus1Start))
                 {
                     ChangeHighlight(true, StartPosHighlight, EndPosHighlight);
                     return rtb.Text.Substring(StartPosHighlight, EndPosHighlight - StartPosHighlight + 1); 
@@ -607,7 +607,7 @@ namespace BrainStormer
         {
             if (_Parent != null)
             {
-                _Parent.DiagramChildAction(this, DgmControlAction.KeyDownAction, e);
+                _Parent.DiagramChildAction(this, DgmControlAction.RTBKeyDown, e);
                 // The diagram sees the key first. With nothing selected there, the key is handed
                 // back as ignored and no shortcut, Escape included, is acted on.
                 if (_Parent.SelectionCount() == 0)
@@ -707,7 +707,7 @@ namespace BrainStormer
         {
             if (_Parent != null)
             {
-                _Parent.DiagramChildAction(this, DgmControlAction.KeyPressAction, e);
+                _Parent.DiagramChildAction(this, DgmControlAction.RTBKeyPress, e);
                 if (_Parent.SelectionCount() == 0)
                 {
                     _Parent.DiagramChildAction(this, DgmControlAction.IgnoreKeyPress, e);
@@ -723,8 +723,8 @@ namespace BrainStormer
             if (_Parent != null)
             {
                 // Focus is reported before selection.
-                _Parent.DiagramChildAction(this, DgmControlAction.GotFocus, null);
-                _Parent.DiagramChildAction(this, DgmControlAction.GettingSelection, null);
+                _Parent.DiagramChildAction(this, DgmControlAction.ChildEntered, null);
+                _Parent.DiagramChildAction(this, DgmControlAction.RTBCaretMoved, null);
             }
         }
 
@@ -732,7 +732,7 @@ namespace BrainStormer
         {
             if (_Parent != null)
             {
-                _Parent.DiagramChildAction(this, DgmControlAction.LostFocus, null);
+                _Parent.DiagramChildAction(this, DgmControlAction.RTBLeft, null);
             }
         }
 
@@ -740,7 +740,7 @@ namespace BrainStormer
         {
             if (_Parent != null)
             {                
-                _Parent.DiagramChildAction(this, DgmControlAction.GettingSelection, null);
+                _Parent.DiagramChildAction(this, DgmControlAction.RTBCaretMoved, null);
             }
         }
 
@@ -748,7 +748,7 @@ namespace BrainStormer
         {
             if (_Parent != null)
             {
-                _Parent.DiagramChildAction(this, DgmControlAction.MouseDoubleClicked, null);
+                _Parent.DiagramChildAction(this, DgmControlAction.RTBDoubleClick, null);
             }
         }
     }

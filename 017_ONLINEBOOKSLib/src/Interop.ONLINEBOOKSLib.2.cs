@@ -110,7 +110,7 @@ namespace ONLINEBOOKSLib
     }
 
     [ComImport, TypeLibType(TypeLibTypeFlags.FCanCreate), Guid("4FAC63D5-0052-44AF-ACCB-445DA071F981"), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("ONLINEBOOKSLib._IOnlineBooksCtrlEvents\0\0")]
-    public class OnlineBooksCtrlClass : IOnlineBooksCtrl, OnlineBooksCtrl, _IOnlineBooksCtrlEvents_Event
+    public partial class OnlineBooksCtrlClass : IOnlineBooksCtrl, OnlineBooksCtrl, _IOnlineBooksCtrlEvents_Event
     {
         /// <summary>
         /// Each member repeats the DispId of its IOnlineBooksCtrl counterpart, so early and late

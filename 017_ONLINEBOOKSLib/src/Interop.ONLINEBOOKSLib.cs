@@ -5,7 +5,7 @@ namespace ONLINEBOOKSLib {
   /// </summary>
   [System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)]
   [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FHidden)]
-  public sealed class _IOnlineBooksCtrlEvents_SinkHelper
+  public sealed partial class _IOnlineBooksCtrlEvents_SinkHelper
  : ONLINEBOOKSLib._IOnlineBooksCtrlEvents
   {
     /// <summary>
@@ -663,7 +663,7 @@ namespace ONLINEBOOKSLib {
     /// second time.
     /// </summary>
     public void Dispose() {
-      this.Finalize();
+      this.Unadvise();
       System.GC.SuppressFinalize(this);
     }
   }

@@ -85,7 +85,7 @@ namespace ACCESSIBLEHTMLLib
     /// object's connection point. The point is looked up on the first add and released when the
     /// last sink is removed.
     /// </summary>
-    internal sealed class _IAccessibleHTMLCtrlEvents_EventProvider : _IAccessibleHTMLCtrlEvents_Event, System.IDisposable
+    internal sealed partial class _IAccessibleHTMLCtrlEvents_EventProvider : _IAccessibleHTMLCtrlEvents_Event, System.IDisposable
     {
         private System.Runtime.InteropServices.ComTypes.IConnectionPointContainer m_ConnectionPointContainer;
         private System.Collections.ArrayList m_aEventSinkHelpers;

@@ -13,7 +13,7 @@ namespace ACCESSIBLEHTMLLib
     [TypeLibType(TypeLibTypeFlags.FCanCreate)]
     [Guid("6AE7EFCE-AC72-11D2-A7E1-00104B2BA6DC")]
     [ComImport]
-    public class AccessibleHTMLCtrlClass : IAccessibleHTMLCtrl, AccessibleHTMLCtrl, _IAccessibleHTMLCtrlEvents_Event, IAccessibleHTMLCtrlUI
+    public partial class AccessibleHTMLCtrlClass : IAccessibleHTMLCtrl, AccessibleHTMLCtrl, _IAccessibleHTMLCtrlEvents_Event, IAccessibleHTMLCtrlUI
     {
         [DispId(5)]
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -108,7 +108,7 @@ namespace ACCESSIBLEHTMLLib
         }
 
         [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void Event([MarshalAs(UnmanagedType.BStr)] string eventName, [In, MarshalAs(UnmanagedType.Struct)] object d);
+        extern void IAccessibleHTMLCtrlUI.Event([MarshalAs(UnmanagedType.BStr)] string eventName, [In, MarshalAs(UnmanagedType.Struct)] object d);
 
         /// <summary>
         /// Also explicit: this indexer is reachable only through the interface, where it is named

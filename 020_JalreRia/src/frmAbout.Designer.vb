@@ -59,7 +59,7 @@ Partial Class frmAbout
         Me.lraAbout.MessageRefVoice = Nothing
         Me.lraAbout.Name = "lraAbout"
         Me.lraAbout.ReadingRefVoice = Nothing
-        Me.lraAbout.ReadingUnit = LoudRTB.LRTBReadingUnit.Sentence
+        Me.lraAbout.ReadingUnit = LoudRTB.LRTBReadingUnit.BySentence
         Me.lraAbout.Size = New System.Drawing.Size(761, 354)
         Me.lraAbout.SpeakwithEmphasis = True
         Me.lraAbout.TabIndex = 0

@@ -31,7 +31,7 @@ Friend Class frmAbout
         lraAbout.ForeColor = System.Drawing.ColorTranslator.FromOle(QBColor(intTextColor))
 
         lraAbout.HelpString = GetMsg(1301)
-        lraAbout.ReadingUnit = LoudRTB.LRTBReadingUnit.Para
+        lraAbout.ReadingUnit = LoudRTB.LRTBReadingUnit.ByParagraph
 
         lcbOK.HelpString = GetMsg(1264)
 

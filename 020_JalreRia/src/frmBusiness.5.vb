@@ -37,6 +37,7 @@ Partial Friend Class frmBusiness
         AddToUOpListWithHandler(_cmdUOp_0)
         AddToUOpListWithHandler(_cmdUOp_1)
         AddToUOpListWithHandler(_cmdUOp_2)
+        AddToUOpListWithHandler(_cmdUOp_3)
         AddToUOpListWithHandler(_cmdUOp_4)
         AddToUOpListWithHandler(_cmdUOp_5)
         AddToUOpListWithHandler(_cmdUOp_6)

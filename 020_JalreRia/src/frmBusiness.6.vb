@@ -168,7 +168,7 @@ Partial Friend Class frmBusiness
 
         '--- display new number
         strNewValue = newValue
-        txtDisplay.Text = String.Format(strNewValue, "###0.00")
+        txtDisplay.Text = VB.Format(CDbl(strNewValue), "###0.00")
         Exit Sub
 
 err_Renamed:
@@ -261,7 +261,7 @@ err_Renamed:
 
         '--- display new number
         strNewValue = newValue
-        txtDisplay.Text = String.Format(strNewValue, "###0.00")
+        txtDisplay.Text = VB.Format(CDbl(strNewValue), "###0.00")
 
         ' The speech is built from the formatted display, so what is spoken matches what is shown.
         fSpeech = DisplaySpeech(txtDisplay.Text)

@@ -23,7 +23,7 @@ Partial Friend Class frmHotKey
 		lraHotKey.HelpString = GetMsg(1303)
 		lcbOK.HelpString = GetMsg(1264)
 		
-		lraHotKey.ReadingUnit = LoudRTB.LRTBReadingUnit.LRTBReadByWord
+		lraHotKey.ReadingUnit = LoudRTB.LRTBReadingUnit.ByLine
 		' When boolDontSpeak is set, no voice or referee is given to the controls.
 		If Not boolDontSpeak Then
 			lraHotKey.MessageRefVoice = objReferee

@@ -18,7 +18,7 @@ Friend Class frmInv
         lraInv.BackColor = System.Drawing.ColorTranslator.FromOle(Microsoft.VisualBasic.QBColor(intBackColor))
         lraInv.ForeColor = System.Drawing.ColorTranslator.FromOle(Microsoft.VisualBasic.QBColor(intTextColor))
         lraInv.HelpString = GetMsg(1303)
-        lraInv.ReadingUnit = LoudRTB.LRTBReadingUnit.lrstWord
+        lraInv.ReadingUnit = LoudRTB.LRTBReadingUnit.ByLine
         lcbOK.HelpString = GetMsg(1264)
         If Not boolDontSpeak Then
             lraInv.MessageRefVoice = objReferee

@@ -460,6 +460,7 @@ Partial Friend Class frmScientific
         AddToBiOpListWithHandler(_cmdBiOp_1)
         AddToBiOpListWithHandler(_cmdBiOp_2)
         AddToBiOpListWithHandler(_cmdBiOp_3)
+        AddToBiOpListWithHandler(_cmdBiOp_4)
         AddToBiOpListWithHandler(_cmdBiOp_5)
         AddToBiOpListWithHandler(_cmdBiOp_6)
         AddToBiOpListWithHandler(_cmdBiOp_7)

@@ -163,7 +163,7 @@ Partial Friend Class frmScientific
 		
 		' Pads on the left to 32 digits. Only the rightmost 32 binary digits are kept, so the
 		' result is always 8 hex digits, and "101" gives "00000005".
-		binary_value = Right(New String("0", 32) & binary_value, 32)
+		binary_value = VB.Right(New String("0", 32) & binary_value, 32)
 		
 		For temp = 7 To 0 Step -1 'for each group of 4 digits
 			Dim i As Short
@@ -225,7 +225,7 @@ Partial Friend Class frmScientific
 				strInsertRepl = strInsertRepl & "0"
 			Next intRunPos
 			strInsertRepl = "0." & strInsertRepl & "e+0"
-			FixToSci = String.Format(strValue, strInsertRepl)
+			FixToSci = VB.Format(CDbl(strValue), strInsertRepl)
 		End If
 	End Function
 	Private Sub lltNumBase_DrawItem(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.DrawItemEventArgs) Handles lltNumBase.DrawItem

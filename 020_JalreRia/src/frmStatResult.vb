@@ -35,7 +35,7 @@ Friend Class frmStatResult
 		Me.lraResult.BackColor = System.Drawing.ColorTranslator.FromOle(QBColor(intBackColor))
 		Me.lraResult.ForeColor = System.Drawing.ColorTranslator.FromOle(QBColor(intTextColor))
 		Me.lraResult.HelpString = GetMsg(1307)
-		Me.lraResult.ReadingUnit = LoudRTB.LRTBReadingUnit.LRTB_ReadCell
+		Me.lraResult.ReadingUnit = LoudRTB.LRTBReadingUnit.ByLine
 		Me.lcbOK.HelpString = GetMsg(1264)
 		If Not boolDontSpeak Then
 			Me.lraResult.MessageRefVoice = objReferee

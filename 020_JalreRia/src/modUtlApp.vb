@@ -49,6 +49,20 @@ Module modUtlApp
         Exit Sub
 ERR_SafeKill:
     End Sub
+
+    ''' <summary>
+    ''' When the calculator closes, brings back the main program's window, the first whose title
+    ''' starts with strAppTitle. Nothing happens when no such window is open.
+    ''' </summary>
+    Public Sub RestoreApp(ByRef strAppTitle As String)
+        On Error Resume Next
+        For Each objProcess As Process In Process.GetProcesses()
+            If objProcess.MainWindowTitle.StartsWith(strAppTitle) Then
+                AppActivate(objProcess.Id)
+                Exit Sub
+            End If
+        Next
+    End Sub
 #End Region
 
 #Region "Text"

@@ -72,4 +72,21 @@ Public Module modSpcFldr
         Return My.Computer.FileSystem.SpecialDirectories.MyDocuments
 
     End Function
+
+    ' The user's documents folder, where the patch finds the user's files.
+    Public Function GetDocDir() As String
+        Return GetMyDocFolder()
+    End Function
+
+    ' The shared documents folder of the product's writing templates.
+    Public Function GetWritingTemplatesDir() As String
+        Return System.IO.Path.Combine(System.Environment.GetFolderPath(System.Environment.SpecialFolder.CommonDocuments), "DALNELIO", "Writing Templates")
+    End Function
+
+    ' The 32-bit program files folder (the only one on a 32-bit system).
+    Public Function GetProgramFilesDirectory() As String
+        Dim sDir As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ProgramFilesX86)
+        If String.IsNullOrEmpty(sDir) Then sDir = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ProgramFiles)
+        Return sDir
+    End Function
 End Module

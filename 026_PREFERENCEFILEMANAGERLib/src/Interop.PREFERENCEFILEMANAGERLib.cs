@@ -39,7 +39,7 @@ namespace PREFERENCEFILEMANAGERLib
         private System.Runtime.InteropServices.ComTypes.IConnectionPoint m_ConnectionPoint;
         public void Dispose()
         {
-            Finalize();
+            Unadvise();
             System.GC.SuppressFinalize(this);
         }
     }

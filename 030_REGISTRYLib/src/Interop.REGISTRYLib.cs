@@ -47,7 +47,7 @@ namespace REGISTRYLib
 
 		public void Dispose()
 		{
-			Finalize();
+			Unadvise();
 			GC.SuppressFinalize(this);
 		}
 	}
@@ -61,9 +61,8 @@ namespace REGISTRYLib
 		/// them apart, so both IDs must change together.
 		/// </summary>
 		[DispId(8)]
-		int get_IntValue([MarshalAs(UnmanagedType.BStr)] string name);
-		[DispId(8)]
-		void set_IntValue([MarshalAs(UnmanagedType.BStr)] string name, int p1);
+		[System.Runtime.CompilerServices.IndexerName("IntValue")]
+		int this[[MarshalAs(UnmanagedType.BStr)] string name] { get; set; }
 		/// <summary>
 		/// UnmanagedType.Struct marshals the binary value as a VARIANT, so any object the control
 		/// accepts can pass here.
@@ -74,6 +73,16 @@ namespace REGISTRYLib
 		[DispId(9)]
 		void set_BinValue([MarshalAs(UnmanagedType.BStr)] string name,
 			[MarshalAs(UnmanagedType.Struct)] object p1);
+		/// <summary>
+		/// String value by name (DispId 7, the gap before IntValue), in the same get_/set_ form as
+		/// BinValue; C# gives a type one parameterized property only, and IntValue has it.
+		/// </summary>
+		[DispId(7)]
+		[return: MarshalAs(UnmanagedType.BStr)]
+		string get_Value([MarshalAs(UnmanagedType.BStr)] string name);
+		[DispId(7)]
+		void set_Value([MarshalAs(UnmanagedType.BStr)] string name,
+			[MarshalAs(UnmanagedType.BStr)] string p1);
 		[DispId(3)]
 		bool Copy([MarshalAs(UnmanagedType.IDispatch)] object source);
 		[DispId(4)]
@@ -87,6 +96,15 @@ namespace REGISTRYLib
 	[ComImport, Guid("24FB1541-5C9D-11D0-9C96-444553540000"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
 	public interface _DRegistry
 	{
+		/// <summary>
+		/// The HKEY_CURRENT_USER and HKEY_LOCAL_MACHINE root keys (DispIds 1 and 2, free before Open).
+		/// </summary>
+		[DispId(1)]
+		key CU { [return: MarshalAs(UnmanagedType.IDispatch)] get; }
+
+		[DispId(2)]
+		key LM { [return: MarshalAs(UnmanagedType.IDispatch)] get; }
+
 		[DispId(3)]
 		[return: MarshalAs(UnmanagedType.IDispatch)]
 		object Open([MarshalAs(UnmanagedType.IDispatch)] object key, [MarshalAs(UnmanagedType.BStr)] string path);
@@ -112,6 +130,12 @@ namespace REGISTRYLib
 	[ComImport, Guid("24FB1543-5C9D-11D0-9C96-444553540000"), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("REGISTRYLib._DRegistryEvents\0\0"), TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FLicensed | TypeLibTypeFlags.FControl)]
 	public class RegistryClass : _DRegistry, Registry, _DRegistryEvents_Event
 	{
+		[DispId(1)]
+		public virtual extern key CU { [return: MarshalAs(UnmanagedType.IDispatch)] get; }
+
+		[DispId(2)]
+		public virtual extern key LM { [return: MarshalAs(UnmanagedType.IDispatch)] get; }
+
 		/// <summary>
 		/// Extern members forward to the COM object, so each DispId must match the one declared on
 		/// _DRegistry.
@@ -135,10 +159,8 @@ namespace REGISTRYLib
 	public class keyClass : IKey, key
 	{
 		[DispId(8)]
-		public virtual extern int get_IntValue([MarshalAs(UnmanagedType.BStr)] string name);
-
-		[DispId(8)]
-		public virtual extern void set_IntValue([MarshalAs(UnmanagedType.BStr)] string name, int p1);
+		[System.Runtime.CompilerServices.IndexerName("IntValue")]
+		public virtual extern int this[[MarshalAs(UnmanagedType.BStr)] string name] { get; set; }
 
 		[DispId(9)]
 		[return: MarshalAs(UnmanagedType.Struct)]
@@ -147,6 +169,14 @@ namespace REGISTRYLib
 		[DispId(9)]
 		public virtual extern void set_BinValue([MarshalAs(UnmanagedType.BStr)] string name,
 			[MarshalAs(UnmanagedType.Struct)] object p1);
+
+		[DispId(7)]
+		[return: MarshalAs(UnmanagedType.BStr)]
+		public virtual extern string get_Value([MarshalAs(UnmanagedType.BStr)] string name);
+
+		[DispId(7)]
+		public virtual extern void set_Value([MarshalAs(UnmanagedType.BStr)] string name,
+			[MarshalAs(UnmanagedType.BStr)] string p1);
 
 		[DispId(3)]
 		public virtual extern bool Copy([MarshalAs(UnmanagedType.IDispatch)] object source);
@@ -159,5 +189,53 @@ namespace REGISTRYLib
 
 		[DispId(6)]
 		public virtual extern bool DeleteSubKey([MarshalAs(UnmanagedType.BStr)] string subKeyName);
+	}
+
+	[ComImport, Guid("24FB1541-5C9D-11D0-9C96-444553540000"), CoClass(typeof(RegistryClass))]
+	public interface Registry : _DRegistry, _DRegistryEvents_Event
+	{
+	}
+
+	[ComImport, Guid("24FB1548-5C9D-11D0-9C96-444553540000"), CoClass(typeof(keyClass))]
+	public interface key : IKey
+	{
+	}
+
+	/// <summary>
+	/// Outgoing interface of the Registry control; no caller handles any of its events.
+	/// </summary>
+	[ComImport, Guid("24FB1542-5C9D-11D0-9C96-444553540000"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
+	public interface _DRegistryEvents
+	{
+	}
+
+	[ComEventInterface(typeof(_DRegistryEvents), typeof(_DRegistryEvents_EventProvider)), ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+	public interface _DRegistryEvents_Event
+	{
+	}
+
+	internal sealed partial class _DRegistryEvents_EventProvider
+	{
+		/// <summary>
+		/// tlbimp's Finalize override, which C# spells as a destructor: unadvises every sink still
+		/// connected and releases the connection point.
+		/// </summary>
+		~_DRegistryEvents_EventProvider()
+		{
+			Unadvise();
+		}
+
+		private void Unadvise()
+		{
+			lock (this)
+			{
+				if (m_ConnectionPoint == null) return;
+				foreach (_DRegistryEvents_SinkHelper eventSink in m_aEventSinkHelpers)
+					m_ConnectionPoint.Unadvise(eventSink.m_dwCookie);
+				Marshal.ReleaseComObject(m_ConnectionPoint);
+				m_ConnectionPoint = null;
+				m_aEventSinkHelpers = null;
+			}
+		}
 	}
 }

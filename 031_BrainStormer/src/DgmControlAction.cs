@@ -33,4 +33,10 @@ public enum DgmControlAction
     RTBDoubleClick,
     LinkDeleted,
     LinkCandidateChanged,
+    // Raised by a child; the diagram takes no action on them.
+    dcaClick,
+    InterNodeLinkDeleted,
+    LosingSelection,
+    IgnoreKeyDown,
+    IgnoreKeyPress,
 }

@@ -5,6 +5,6 @@ public enum NodeShape
 {
   Oval,
   Rectangle,
-  RoundedRect,
+  RoundedRectangle,
   Diamond
 }

@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class LoudNumericTextBox
     Inherits System.Windows.Forms.TextBox
     Private Sub InitializeComponent()

@@ -11,46 +11,46 @@ namespace SerializableWSRequest
     public enum WSRequestEnum
     {
         /// <summary>
-        /// Members are numbered from zero in declaration order, so WSR_STOP is the default value of
+        /// Members are numbered from zero in declaration order, so WSR_Stop is the default value of
         /// the enum.
         /// </summary>
-        WSR_STOP,
+        WSR_Stop,
 
         // log
-        WSR_LOG,
-        WSR_SET_SESSION_ID,
+        WSR_LogDataPoint,
+        WSR_SetSessionID,
 
         // preferences
         WSR_READ_PREFERENCES_VERSION_NUMBER,
         WSR_READ_PREFERENCES,
-        WSR_UPDATE_PREFERENCES,
+        WSR_UpdatePreferences,
 
         // wordlists
         WSR_READ_WORDLISTS,
         WSR_READ_WORDLIST_VERSION_NUMBER,
         WSR_READ_WORDLIST,
-        WSR_UPDATE_WORDLIST,
-        WSR_CREATE_WORDLIST,
-        WSR_DELETE_WORDLIST,
-        WSR_RENAME_WORDLIST,
+        WSR_UpdateWordList,
+        WSR_CreateWordList,
+        WSR_DeleteWordList,
+        WSR_RenameWordList,
         WSR_ASSIGN_WORDLIST,
         WSR_REMOVE_WORDLIST,
 
         // ocr correction
         WSR_READ_OCRCORRECTION_VERSION_NUMBER,
         WSR_READ_OCRCORRECTIONS,
-        WSR_UPDATE_OCRCORRECTIONS,
+        WSR_UpdateOCRCorrections,
 
         // text to speech
         WSR_READ_VOICEENGINES,
         WSR_READ_VOICEENGINE_VERSION_NUMBER,
         WSR_READ_PRONUNCIATIONS,
-        WSR_UPDATE_PRONUNCIATIONS,
+        WSR_UpdatePronunciations,
 
         // toolbarsets
-        WSR_CREATE_TOOLBARSET,
+        WSR_CreateToolbarSet,
         WSR_READ_TOOLBARSET,
-        WSR_DELETE_TOOLBARSET,
+        WSR_DeleteToolbarSet,
 
         // settings
         WSR_SET_SITEASSOCIATION,
@@ -62,20 +62,20 @@ namespace SerializableWSRequest
         WSR_DELETE_USERASSOCIATION,
 
         // update page info
-        WSR_UPDATE_PAGEINFO,
+        WSR_UpdatePageInfo,
 
-        WSR_CREATE_MODUITOOLBARSET,
+        WSR_CreateModUIToolbarSet,
         WSR_READ_MODUITOOLBARSET,
-        WSR_UPDATE_MODUITOOLBARSET,
-        WSR_DELETE_MODUITOOLBARSET,
-        WSR_RENAME_MODUITOOLBARSET,
+        WSR_UpdateModUIToolbarSet,
+        WSR_DeleteModUIToolbarSet,
+        WSR_RenameModUIToolbarSet,
 
         // update local pageinfo
-        WSR_UPDATE_LOCALPAGEINFO,
+        WSR_UpdateLocalPageInfo,
 
 
         // Client updates
-        WSR_CLIENT_UPDATE
+        WS_CLIENT_UPDATE_LOG
     };
 
     // the request object is enough to tell the server side what to do

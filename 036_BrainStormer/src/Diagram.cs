@@ -1335,9 +1335,9 @@ namespace BrainStormer
 
         public bool DiagramChildAction(Control Child, DgmControlAction Action, object Details)
         {
-            if (Action == DgmControlAction.CtrlEntered)
+            if (Action == DgmControlAction.MouseClick)
             {
-                // For CtrlEntered, Child must be a dgmNode and Details a bool telling whether the
+                // For MouseClick, Child must be a dgmNode and Details a bool telling whether the
                 // entry came from a drag.
                 bool isDrag = (bool)Details;
                 dgmNode dn = (dgmNode)Child;
@@ -1373,25 +1373,25 @@ namespace BrainStormer
                 RapidFire = false;
                 return bRetVal;
             }
-            else if (Action == DgmControlAction.NodeSelected)
+            else if (Action == DgmControlAction.NodeSelect)
             {
                 if (((dgmNode)Child).Selected)
                     LinkState = false;
             }
-            else if (Action == DgmControlAction.NodeDeleted)
+            else if (Action == DgmControlAction.DeleteNode)
             {
                 DeleteSelectedNodes();
             }
-            else if (Action == DgmControlAction.NodeMoved)
+            else if (Action == DgmControlAction.MoveSelection)
             {
                 Point pMoveBy = (Point)Details;
                 MoveSelectedNodes(pMoveBy);
             }
-            else if (Action == DgmControlAction.NegativeBounds)
+            else if (Action == DgmControlAction.SelectionMoved)
             {
                 FixNegativeBounds();
             }
-            else if (Action == DgmControlAction.LinkSelectionChange)
+            else if (Action == DgmControlAction.SelectionChanged)
             {
                 if (Child is dgmLink)
                 {
@@ -1409,7 +1409,7 @@ namespace BrainStormer
                 if (SelectionChanged != null)
                     SelectionChanged();
             }
-            else if (Action == DgmControlAction.ChildEnteredMe)
+            else if (Action == DgmControlAction.ChildEntered)
             {
                 // Moving into a note selects its owning node and deselects all others, since the
                 // node's own enter notice may arrive later.
@@ -1429,7 +1429,7 @@ namespace BrainStormer
                             dn.Selected = false;
                 }
             }
-            else if (Action == DgmControlAction.NewNodeLinked)
+            else if (Action == DgmControlAction.RapidFireText)
             {
                 // AddConcept changes lastNodeTouched only when it is null, so the new node is
                 // linked from the node touched before it.
@@ -1438,65 +1438,65 @@ namespace BrainStormer
                 AddConcept(cn);
                 AddOrDeleteLink(lastNodeTouched, GetDgmNodeForConcept(cn));
             }
-            else if (Action == DgmControlAction.RapidFireChanged)
+            else if (Action == DgmControlAction.RapidFireStateChanged)
             {
                 if (RapidFireStateChanged != null)
                     RapidFireStateChanged();
             }
-            else if (Action == DgmControlAction.NodeKeyPressed)
+            else if (Action == DgmControlAction.KeyPress)
             {
                 KeyPressEventArgs e = (KeyPressEventArgs)Details;
                 HandleKeyPress(e);
             }
-            else if (Action == DgmControlAction.NodeKeyDowned)
+            else if (Action == DgmControlAction.KeyDown)
             {
                 KeyEventArgs e = (KeyEventArgs)Details;
                 HandleKeyDown(e);
             }
-            else if (Action == DgmControlAction.UndoPoint)
+            else if (Action == DgmControlAction.SetUndoPoint)
                 SetUndoPoint();
 
-            else if (Action == DgmControlAction.RemoveUndoPoint)
+            else if (Action == DgmControlAction.UnsetUndoPoint)
                 UnsetUndoPoint();
 
             else if (Action == DgmControlAction.Undo)
                 return this.Undo();
 
-            else if (Action == DgmControlAction.NoteKeyDowned)
+            else if (Action == DgmControlAction.LinkKeyDown)
             {
                 KeyEventArgs e = (KeyEventArgs)Details;
                 HandleKeyDown(e);
             }
-            else if (Action == DgmControlAction.NoteKeyPressed)
+            else if (Action == DgmControlAction.LinkKeyPress)
             {
                 KeyPressEventArgs e = (KeyPressEventArgs)Details;
                 HandleKeyPress(e);
             }
-            else if (Action == DgmControlAction.NoteMouseClicked)
+            else if (Action == DgmControlAction.LinkMouseClick)
             {
                 MouseEventArgs e = (MouseEventArgs)Details;
                 OnMouseClick(e);
             }
-            else if (Action == DgmControlAction.NoteMouseDowned)
+            else if (Action == DgmControlAction.LinkMouseDown)
             {
                 MouseEventArgs e = (MouseEventArgs)Details;
                 OnMouseDown(e);
             }
-            else if (Action == DgmControlAction.NoteMouseMoved)
+            else if (Action == DgmControlAction.LinkMouseMove)
             {
                 MouseEventArgs e = (MouseEventArgs)Details;
                 OnMouseMove(e);
             }
-            else if (Action == DgmControlAction.NoteMouseUped)
+            else if (Action == DgmControlAction.LinkMouseUp)
             {
                 MouseEventArgs e = (MouseEventArgs)Details;
                 OnMouseUp(e);
             }
-            else if (Action == DgmControlAction.LinkParentChanged)
+            else if (Action == DgmControlAction.ChangeParent)
                 ChangeParent((dgmLink)Child, (dgmNode)Details);
-            else if (Action == DgmControlAction.LinkChildChanged)
+            else if (Action == DgmControlAction.ChangeChild)
                 ChangeChild((dgmLink)Child, (dgmNode)Details);
-            else if (Action == DgmControlAction.RTBChildCaretMove)
+            else if (Action == DgmControlAction.RTBCaretMoved)
             {
                 if (RTBCaretMove != null)
                 {
@@ -1504,12 +1504,12 @@ namespace BrainStormer
                     RTBCaretMove(rtb);
                 }
             }
-            else if (Action == DgmControlAction.RTBChildLeave)
+            else if (Action == DgmControlAction.RTBLeft)
             {
                 if (RTBLeave != null)
                     RTBLeave();
             }
-            else if (Action == DgmControlAction.RTBChildKeyDown)
+            else if (Action == DgmControlAction.RTBKeyDown)
             {
                 if (RTBKeyDown != null)
                 {
@@ -1517,7 +1517,7 @@ namespace BrainStormer
                     RTBKeyDown(rtb, (KeyEventArgs)Details);
                 }
             }
-            else if (Action == DgmControlAction.RTBChildKeyPress)
+            else if (Action == DgmControlAction.RTBKeyPress)
             {
                 if (RTBKeyPress != null)
                 {
@@ -1525,7 +1525,7 @@ namespace BrainStormer
                     RTBKeyPress(rtb, (KeyPressEventArgs)Details);
                 }
             }
-            else if (Action == DgmControlAction.RTBChildDoubleClick)
+            else if (Action == DgmControlAction.RTBDoubleClick)
             {
                 if (RTBDoubleClick != null)
                 {
@@ -1533,9 +1533,9 @@ namespace BrainStormer
                     RTBDoubleClick(rtb);
                 }
             }
-            else if (Action == DgmControlAction.LinkTypeChanged)
+            else if (Action == DgmControlAction.LinkDeleted)
                 EvaluateLinkStates();
-            else if (Action == DgmControlAction.NodeMightDrag)
+            else if (Action == DgmControlAction.LinkCandidateChanged)
             {
                 // Only the node that may be dragged keeps its hover border.
                 foreach (dgmNode dn in dgmNodeList)
@@ -2419,7 +2419,7 @@ namespace BrainStormer
                     case Keys.D1: case Keys.NumPad1: ChangeOrCreate(NodeShape.RoundedRectangle); break;
                     case Keys.D2: case Keys.NumPad2: ChangeOrCreate(NodeShape.Rectangle); break;
                     case Keys.D3: case Keys.NumPad3: ChangeOrCreate(NodeShape.Oval); break;
-                    case Keys.D4: case Keys.NumPad4: ChangeOrCreate(NodeShape.Hexagon); break;
+                    case Keys.D4: case Keys.NumPad4: ChangeOrCreate(NodeShape.Diamond); break;
                     case Keys.D7: case Keys.NumPad7: this.Arrange(); break;
                     case Keys.Up: case Keys.Right:
                     case Keys.Down: case Keys.Left:

@@ -13,7 +13,7 @@ namespace TEXTREPLACERLib;
 [TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FLicensed | TypeLibTypeFlags.FControl)]
 [ClassInterface(ClassInterfaceType.None)]
 [ComImport]
-public class TextReplacerClass : _DTextReplacer, TextReplacer, _DTextReplacerEvents_Event
+public partial class TextReplacerClass : _DTextReplacer, TextReplacer, _DTextReplacerEvents_Event
 {
     /// <summary>
     /// Members are dispatched by DispId, not by order, so each DispId must equal the one in
@@ -41,7 +41,7 @@ public class TextReplacerClass : _DTextReplacer, TextReplacer, _DTextReplacerEve
     /// </summary>
     [MethodImpl(MethodImplOptions.InternalCall | MethodImplOptions.PreserveSig)]
     [DispId(11)]
-    public virtual extern void DecoupledTextReplaceAll();
+    extern void _DTextReplacer.DecoupledTextReplaceAll();
 
     [DispId(2)]
     [MethodImpl(MethodImplOptions.InternalCall | MethodImplOptions.PreserveSig)]
@@ -49,7 +49,7 @@ public class TextReplacerClass : _DTextReplacer, TextReplacer, _DTextReplacerEve
 
     [MethodImpl(MethodImplOptions.InternalCall | MethodImplOptions.PreserveSig)]
     [DispId(10)]
-    public virtual extern void DecoupledTextReplace(int nStart, int nLength);
+    extern void _DTextReplacer.DecoupledTextReplace(int nStart, int nLength);
 
     /// <summary>
     /// Adds one word with its line number and position. sText is marshalled as a BSTR.

@@ -185,7 +185,7 @@ internal sealed partial class _DTextReplacerEvents_EventProvider : _DTextReplace
 
     public void Dispose()
     {
-        Finalize();
+        Unadvise();
         GC.SuppressFinalize(this);
     }
 }

@@ -11,7 +11,7 @@ namespace SC_MVCAM1Lib
     /// characters. That is why it ends in "\0\0", and removing the terminators breaks event hookup.
     /// </summary>
     [ComImport, ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("SC_MVCAM1Lib._DSC_MVCam1Events\0\0"), Guid("C237BBC6-2FB2-445E-A9DB-B40D2BCAD38A"), TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FControl)]
-    public class SC_MVCam1Class : _DSC_MVCam1, SC_MVCam1, _DSC_MVCam1Events_Event
+    public partial class SC_MVCam1Class : _DSC_MVCam1, SC_MVCam1, _DSC_MVCam1Events_Event
     {
         /// <summary>
         /// PreserveSig on these members means a failing HRESULT is not turned into an exception.

@@ -10,7 +10,7 @@ namespace SC_MVCAM1Lib
 	/// object, advised separately on one shared connection point. All events share one list of
 	/// sinks, and each sink carries only the delegate for the event it was made for.
 	/// </summary>
-	internal sealed class _DSC_MVCam1Events_EventProvider : _DSC_MVCam1Events_Event, IDisposable
+	internal sealed partial class _DSC_MVCam1Events_EventProvider : _DSC_MVCam1Events_Event, IDisposable
 	{
 		/// <summary>
 		/// Set once by the constructor. Init uses it to find the connection point whenever none is
@@ -910,7 +910,7 @@ namespace SC_MVCAM1Lib
 
 		public void Dispose()
 		{
-			Finalize();
+			Unadvise();
 			// Stops the garbage collector from running finalization a second time after Dispose.
 			GC.SuppressFinalize(this);
 		}

@@ -14,7 +14,7 @@ namespace RTFPAGESPLITTERLib
 	[Guid("D0C90C4D-499C-4229-8465-0324548CA26F")]
 	[ClassInterface(ClassInterfaceType.None)]
 	[ComSourceInterfaces("RTFPAGESPLITTERLib._DRTFPageSplitterEvents\0\0")]
-	public class RTFPageSplitterClass : _DRTFPageSplitter, RTFPageSplitter, _DRTFPageSplitterEvents_Event
+	public partial class RTFPageSplitterClass : _DRTFPageSplitter, RTFPageSplitter, _DRTFPageSplitterEvents_Event
 	{
 		/// <summary>
 		/// The three flags pick the output forms, namely a string collection, per-page events and
@@ -59,7 +59,7 @@ namespace RTFPAGESPLITTERLib
 	[InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
 	[TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
 	[Guid("F423116F-2D3D-4410-8589-2809E8C03847")]
-	public interface _DRTFPageSplitter
+	public partial interface _DRTFPageSplitter
 	{
 		[DispId(3)]
 		[return: MarshalAs(UnmanagedType.IDispatch)]
@@ -140,7 +140,7 @@ namespace RTFPAGESPLITTERLib
 		}
 	}
 
-	internal sealed class _DRTFPageSplitterEvents_EventProvider : _DRTFPageSplitterEvents_Event, IDisposable
+	internal sealed partial class _DRTFPageSplitterEvents_EventProvider : _DRTFPageSplitterEvents_Event, IDisposable
 	{
 		private System.Runtime.InteropServices.ComTypes.IConnectionPointContainer m_ConnectionPointContainer;
 
@@ -231,7 +231,7 @@ namespace RTFPAGESPLITTERLib
 
 		public void Dispose()
 		{
-			Finalize();
+			Unadvise();
 			GC.SuppressFinalize(this);
 		}
 	}
@@ -240,7 +240,7 @@ namespace RTFPAGESPLITTERLib
 	[TypeLibType(TypeLibTypeFlags.FCanCreate)]
 	[ClassInterface(ClassInterfaceType.None)]
 	[Guid("C231BF80-CA0B-43B0-98FD-150C09D29B10")]
-	public class IDPOSITIONCOLLECTIONClass : IIDPositionCollection, IDPOSITIONCOLLECTION
+	public partial class IDPOSITIONCOLLECTIONClass : IIDPositionCollection, IDPOSITIONCOLLECTION
 	{
 		[DispId(2)]
 		[return: MarshalAs(UnmanagedType.IDispatch)]
@@ -316,6 +316,9 @@ namespace RTFPAGESPLITTERLib
 	[Guid("02D7BEC6-FAF5-4C5D-B555-D1C1FC515CA4")]
 	public interface IIDPositionCollection
 	{
+		[DispId(1)]
+		int Count { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(1)] get; }
+
 		[DispId(2)]
 		[return: MarshalAs(UnmanagedType.IDispatch)]
 		[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
@@ -342,10 +345,9 @@ namespace RTFPAGESPLITTERLib
 	[Guid("B4475703-2DC0-11D1-9CA9-444553540000")]
 	public interface IStringCollection
 	{
-		/// <summary>
-		/// Item is the only member declared, so the number of entries is not available through this
-		/// interface.
-		/// </summary>
+		[DispId(1)]
+		int Count { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(1)] get; }
+
 		[DispId(2)]
 		[return: MarshalAs(UnmanagedType.BStr)]
 		[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
@@ -356,7 +358,7 @@ namespace RTFPAGESPLITTERLib
 	[TypeLibType(TypeLibTypeFlags.FCanCreate)]
 	[Guid("B4475704-2DC0-11D1-9CA9-444553540000")]
 	[ClassInterface(ClassInterfaceType.None)]
-	public class STRINGCOLLECTIONClass : IStringCollection, STRINGCOLLECTION
+	public partial class STRINGCOLLECTIONClass : IStringCollection, STRINGCOLLECTION
 	{
 		[DispId(2)]
 		[return: MarshalAs(UnmanagedType.BStr)]

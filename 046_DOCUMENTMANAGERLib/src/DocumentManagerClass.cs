@@ -14,7 +14,7 @@ namespace DOCUMENTMANAGERLib
     [ComSourceInterfaces("DOCUMENTMANAGERLib._DDocumentManagerEvents\0\0")]
     [Guid("013FCD43-C539-11CF-9C96-444553540000")]
     [ComImport()]
-    public class DocumentManagerClass : _DDocumentManager, DocumentManager, _DDocumentManagerEvents_Event
+    public partial class DocumentManagerClass : _DDocumentManager, DocumentManager, _DDocumentManagerEvents_Event
     {
         
         /// <summary>

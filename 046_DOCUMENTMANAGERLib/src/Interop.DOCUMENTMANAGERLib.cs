@@ -6,7 +6,7 @@ namespace DOCUMENTMANAGERLib
     using System.Runtime.CompilerServices;
     using System;
     
-    public delegate void _DDocumentManagerEvents_RequestPasswordEventHandler(int reason, ref string password, ref bool cancel);
+    // _DDocumentManagerEvents_RequestPasswordEventHandler is built from its fuller copy in Interop.DOCUMENTMANAGERLib._DDocumentManagerEvents.cs.
     
     /// <summary>
     /// Created once per subscribed handler. It keeps the cookie returned by Advise so that removing
@@ -156,7 +156,7 @@ namespace DOCUMENTMANAGERLib
         {
             // Suppressing finalization afterwards keeps this cleanup from running a second time on
             // the finalizer thread.
-            this.Finalize();
+            this.Unadvise();
             System.GC.SuppressFinalize(this);
         }
     }

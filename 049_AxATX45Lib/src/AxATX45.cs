@@ -34,132 +34,132 @@ namespace AxATX45Lib
 		/// Warning 0067 is suppressed around each handler field because the compiler would
 		/// otherwise report it as never used.
 		/// </summary>
-		private _DATX45Events_ATXChangeEventHandler atxChangeHandler;
+		private _DATX45Events_ATXChangeEventHandler a;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_ATXErrorEventHandler atxErrorHandler;
+		private _DATX45Events_ATXErrorEventHandler b;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_ATXGetEventHandler atxGetHandler;
+		private _DATX45Events_ATXGetEventHandler d;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_ATXPutEventHandler atxPutHandler;
+		private _DATX45Events_ATXPutEventHandler f;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_ATXVScrollClickEventHandler atxVScrollClickHandler;
+		private _DATX45Events_ATXVScrollClickEventHandler g;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private System.EventHandler clickHandler;
+		private System.EventHandler h;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private System.EventHandler dblClickHandler;
+		private System.EventHandler i;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_DropFileEventHandler dropFileHandler;
+		private _DATX45Events_DropFileEventHandler j;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_DropFileStartEventHandler dropFileStartHandler;
+		private _DATX45Events_DropFileStartEventHandler k;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_ExternOleActionEventHandler externOleActionHandler;
+		private _DATX45Events_ExternOleActionEventHandler m;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_KeyDownEventHandler keyDownHandler;
+		private _DATX45Events_KeyDownEventHandler o;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_KeyPressEventHandler keyPressHandler;
+		private _DATX45Events_KeyPressEventHandler p;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_KeyUpEventHandler keyUpHandler;
+		private _DATX45Events_KeyUpEventHandler q;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_MouseDownEventHandler mouseDownHandler;
+		private _DATX45Events_MouseDownEventHandler r;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_MouseMoveEventHandler mouseMoveHandler;
+		private _DATX45Events_MouseMoveEventHandler s;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_MouseUpEventHandler mouseUpHandler;
+		private _DATX45Events_MouseUpEventHandler t;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_PrintEndPageEventHandler printEndPageHandler;
+		private _DATX45Events_PrintEndPageEventHandler u;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_PrintStartPageEventHandler printStartPageHandler;
+		private _DATX45Events_PrintStartPageEventHandler v;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_PrintThisPageEventHandler printThisPageHandler;
+		private _DATX45Events_PrintThisPageEventHandler w;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_ATXHScrollClickEventHandler atxHScrollClickHandler;
+		private _DATX45Events_ATXHScrollClickEventHandler z;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_TagProtectionFaultEventHandler tagProtectionFaultHandler;
+		private _DATX45Events_TagProtectionFaultEventHandler aa;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private System.EventHandler notifyHandler;
+		private System.EventHandler ab;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_ATXHtmlTagEventHandler atxHtmlTagHandler;
+		private _DATX45Events_ATXHtmlTagEventHandler ac;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_ATXRtfTagEventHandler atxRtfTagHandler;
+		private _DATX45Events_ATXRtfTagEventHandler ad;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_ATXHtmlDeleteUnknownTagEventHandler atxHtmlDeleteUnknownTagHandler;
+		private _DATX45Events_ATXHtmlDeleteUnknownTagEventHandler ae;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_HtmlTagFoundEventHandler htmlTagFoundHandler;
+		private _DATX45Events_HtmlTagFoundEventHandler af;
 #pragma warning restore 0067
 
 		#endregion // Event delegates

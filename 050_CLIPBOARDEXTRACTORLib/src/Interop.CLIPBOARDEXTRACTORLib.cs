@@ -81,7 +81,7 @@ namespace CLIPBOARDEXTRACTORLib
         }
         public void Dispose()
         {
-            this.Finalize();
+            this.Unadvise();
             GC.SuppressFinalize(this);
         }
         private System.Runtime.InteropServices.ComTypes.IConnectionPointContainer m_ConnectionPointContainer;

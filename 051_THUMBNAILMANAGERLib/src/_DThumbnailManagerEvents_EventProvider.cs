@@ -307,7 +307,7 @@ namespace THUMBNAILMANAGERLib
 
         public void Dispose()
         {
-            Finalize();
+            Unadvise();
             GC.SuppressFinalize(this);
         }
 

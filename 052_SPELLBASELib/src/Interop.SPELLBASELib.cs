@@ -60,7 +60,7 @@ namespace SPELLBASELib
         /// </summary>
         public void Dispose()
         {
-            Finalize();
+            Unadvise();
             System.GC.SuppressFinalize(this);
         }
 
@@ -101,7 +101,7 @@ namespace SPELLBASELib
     [System.Runtime.InteropServices.ComSourceInterfaces("SPELLBASELib._DSpellBaseEvents\0\0")]
     [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate | System.Runtime.InteropServices.TypeLibTypeFlags.FControl)]
     [System.Runtime.InteropServices.ComImport]
-    public class SpellBaseClass : SPELLBASELib._DSpellBase, SPELLBASELib.SpellBase, SPELLBASELib._DSpellBaseEvents_Event
+    public partial class SpellBaseClass : SPELLBASELib._DSpellBase, SPELLBASELib.SpellBase, SPELLBASELib._DSpellBaseEvents_Event
     {
         /// <summary>
         /// DispIds here must equal those on _DSpellBase. Both declarations route to the same
@@ -187,7 +187,7 @@ namespace SPELLBASELib
     [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FHidden | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     [System.Runtime.InteropServices.InterfaceType(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIDispatch)]
     [System.Runtime.InteropServices.ComImport]
-    public interface _DSpellBase
+    public partial interface _DSpellBase
     {
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(2)]

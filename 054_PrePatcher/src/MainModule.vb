@@ -13,7 +13,8 @@ Module MainModule
       mainForm.Visible = False
       mainForm.RunPrePatch()
     Else
-      mainForm.Visible = True
+      ' Run shows the form and keeps its message loop, so its Shown handler runs the pre-patch.
+      Application.Run(mainForm)
     End If
 
   End Sub

@@ -104,9 +104,10 @@ Friend Class frmStartup
     End Sub
 
     ''' <summary>
-    ''' Runs on every activation, so the flag keeps the pre-patch from running more than once.
+    ''' Runs when the form is shown and on every activation (Mono raises no Activated for a form
+    ''' no window manager activates), so the flag keeps the pre-patch from running more than once.
     ''' </summary>
-    Private Sub frmStartup_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
+    Private Sub frmStartup_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown, Me.Activated
         If Not _patchStarted Then
             _patchStarted = True
             _progressBar.Minimum = 0

@@ -75,7 +75,7 @@ namespace SRCHREPLLib
         {
             // SuppressFinalize follows the explicit Finalize call so the garbage collector does
             // not run the same cleanup a second time.
-            Finalize();
+            Unadvise();
             System.GC.SuppressFinalize(this);
         }
         #endregion

@@ -161,7 +161,7 @@ namespace RegClient {
     [ClassInterface(((short)(0)))]
     [ComSourceInterfaces(typeof(_IRegistrationClientEvents))]
     [ComImport()]
-    public class RegistrationClientClass : IRegistrationClient, RegistrationClient, _IRegistrationClientEvents_Event  {
+    public partial class RegistrationClientClass : IRegistrationClient, RegistrationClient, _IRegistrationClientEvents_Event  {
         
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(2)]
@@ -235,6 +235,13 @@ namespace RegClient {
     [System.Reflection.DefaultMemberAttribute("Parameters")]
     [ComImport()]
     public interface IProduct {
+        /// <summary>
+        /// The default member the interface names (DefaultMember "Parameters"); it holds vtable slot 1,
+        /// ahead of ParseXML. Its type is not in the files: VARIANT.
+        /// </summary>
+        [DispId(1)]
+        object Parameters { [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1)] [return: MarshalAs(UnmanagedType.Struct)] get; }
+
         
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(2)]
@@ -251,7 +258,7 @@ namespace RegClient {
     [ClassInterface(((short)(0)))]
     [ComImport()]
     [System.Reflection.DefaultMemberAttribute("Parameters")]
-    public class ProductClass : IProduct, Product  {
+    public partial class ProductClass : IProduct, Product  {
         
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(2)]
@@ -286,12 +293,29 @@ namespace RegClient {
     [TypeLibType(((short)(4160)))]
     [ComImport()]
     public interface IRegistrationClient {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        [DispId(1)]
+        [SpecialName]
+        int get_IsRegistered([In(), ComAliasName("RegClient.PRODUCTCODE")] PRODUCTCODE pc, [In(), MarshalAs(UnmanagedType.BStr)] string bstrVersion);
+
         
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(2)]
         [return: MarshalAs(UnmanagedType.BStr)]
         string get_MachineCode([In(), ComAliasName("RegClient.PRODUCTCODE")] PRODUCTCODE pc);
         
+        [DispId(3)]
+        Product Product { [MethodImpl(MethodImplOptions.InternalCall)] [DispId(3)] get; }
+
+        [DispId(4)]
+        string FileName { [MethodImpl(MethodImplOptions.InternalCall)] [DispId(4)] [return: MarshalAs(UnmanagedType.BStr)] get; [MethodImpl(MethodImplOptions.InternalCall)] [DispId(4)] [param: MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(5)]
+        Login Login { [MethodImpl(MethodImplOptions.InternalCall)] [DispId(5)] get; }
+
+        [DispId(6)]
+        Contact Contact { [MethodImpl(MethodImplOptions.InternalCall)] [DispId(6)] get; }
+
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(7)]
         int VerifySerialNumber([In(), MarshalAs(UnmanagedType.BStr)] string SerialNumber);
@@ -323,6 +347,9 @@ namespace RegClient {
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(14)]
         int VerifySerialNumberEx([In(), MarshalAs(UnmanagedType.BStr)] string SerialNumber, [In(), ComAliasName("RegClient.PRODUCTCODE")] PRODUCTCODE pc, [In(), MarshalAs(UnmanagedType.BStr)] string bstrVersion, [In(), ComAliasName("RegClient.VERSIONOPERATOR")] VERSIONOPERATOR vOp);
+
+        [DispId(15)]
+        ADMIN_VALUE IsUserAdministrator { [MethodImpl(MethodImplOptions.InternalCall)] [DispId(15)] get; }
 
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(16)]
@@ -495,7 +522,7 @@ namespace RegClient {
         }
         
         public void Dispose() {
-            this.Finalize();
+            this.Unadvise();
             System.GC.SuppressFinalize(this);
         }
     }

@@ -33,7 +33,7 @@ namespace FILECONVERSIONLib
     [TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FControl)]
     [ComImport()]
     [System.Runtime.InteropServices.ComSourceInterfaces(typeof(_DFileConversionEvents))]
-    public class FileConversionClass : _DFileConversion, FileConversion, _DFileConversionEvents_Event
+    public partial class FileConversionClass : _DFileConversion, FileConversion, _DFileConversionEvents_Event
     {
         
         /// <summary>

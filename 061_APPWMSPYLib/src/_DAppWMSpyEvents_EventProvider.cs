@@ -29,8 +29,8 @@ internal sealed partial class _DAppWMSpyEvents_EventProvider : _DAppWMSpyEvents_
         m_aEventSinkHelpers = new ArrayList();
     }
 
-    public void add_AppActivated(_DAppWMSpyEvents_AppActivatedEventHandler handler)
-    {
+    public event _DAppWMSpyEvents_AppActivatedEventHandler AppActivated
+    { add { var handler = value;
         // The lock keeps Init, Advise and the list update atomic with respect to concurrent
         // removals.
         lock (this)
@@ -51,8 +51,7 @@ internal sealed partial class _DAppWMSpyEvents_EventProvider : _DAppWMSpyEvents_
         }
     }
 
-    public void remove_AppActivated(_DAppWMSpyEvents_AppActivatedEventHandler handler)
-    {
+    remove { var handler = value;
         lock (this)
         {
             // Nothing was added, or the last sink was already removed.
@@ -99,10 +98,10 @@ internal sealed partial class _DAppWMSpyEvents_EventProvider : _DAppWMSpyEvents_
                 }
             }
         }
-    }
+    } }
 
-    public void add_AppDeactivated(_DAppWMSpyEvents_AppDeactivatedEventHandler handler)
-    {
+    public event _DAppWMSpyEvents_AppDeactivatedEventHandler AppDeactivated
+    { add { var handler = value;
         lock (this)
         {
             if (m_ConnectionPoint == null)
@@ -122,8 +121,7 @@ internal sealed partial class _DAppWMSpyEvents_EventProvider : _DAppWMSpyEvents_
     /// <summary>
     /// Same rules as remove_AppActivated, but matching on the deactivated delegate.
     /// </summary>
-    public void remove_AppDeactivated(_DAppWMSpyEvents_AppDeactivatedEventHandler handler)
-    {
+    remove { var handler = value;
         lock (this)
         {
             if (m_aEventSinkHelpers == null)
@@ -162,7 +160,7 @@ internal sealed partial class _DAppWMSpyEvents_EventProvider : _DAppWMSpyEvents_
                 }
             }
         }
-    }
+    } }
 
     /// <summary>
     /// The container must implement IConnectionPointContainer, otherwise the cast throws. The

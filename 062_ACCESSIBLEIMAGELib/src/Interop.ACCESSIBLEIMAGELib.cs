@@ -205,6 +205,16 @@ namespace ACCESSIBLEIMAGELib
         public extern virtual void RenderViaMemDCAsync(int dc, int left, int top, int right, int bottom);
 
         [MethodImpl(MethodImplOptions.InternalCall)]
+        [SpecialName]
+        [DispId(56)]
+        public extern virtual int get_UseMemDCForRendering([MarshalAs(UnmanagedType.BStr)] string printerName);
+
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        [SpecialName]
+        [DispId(56)]
+        public extern virtual void set_UseMemDCForRendering([MarshalAs(UnmanagedType.BStr)] string printerName, [In] int pVal);
+
+        [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(57)]
         public extern virtual int GetImageBitsPerPixel();
 
@@ -299,5 +309,26 @@ namespace ACCESSIBLEIMAGELib
         [DispId(72)]
         [return: MarshalAs(UnmanagedType.IUnknown)]
         public extern virtual object CreateFillRectAnnotation();
+
+        public virtual extern event _IAccessibleImageCtrlEvents_SpeechStoppedEventHandler SpeechStopped;
+        public virtual extern event _IAccessibleImageCtrlEvents_MouseDownEventHandler MouseDown;
+        public virtual extern event _IAccessibleImageCtrlEvents_MouseDownImageEventHandler MouseDownImage;
+        public virtual extern event _IAccessibleImageCtrlEvents_AnnotationEventEventHandler AnnotationEvent;
+        public virtual extern event _IAccessibleImageCtrlEvents_MouseUpEventHandler MouseUp;
+        public virtual extern event _IAccessibleImageCtrlEvents_MouseUpImageEventHandler MouseUpImage;
+        public virtual extern event _IAccessibleImageCtrlEvents_DraggingStartedEventHandler DraggingStarted;
+        public virtual extern event _IAccessibleImageCtrlEvents_DraggingStoppedEventHandler DraggingStopped;
+        public virtual extern event _IAccessibleImageCtrlEvents_WriteToMagniReaderPageAsyncDoneEventHandler WriteToMagniReaderPageAsyncDone;
+        public virtual extern event _IAccessibleImageCtrlEvents_MouseMoveEventHandler MouseMove;
+        public virtual extern event _IAccessibleImageCtrlEvents_MouseMoveImageEventHandler MouseMoveImage;
+        public virtual extern event _IAccessibleImageCtrlEvents_AnnotationClickedEventHandler AnnotationClicked;
+        public virtual extern event _IAccessibleImageCtrlEvents_DoubleClickEventHandler DoubleClick;
+        public virtual extern event _IAccessibleImageCtrlEvents_DoubleClickImageEventHandler DoubleClickImage;
+        public virtual extern event _IAccessibleImageCtrlEvents_RenderAsyncDoneEventHandler RenderAsyncDone;
+        public virtual extern event _IAccessibleImageCtrlEvents_OriginChangedEventHandler OriginChanged;
+        public virtual extern event _IAccessibleImageCtrlEvents_OLEDragOverEventHandler OLEDragOver;
+        public virtual extern event _IAccessibleImageCtrlEvents_OLEDragDropEventHandler OLEDragDrop;
+        public virtual extern event _IAccessibleImageCtrlEvents_AnnotationDoubleClickedEventHandler AnnotationDoubleClicked;
+        public virtual extern event _IAccessibleImageCtrlEvents_CursorPosChangedEventHandler CursorPosChanged;
     }
 }

@@ -1189,7 +1189,7 @@ internal sealed partial class _IAccessibleImageCtrlEvents_EventProvider : _IAcce
 	public void Dispose()
 	{
 		// Runs the finalization logic immediately.
-		Finalize();
+		Unadvise();
 		// Keeps the runtime from calling the finalizer a second time for this instance.
 		GC.SuppressFinalize(this);
 	}

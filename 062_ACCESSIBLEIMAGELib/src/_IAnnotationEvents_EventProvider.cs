@@ -43,7 +43,7 @@ namespace ACCESSIBLEIMAGELib
         #region IDisposeable Members
         public void Dispose()
         {
-            this.Finalize();
+            this.Unadvise();
             GC.SuppressFinalize(this);
         }
         #endregion

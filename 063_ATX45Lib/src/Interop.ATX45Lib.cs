@@ -12,7 +12,7 @@ namespace ATX45Lib {
     [Guid("DA78A7E4-C60A-11D4-A094-00104B2A8CCD")]
     [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
-    public interface _DATX45 {
+    public partial interface _DATX45 {
         
         [DispId(133)]
         string About();

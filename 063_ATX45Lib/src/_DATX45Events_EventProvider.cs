@@ -1764,7 +1764,7 @@ namespace ATX45Lib {
         /// collector from running it a second time.
         /// </summary>
         public void Dispose() {
-            this.Finalize();
+            this.Unadvise();
             System.GC.SuppressFinalize(this);
         }
     }

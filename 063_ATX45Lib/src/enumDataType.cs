@@ -10,6 +10,8 @@ namespace ATX45Lib
         AllText_full_format,
         Rich_Text_format,
         User_defined,
-        HTML_format
+        HTML_format,
+        // The name the converter program uses for the rich text format.
+        eFormatRichText = Rich_Text_format
     }
 }

@@ -13,7 +13,7 @@ namespace OMNI3000APPBARLib {
     [ClassInterface(ClassInterfaceType.None)]
     [ComSourceInterfaces("OMNI3000APPBARLib._DOmni3000AppBarEvents\0\0")]
     [ComImport()]
-    public class Omni3000AppBarClass : _DOmni3000AppBar, Omni3000AppBar, _DOmni3000AppBarEvents_Event {
+    public partial class Omni3000AppBarClass : _DOmni3000AppBar, Omni3000AppBar, _DOmni3000AppBarEvents_Event {
         
         /// <summary>
         /// DispIds must match the type library and the _DOmni3000AppBar interface; a mismatch sends

@@ -88,7 +88,7 @@ namespace DIRECTORYMANAGERLib {
             m_aEventSinkHelpers = new System.Collections.ArrayList();
             return;
         }
-        public void add_FileFound(_DDirectoryManagerEvents_FileFoundEventHandler handler) {
+        public event _DDirectoryManagerEvents_FileFoundEventHandler FileFound { add { var handler = value;
             _DDirectoryManagerEvents_SinkHelper sinkHelper;
             int cookie;
             var lockTaken = false;
@@ -116,7 +116,7 @@ namespace DIRECTORYMANAGERLib {
             }
             return;
         }
-        public void remove_FileFound(_DDirectoryManagerEvents_FileFoundEventHandler handler) {
+        remove { var handler = value;
             int count;
             int index;
             _DDirectoryManagerEvents_SinkHelper sinkHelper;
@@ -165,12 +165,12 @@ namespace DIRECTORYMANAGERLib {
                 if (lockTaken) System.Threading.Monitor.Exit(this);
             }
             return;
-        }
+        } }
         /// <summary>
         /// Same pairing as add_FileFound: one helper and one Advise per handler, created under the
         /// same lock.
         /// </summary>
-        public void add_SearchDone(_DDirectoryManagerEvents_SearchDoneEventHandler handler) {
+        public event _DDirectoryManagerEvents_SearchDoneEventHandler SearchDone { add { var handler = value;
             _DDirectoryManagerEvents_SinkHelper sinkHelper;
             int cookie;
             var lockTaken = false;
@@ -194,7 +194,7 @@ namespace DIRECTORYMANAGERLib {
         /// Same matching and last-helper release as remove_FileFound, keyed on the SearchDone
         /// delegate.
         /// </summary>
-        public void remove_SearchDone(_DDirectoryManagerEvents_SearchDoneEventHandler handler) {
+        remove { var handler = value;
             int count;
             int index;
             _DDirectoryManagerEvents_SinkHelper sinkHelper;
@@ -227,11 +227,11 @@ namespace DIRECTORYMANAGERLib {
                 if (lockTaken) System.Threading.Monitor.Exit(this);
             }
             return;
-        }
+        } }
         /// <summary>
         /// Same pairing as add_FileFound, for error reports raised during a search.
         /// </summary>
-        public void add_FileSearchError(_DDirectoryManagerEvents_FileSearchErrorEventHandler handler) {
+        public event _DDirectoryManagerEvents_FileSearchErrorEventHandler FileSearchError { add { var handler = value;
             _DDirectoryManagerEvents_SinkHelper sinkHelper;
             int cookie;
             var lockTaken = false;
@@ -255,7 +255,7 @@ namespace DIRECTORYMANAGERLib {
         /// Same matching and last-helper release as remove_FileFound, keyed on the FileSearchError
         /// delegate.
         /// </summary>
-        public void remove_FileSearchError(_DDirectoryManagerEvents_FileSearchErrorEventHandler handler) {
+        remove { var handler = value;
             int count;
             int index;
             _DDirectoryManagerEvents_SinkHelper sinkHelper;
@@ -288,11 +288,11 @@ namespace DIRECTORYMANAGERLib {
                 if (lockTaken) System.Threading.Monitor.Exit(this);
             }
             return;
-        }
+        } }
         /// <summary>
         /// Same pairing as add_FileFound, for the per-folder progress callback.
         /// </summary>
-        public void add_SearchingDirectory(_DDirectoryManagerEvents_SearchingDirectoryEventHandler handler) {
+        public event _DDirectoryManagerEvents_SearchingDirectoryEventHandler SearchingDirectory { add { var handler = value;
             _DDirectoryManagerEvents_SinkHelper sinkHelper;
             int cookie;
             var lockTaken = false;
@@ -316,7 +316,7 @@ namespace DIRECTORYMANAGERLib {
         /// Same matching and last-helper release as remove_FileFound, keyed on the
         /// SearchingDirectory delegate.
         /// </summary>
-        public void remove_SearchingDirectory(_DDirectoryManagerEvents_SearchingDirectoryEventHandler handler) {
+        remove { var handler = value;
             int count;
             int index;
             _DDirectoryManagerEvents_SinkHelper sinkHelper;
@@ -349,7 +349,7 @@ namespace DIRECTORYMANAGERLib {
                 if (lockTaken) System.Threading.Monitor.Exit(this);
             }
             return;
-        }
+        } }
         public _DDirectoryManagerEvents_EventProvider(object container) {
             // The cast queries the object for IConnectionPointContainer and throws
             // InvalidCastException if it is not supported. Nothing is advised until the first
@@ -357,7 +357,7 @@ namespace DIRECTORYMANAGERLib {
             m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)container;
         }
         public void Dispose() {
-            this.Finalize();
+            this.Unadvise();
             System.GC.SuppressFinalize(this);
             return;
         }
@@ -373,6 +373,16 @@ namespace DIRECTORYMANAGERLib {
     [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate|System.Runtime.InteropServices.TypeLibTypeFlags.FLicensed|System.Runtime.InteropServices.TypeLibTypeFlags.FControl)]
     [System.Runtime.InteropServices.ComSourceInterfaces("DIRECTORYMANAGERLib._DDirectoryManagerEvents\0\0")]
     public class DirectoryManagerClass : _DDirectoryManager, DirectoryManager, _DDirectoryManagerEvents_Event {
+        [System.Runtime.InteropServices.DispId(1)]
+        public virtual extern string WindowsDirectory { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] get; }
+        [System.Runtime.InteropServices.DispId(2)]
+        public virtual extern string SettingsDirectory { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] get; }
+        [System.Runtime.InteropServices.DispId(3)]
+        public virtual extern string DocumentDirectory { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] get; }
+        public virtual extern event _DDirectoryManagerEvents_FileFoundEventHandler FileFound;
+        public virtual extern event _DDirectoryManagerEvents_SearchDoneEventHandler SearchDone;
+        public virtual extern event _DDirectoryManagerEvents_FileSearchErrorEventHandler FileSearchError;
+        public virtual extern event _DDirectoryManagerEvents_SearchingDirectoryEventHandler SearchingDirectory;
         [System.Runtime.InteropServices.DispId(6)]
         [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.IDispatch)]
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
@@ -523,6 +533,13 @@ namespace DIRECTORYMANAGERLib {
     [System.Runtime.InteropServices.InterfaceType(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIDispatch)]
     [System.Runtime.InteropServices.Guid("7DBBBB61-0A24-11D0-9C96-444553540000")]
     public interface _DDirectoryManager {
+        // The folder properties take DispIds 1 to 3, free before GetFiles (6).
+        [System.Runtime.InteropServices.DispId(1)]
+        string WindowsDirectory { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] get; }
+        [System.Runtime.InteropServices.DispId(2)]
+        string SettingsDirectory { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] get; }
+        [System.Runtime.InteropServices.DispId(3)]
+        string DocumentDirectory { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] get; }
         [System.Runtime.InteropServices.DispId(6)]
         [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.IDispatch)]
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]

@@ -3167,7 +3167,7 @@ namespace MCI
 
         public void Dispose()
         {
-            Finalize();
+            Unadvise();
             // Called after Finalize() so the garbage collector does not finalize this object a
             // second time.
             GC.SuppressFinalize(this);

@@ -33,7 +33,7 @@ namespace MCI
     /// no member name targets it.
     /// </summary>
     [ComImport, Guid("B7ABC220-DF71-11CF-8E74-00A0C90F26F8"), DefaultMember("_Command"), TypeLibType((short) 0x10d0)]
-    public interface Imci
+    public partial interface Imci
     {
         [MethodImpl(MethodImplOptions.InternalCall), DispId(-552), TypeLibFunc(0x40)]
         void AboutBox();
@@ -86,7 +86,7 @@ namespace MCI
     /// "\x0000\x0000" is required.
     /// </summary>
     [ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("MCI.DmciEvents\x0000\x0000"), Guid("C1A8AF25-1257-101B-8FB0-0020AF039CA3"), DefaultMember("_Command"), ComImport, TypeLibType((short) 0x26)]
-    public class MMControlClass : Imci, MMControl, DmciEvents_Event
+    public partial class MMControlClass : Imci, MMControl, DmciEvents_Event
     {
         /// <summary>
         /// Each member is extern and dispatched by DispId to the native control, so the DispId

@@ -118,7 +118,7 @@ namespace KClientUpdateLogger
                 return;
             }
             SWSRequest[] requests = _queue.ToArray();
-            _queue.Clear();
+            while (_queue.Count > 0) _queue.Dequeue(); // FBQueue writes Dequeue to its file, not Clear
 
             // Rewritten records get new positions from ReAddToQueue, so indexes of entries after
             // the removed one move down by one.
@@ -224,7 +224,7 @@ namespace KClientUpdateLogger
                 }
                 else
                 {
-                    _queue.Clear();
+                    while (_queue.Count > 0) _queue.Dequeue(); // FBQueue writes Dequeue to its file, not Clear
                     _entryMap.Clear();
                 }
             }

@@ -1,4 +1,5 @@
 using System;
+using System.Collections;
 using System.Reflection;
 using System.Runtime.CompilerServices;
 using System.Runtime.InteropServices;
@@ -10,18 +11,22 @@ namespace TTSLib
 	/// default member.
 	/// </summary>
 	[ComImport]
-	[DefaultMember("Item")]
 	[Guid("B3074C80-C5EF-11D0-9C97-444553540000")]
 	[TypeLibType(TypeLibTypeFlags.FDispatchable)]
 	[InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
-	public interface IVoiceCollection
+	public interface IVoiceCollection : IEnumerable
 	{
 		/// <summary>
 		/// Indices are ints; the valid range and base are set by the engine, not checked here.
 		/// </summary>
-		[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
 		[DispId(0)]
-		[return: MarshalAs(UnmanagedType.IDispatch)]
-		object Item(int index);
+		object this[int index] { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(0)] [return: MarshalAs(UnmanagedType.IDispatch)] get; }
+
+		[DispId(1)]
+		int Count { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(1)] get; }
+
+		[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+		[DispId(-4)]
+		new IEnumerator GetEnumerator();
 	}
 }

@@ -117,7 +117,11 @@ namespace TTSLib
         /// </summary>
         [global::System.Runtime.InteropServices.DispId(6)]
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        void Queue([global::System.Runtime.InteropServices.MarshalAs(global::System.Runtime.InteropServices.UnmanagedType.BStr)] string text);
+        void Queue([global::System.Runtime.InteropServices.MarshalAs(global::System.Runtime.InteropServices.UnmanagedType.BStr)] string text);        /// <summary>
+        /// The voice this referee speaks with, as IDispatch; DispId 7 follows the methods.
+        /// </summary>
+        [global::System.Runtime.InteropServices.DispId(7)]
+        object voice { [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] [global::System.Runtime.InteropServices.DispId(7)] [return: global::System.Runtime.InteropServices.MarshalAs(global::System.Runtime.InteropServices.UnmanagedType.IDispatch)] get; }
     }
     [global::System.Runtime.InteropServices.ComImport()]
     [global::System.Runtime.InteropServices.Guid("55E9CF34-A4FC-4245-B09E-EA11D9635330")]
@@ -179,7 +183,7 @@ namespace TTSLib
 
         public void Dispose()
         {
-            this.Finalize();
+            this.Unadvise();
             global::System.GC.SuppressFinalize(this);
         }
     }
@@ -553,7 +557,7 @@ namespace TTSLib
 
         public void Dispose()
         {
-            this.Finalize();
+            this.Unadvise();
             global::System.GC.SuppressFinalize(this);
         }
     }

@@ -48,5 +48,8 @@ namespace TTSLib
 		[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
 		[DispId(6)]
 		public virtual extern void Queue([MarshalAs(UnmanagedType.BStr)] string text);
+
+		[DispId(7)]
+		public virtual extern object voice { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(7)] [return: MarshalAs(UnmanagedType.IDispatch)] get; }
 	}
 }

@@ -37,5 +37,21 @@ namespace TTSLib
 		[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
 		[DispId(-552)]
 		public virtual extern void AboutBox();
+
+		[DispId(1)]
+		public virtual extern VOICECOLLECTION Voices { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(1)] get; }
+
+		[DispId(4)]
+		public virtual extern VOICECOLLECTION AllVoices { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(4)] get; }
+
+		[DispId(5)]
+		public virtual extern voice AudioFileVoice { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(5)] get; }
+
+		public virtual extern event _DTTSEvents_SpeechStartedEventHandler SpeechStarted;
+		public virtual extern event _DTTSEvents_SpeechStoppedEventHandler SpeechStopped;
+		public virtual extern event _DTTSEvents_BookMarkEventHandler BookMark;
+		public virtual extern event _DTTSEvents_WordPositionEventHandler WordPosition;
+		public virtual extern event _DTTSEvents_Mp3ConversionEventHandler Mp3Conversion;
+		public virtual extern event _DTTSEvents_VisemeEventHandler Viseme;
 	}
 }

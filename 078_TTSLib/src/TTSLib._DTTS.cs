@@ -37,5 +37,18 @@ namespace TTSLib
 		[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
 		[DispId(-552)]
 		void AboutBox();
+
+		/// <summary>
+		/// The voice collections and the audio file player take DispIds 1, 4 and 5, the gaps among
+		/// the methods.
+		/// </summary>
+		[DispId(1)]
+		VOICECOLLECTION Voices { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(1)] get; }
+
+		[DispId(4)]
+		VOICECOLLECTION AllVoices { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(4)] get; }
+
+		[DispId(5)]
+		voice AudioFileVoice { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(5)] get; }
 	}
 }

@@ -9,6 +9,10 @@ namespace TTSLib
 		TTSPR_Interactive,
 		TTSPR_VitalInformation,
 		TTSPR_Reading,
-		TTSPR_Information = 3
+		TTSPR_Information = 3,
+		/// <summary>
+		/// Reading a help text (025); the type library lists no such value, so it takes the next one.
+		/// </summary>
+		ttsPlayerHelp = 4
 	}
 }

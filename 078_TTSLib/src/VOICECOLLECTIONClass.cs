@@ -1,4 +1,5 @@
 using System;
+using System.Collections;
 using System.Reflection;
 using System.Runtime.CompilerServices;
 using System.Runtime.InteropServices;
@@ -11,16 +12,20 @@ namespace TTSLib
 	[Guid("B3074C81-C5EF-11D0-9C97-444553540000")]
 	[ClassInterface(ClassInterfaceType.None)]
 	[TypeLibType(TypeLibTypeFlags.FCanCreate)]
-	[DefaultMember("Item")]
 	[ComImport]
 	public class VOICECOLLECTIONClass : IVoiceCollection, VOICECOLLECTION
 	{
 		/// <summary>
 		/// Returns IDispatch, so each voice must be cast to IVoice by the caller.
 		/// </summary>
-		[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
 		[DispId(0)]
-		[return: MarshalAs(UnmanagedType.IDispatch)]
-		public virtual extern object Item(int index);
+		public virtual extern object this[int index] { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(0)] [return: MarshalAs(UnmanagedType.IDispatch)] get; }
+
+		[DispId(1)]
+		public virtual extern int Count { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(1)] get; }
+
+		[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+		[DispId(-4)]
+		public virtual extern IEnumerator GetEnumerator();
 	}
 }

@@ -91,5 +91,66 @@ namespace TTSLib
 		[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
 		[DispId(40)]
 		public virtual extern int GetEmphasisMode([MarshalAs(UnmanagedType.Struct)] ref object arg);
+
+		[DispId(1)]
+		public virtual extern string SpeakerName { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(1)] [return: MarshalAs(UnmanagedType.BStr)] get; }
+
+		[DispId(2)]
+		public virtual extern string Manufacturer { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(2)] [return: MarshalAs(UnmanagedType.BStr)] get; }
+
+		[DispId(3)]
+		public virtual extern string ProductName { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(3)] [return: MarshalAs(UnmanagedType.BStr)] get; }
+
+		[DispId(4)]
+		public virtual extern int Language { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(4)] get; }
+
+		[DispId(5)]
+		public virtual extern int Pitch { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(5)] get; [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(5)] set; }
+
+		[DispId(6)]
+		public virtual extern int MinPitch { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(6)] get; }
+
+		[DispId(7)]
+		public virtual extern int MaxPitch { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(7)] get; }
+
+		[DispId(8)]
+		public virtual extern int Speed { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(8)] get; [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(8)] set; }
+
+		[DispId(9)]
+		public virtual extern int MinSpeed { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(9)] get; }
+
+		[DispId(10)]
+		public virtual extern int MaxSpeed { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(10)] get; }
+
+		[DispId(11)]
+		public virtual extern int Volume { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(11)] get; [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(11)] set; }
+
+		[DispId(12)]
+		public virtual extern bool IsSpeaking { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(12)] get; }
+
+		[DispId(13)]
+		public virtual extern bool IsActive { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(13)] get; }
+
+		[DispId(14)]
+		public virtual extern bool Ignore { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(14)] get; [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(14)] set; }
+
+		[DispId(15)]
+		public virtual extern int EventTime { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(15)] get; }
+
+		[DispId(27)]
+		public virtual extern int DestinationDevice { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(27)] get; [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(27)] set; }
+
+		[DispId(28)]
+		public virtual extern string DestinationFile { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(28)] [return: MarshalAs(UnmanagedType.BStr)] get; [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(28)] [param: MarshalAs(UnmanagedType.BStr)] set; }
+
+		[DispId(29)]
+		public virtual extern FILEFORMATTYPE FileFormat { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(29)] get; [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(29)] set; }
+
+		[DispId(30)]
+		public virtual extern bool SupportsAudioDestinationFile { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [DispId(30)] get; }
+
+		[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+		[DispId(31)]
+		public virtual extern void Pause();
 	}
 }

@@ -283,7 +283,7 @@ namespace ONLINEREFERENCELib
 		{
 			// Runs Finalize directly, then suppresses finalization so the runtime does not run it
 			// a second time.
-			Finalize();
+			Unadvise();
 			GC.SuppressFinalize(this);
 		}
 	}

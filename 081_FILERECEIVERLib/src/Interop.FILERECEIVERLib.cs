@@ -122,7 +122,7 @@ namespace FILERECEIVERLib {
         }
         
         public void Dispose() {
-            Finalize();
+            Unadvise();
             GC.SuppressFinalize(this);
         }
     }
@@ -135,7 +135,7 @@ namespace FILERECEIVERLib {
     [TypeLibTypeAttribute(TypeLibTypeFlags.FCanCreate)]
     [GuidAttribute("C51D9DAF-0802-4405-80BB-B64D9259F85D")]
     [ComImportAttribute()]
-    public class FileReceiverCtrlClass : _IFileReceiverCtrlEvents_Event, IFileReceiverCtrl, FileReceiverCtrl {
+    public partial class FileReceiverCtrlClass : _IFileReceiverCtrlEvents_Event, IFileReceiverCtrl, FileReceiverCtrl {
         
         /// <summary>
         /// AcceptImages

@@ -86,7 +86,7 @@ namespace CHMINDEXLib
     [Guid("130CB4D2-A1F1-480F-9296-8F087B668802")]
     [ClassInterface(ClassInterfaceType.None)]
     [ComImport]
-    public class CHMPagesClass : ICHMPages, CHMPages, System.Collections.IEnumerable
+    public partial class CHMPagesClass : ICHMPages, CHMPages, System.Collections.IEnumerable
     {
         [DispId(-4)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
@@ -122,6 +122,9 @@ namespace CHMINDEXLib
     [ComImport]
     public interface ICHMPages : System.Collections.IEnumerable
     {
+        [DispId(1)]
+        int Count { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)] [DispId(1)] get; }
+
         /// <summary>
         /// DispId -4 is DISPID_NEWENUM. The custom marshaler turns the native IEnumVARIANT into an
         /// IEnumerator, so foreach works on the returned pages.

@@ -65,7 +65,7 @@ namespace APPLICATIONINTERFACELib
     /// it declares no members for 1 or 2.
     /// </summary>
     [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), Guid("A445C4C8-09C8-11D1-B5D2-00A0248C52EC"), ComImport]
-    public interface _DAppIntegration
+    public partial interface _DAppIntegration
     {
         [DispId(3), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         void SetApplicationLocation(int nAppTypeID, [MarshalAs(UnmanagedType.BStr)] string sLocation);

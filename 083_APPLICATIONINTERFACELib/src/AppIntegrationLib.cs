@@ -114,7 +114,7 @@ namespace APPLICATIONINTERFACELib {
     /// This provider holds one connection point for the event interface, shared by all sinks for
     /// all nine events.
     /// </summary>
-    internal sealed class _DAppIntegrationEvents_EventProvider : _DAppIntegrationEvents_Event, System.IDisposable {
+    internal sealed partial class _DAppIntegrationEvents_EventProvider : _DAppIntegrationEvents_Event, System.IDisposable {
         
         private System.Runtime.InteropServices.ComTypes.IConnectionPointContainer m_ConnectionPointContainer;
         
@@ -762,7 +762,7 @@ namespace APPLICATIONINTERFACELib {
     [System.Runtime.InteropServices.GuidAttribute("E2AFDA03-0989-11D1-B5D2-00A0248C52EC")]
     [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(38)))]
     [System.Runtime.InteropServices.ComSourceInterfacesAttribute("APPLICATIONINTERFACELib._DAppIntegrationEvents\0\0")]
-    public class AppIntegrationClass : _DAppIntegration, AppIntegration, _DAppIntegrationEvents_Event {
+    public partial class AppIntegrationClass : _DAppIntegration, AppIntegration, _DAppIntegrationEvents_Event {
         
         /// <summary>
         /// sLocation is passed to the COM object as a BSTR.

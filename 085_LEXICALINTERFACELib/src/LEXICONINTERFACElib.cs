@@ -21,7 +21,7 @@ namespace LEXICALINTERFACELib
     }
   }
 
-  internal sealed class _DLexicalInterfaceEvents_EventProvider : _DLexicalInterfaceEvents_Event, IDisposable
+  internal sealed partial class _DLexicalInterfaceEvents_EventProvider : _DLexicalInterfaceEvents_Event, IDisposable
   {
     private IConnectionPointContainer m_ConnectionPointContainer;
     private ArrayList m_aEventSinkHelpers;
@@ -49,7 +49,7 @@ namespace LEXICALINTERFACELib
 
     public void Dispose()
     {
-      this.Finalize();
+      this.Unadvise();
       GC.SuppressFinalize((object) this);
     }
   }

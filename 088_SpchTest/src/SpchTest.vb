@@ -32,7 +32,7 @@ Partial Friend Class SpchTest
 			Dim response As MsgBoxResult
 			response = MsgBox("Do you want to record speech to a file?", MsgBoxStyle.YesNo, "Activating Voice")
 			If response = MsgBoxResult.Yes Then
-				v.FileFormat = FILEFORMATTYPE.FFTPCM
+				v.FileFormat = FILEFORMATTYPE.FFT_WAV
 				' A nonzero DestinationDevice makes Speak write to a temporary file, which
 				' SpeechStopped then offers to save.
 				v.DestinationDevice = 1
@@ -251,9 +251,10 @@ ErrorHandler:
     ' Purpose: Forcibly releases a COM object.
     Public Sub ForceComRelease(ByRef objCom As Object)
         ' The object is passed ByRef so the caller's field becomes Nothing. After the final
-        ' release, any other variable holding the same object can no longer use it.
+        ' release, any other variable holding the same object can no longer use it. A voice that
+        ' is not a COM object (the stand-in engine) has nothing to release.
         If (objCom IsNot Nothing) Then
-            System.Runtime.InteropServices.Marshal.FinalReleaseComObject(objCom)
+            If System.Runtime.InteropServices.Marshal.IsComObject(objCom) Then System.Runtime.InteropServices.Marshal.FinalReleaseComObject(objCom)
             objCom = Nothing
 
         End If

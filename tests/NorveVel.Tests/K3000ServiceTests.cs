@@ -20,7 +20,7 @@ namespace NorveVel.Tests
             probe.Start();
             int port = ((IPEndPoint)probe.LocalEndpoint).Port;
             probe.Stop();
-            stand = new StandInService("http://127.0.0.1:" + port + "/ws/k3000/");
+            stand = new StandInService(port);
             stand.AddUser("teacher", "pw", RoleType.Teacher);
             stand.Start();
             client = new K3000Service { Url = "http://127.0.0.1:" + port + "/ws/k3000/" };

@@ -53,5 +53,19 @@ namespace BrainStormer.Properties {
                 return ((global::System.Drawing.Bitmap)(obj));
             }
         }
+
+        internal static global::System.Drawing.Bitmap ShowChildren {
+            get {
+                object obj = ResourceManager.GetObject("ShowChildren", resourceCulture);
+                return ((global::System.Drawing.Bitmap)(obj));
+            }
+        }
+
+        internal static global::System.Drawing.Bitmap ShowNote {
+            get {
+                object obj = ResourceManager.GetObject("ShowNote", resourceCulture);
+                return ((global::System.Drawing.Bitmap)(obj));
+            }
+        }
     }
 }

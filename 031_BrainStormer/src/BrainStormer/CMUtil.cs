@@ -291,6 +291,19 @@ namespace BrainStormer
             return new string[] { "oval", "rectangle", "roundedrect", "diamond" }[(int)s];
         }
 
+        public static NodeShape StringToShape(string s)
+        {
+            return (NodeShape)Array.IndexOf(new string[] { "oval", "rectangle", "roundedrect", "diamond" }, s);
+        }
+
+        /// <summary>
+        /// Reads back the #AARRGGBB form that ColorIntToHTMLHexString writes.
+        /// </summary>
+        public static int HTMLHexStringToColorInt(string s)
+        {
+            return Convert.ToInt32(s.Substring(1), 16);
+        }
+
         public static void WriteXMLEscapedText(StreamWriter sw, string txt, string tag, bool optional)
         {
             // With optional set, a null or empty value writes nothing; otherwise the element is

@@ -3,6 +3,7 @@ using System.Collections.Generic;
 using System.Drawing;
 using System.IO;
 using System.Runtime.Serialization;
+using System.Xml;
 
 namespace BrainStormer
 {
@@ -57,10 +58,53 @@ namespace BrainStormer
         }
 
         /// <summary>
-        /// This constructor leaves every field unset, Nodes included, so Nodes is null on a map
-        /// built this way.
+        /// Reads one map in the format WriteXML writes: the nodes with their notes first, then
+        /// the links between them by the ids the nodes were written with.
         /// </summary>
-        public ConceptMap(StreamReader xmlSR) {
+        public ConceptMap(StreamReader xmlSR) : this()
+        {
+            XmlReader xr = XmlReader.Create(xmlSR);
+            xr.MoveToContent();
+            XmlDocument doc = new XmlDocument();
+            doc.Load(xr.ReadSubtree());
+            XmlElement map = doc.DocumentElement;
+
+            BackColorInt = CMUtil.HTMLHexStringToColorInt(map.GetAttribute("bg_color"));
+            PrefixLabel = int.Parse(map.GetAttribute("prefix_label"));
+
+            foreach (XmlElement node in map.GetElementsByTagName("node"))
+            {
+                ConceptNode cn = new ConceptNode();
+                cn.xmlID = int.Parse(node.GetAttribute("id"));
+                cn.HasPosition = node.GetAttribute("has_position") == "1";
+                cn.Visible = node.GetAttribute("is_visible") == "1";
+                cn.EdgeColor = Color.FromArgb(CMUtil.HTMLHexStringToColorInt(node.GetAttribute("edge_color")));
+                cn.FillColor = Color.FromArgb(CMUtil.HTMLHexStringToColorInt(node.GetAttribute("fill_color")));
+                cn.TextColor = Color.FromArgb(CMUtil.HTMLHexStringToColorInt(node.GetAttribute("text_color")));
+                cn.Shape = CMUtil.StringToShape(node.GetAttribute("shape"));
+                cn.Caption = node["caption"].InnerText;
+                XmlElement b = node["bounds"];
+                cn.Bounds = new Rectangle(int.Parse(b.GetAttribute("x")), int.Parse(b.GetAttribute("y")),
+                    int.Parse(b.GetAttribute("width")), int.Parse(b.GetAttribute("height")));
+                XmlElement note = node["note"];
+                if (note != null)
+                {
+                    cn.Note = new ConceptNote();
+                    cn.Note.Height = int.Parse(note.GetAttribute("height"));
+                    cn.Note.Width = int.Parse(note.GetAttribute("width"));
+                    cn.Note.IsOpen = note.GetAttribute("is_open") == "1";
+                    if (note["rtf_text"] != null)
+                        cn.Note.RTFText = note["rtf_text"].InnerText;
+                }
+                AddConcept(cn);
+            }
+
+            // Tree links are made before the others, so each node gets back the tree parent it had.
+            foreach (string tree in new string[] { "1", "0" })
+                foreach (XmlElement link in map.GetElementsByTagName("link"))
+                    if (link.GetAttribute("is_tree") == tree)
+                        LinkConcepts(int.Parse(link.GetAttribute("from")), int.Parse(link.GetAttribute("to")),
+                            tree == "1");
         }
 
         public int Zoom

@@ -52,6 +52,15 @@ namespace IxvaTec.Logging
         private object m_LogRenamingLock = new object();
 
         /// <summary>
+        /// A logger with the defaults the default Logger uses: Info level, thread/level/time
+        /// format, 2 MB, 5 backups, appending, separate error log, fixed naming.
+        /// </summary>
+        public FileLogger(string logPath, string logName)
+            : this(logPath, logName, LoggingLevel.Info, LoggingFormat.ThreadLogLevelTimeMessage, 2048, 5, false, true, null, false)
+        {
+        }
+
+        /// <summary>
         /// If maxLogSizeKb is outside 8..4096, 256 KB is used. If nbrLogBackups is outside 0..25, 5
         /// is used. With createNew true, existing logs are rotated and fresh ones started. With
         /// createNew false, the logger appends and resumes the size counters from the file lengths.

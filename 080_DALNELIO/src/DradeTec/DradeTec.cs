@@ -74,11 +74,11 @@ namespace DALNELIO.DradeTec
         #region Constructor
 
         /// <summary>
-        /// Defaults to FullName folder names. The format chosen here fixes how library folders are
+        /// Defaults to FirstLastUserName folder names. The format chosen here fixes how library folders are
         /// named and matched for the life of the instance.
         /// </summary>
         public DradeTec(string i_memberId)
-            : this(i_memberId, LORNETIXUserDirectoryFormat.FullName)
+            : this(i_memberId, LORNETIXUserDirectoryFormat.FirstLastUserName)
         {
         }
 
@@ -2031,8 +2031,8 @@ namespace DALNELIO.DradeTec
         }
 
         /// <summary>
-        /// Builds the folder name shown for an account. FullName gives "First Last (user)",
-        /// AccessKey gives "user (First Last)", and UserProfile or any other value gives just
+        /// Builds the folder name shown for an account. FirstLastUserName gives "First Last (user)",
+        /// UserNameFirstLast gives "user (First Last)", and UserName or any other value gives just
         /// "user". IsMatch depends on this exact text, so changing a format also changes which
         /// paths resolve.
         /// </summary>
@@ -2041,13 +2041,13 @@ namespace DALNELIO.DradeTec
             string result = null;
             switch (m_UserDirectoryFormat)
             {
-                case LORNETIXUserDirectoryFormat.FullName:
+                case LORNETIXUserDirectoryFormat.FirstLastUserName:
                     result = string.Format("{0} {1} ({2})", ua.firstName, ua.lastName, ua.username);
                     break;
-                case LORNETIXUserDirectoryFormat.AccessKey:
+                case LORNETIXUserDirectoryFormat.UserNameFirstLast:
                     result = string.Format("{0} ({1} {2})", ua.username, ua.firstName, ua.lastName);
                     break;
-                case LORNETIXUserDirectoryFormat.UserProfile:
+                case LORNETIXUserDirectoryFormat.UserName:
                 default:
                     result = string.Format("{0}", ua.username);
                     break;

@@ -1,0 +1,107 @@
+Imports LoudControls
+Imports TTSLib
+
+''' <summary>
+''' The talking controls on a host form, joined to a voice of the speech stand-in (AxTTS) the way
+''' the calculator's forms join them (SetVoice, SetReferee, Quiescent = False). What the controls
+''' say is read back from the stand-in's "TTS: " lines. Keys go to a control as window messages.
+''' </summary>
+Public Class LoudControlsTests
+    Implements IDisposable
+
+    Private ReadOnly host As New Form
+    Private ReadOnly tts As New AxTTSLib.AxTTS
+    Private ReadOnly other As New TextBox
+    Private ReadOnly spoken As New StringWriter
+    Private ReadOnly oldOut As TextWriter = Console.Out
+    Private ReadOnly objVoice As voice
+    Private ReadOnly objReferee As RefereedVoice
+
+    Public Sub New()
+        host.Controls.Add(tts)
+        host.Controls.Add(other)
+        host.Show()
+        Application.DoEvents()
+        objVoice = tts.Voices(1)
+        objVoice.Activate()
+        objReferee = objVoice.Referee(2)
+        Console.SetOut(spoken)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Console.SetOut(oldOut)
+        host.Close()
+        host.Dispose()
+    End Sub
+
+    Private Function Said() As String()
+        Application.DoEvents()
+        Return spoken.ToString().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).
+            Where(Function(l) l.StartsWith("TTS: ")).Select(Function(l) l.Substring(5).TrimEnd()).ToArray()
+    End Function
+
+    Private Shared Sub Press(ctl As Control, key As Keys, Optional ch As Char = Nothing)
+        ctl.WindowTarget.OnMessage(Message.Create(ctl.Handle, &H100, New IntPtr(key), IntPtr.Zero))
+        If ch <> Nothing Then ctl.WindowTarget.OnMessage(Message.Create(ctl.Handle, &H102, New IntPtr(AscW(ch)), IntPtr.Zero))
+        ctl.WindowTarget.OnMessage(Message.Create(ctl.Handle, &H101, New IntPtr(key), IntPtr.Zero))
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Sub Type(ctl As Control, text As String)
+        For Each c In text
+            Press(ctl, CType(AscW(Char.ToUpper(c)), Keys), c)
+        Next
+    End Sub
+
+    Private Sub Focus(ctl As Control)
+        ctl.Focus()
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub TextBox_AnnouncesItselfAndEchoesTypedWords()
+        Dim box As New LoudTextBox With {.AnnounceNil = "Name, blank", .EchoWords = True}
+        host.Controls.Add(box)
+        box.SetVoice(objVoice)
+        box.SetReferee(objReferee)
+        box.Quiescent = False
+        Focus(box)
+        Type(box, "hi there ")
+        Assert.Equal("hi there ", box.Text)
+        Assert.Equal({"Name, blank", "hi", "there"}, Said())
+    End Sub
+
+    <Fact>
+    Public Sub ListBox_SaysItemNOfMOnAMove()
+        Dim list As New LoudListBox With {.ListPosAct = 1, .ListPosStr = "item %% of %%"}
+        host.Controls.Add(list)
+        list.AddItem("Degrees", "Angles in degrees")
+        list.AddItem("Radians", "Angles in radians")
+        list.SelectedIndex = 0
+        list.SetVoice(objVoice)
+        list.SetReferee(objReferee)
+        list.Quiescent = False
+        Focus(list)
+        Press(list, Keys.Down)
+        Press(list, Keys.Down)
+        Assert.Equal(1, list.SelectedIndex)
+        Assert.Equal({"Angles in degrees, item 1 of 2", "Radians, item 2 of 2", "End of list."}, Said())
+    End Sub
+
+    <Fact>
+    Public Sub NumericBox_RefusesAValueOutOfRangeAndSaysSo()
+        Dim box As New LoudNumericTextBox With {.Minimum = 1, .Maximum = 12, .Announcement = "Month %%", .Text = "20"}
+        host.Controls.Add(box)
+        box.SetVoice(objVoice)
+        box.SetReferee(objReferee)
+        box.Quiescent = False
+        Focus(box)
+        Focus(other)
+        Assert.Equal("12", box.Text)
+        Focus(box)
+        Press(box, Keys.End)
+        Type(box, "3")
+        Assert.Equal("12", box.Text)
+        Assert.Equal({"Month 20", "12", "Month 12", "12"}, Said())
+    End Sub
+End Class

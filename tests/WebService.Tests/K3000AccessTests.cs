@@ -1,0 +1,189 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Threading;
+using IxvaTec;
+using KClientUpdateLogger;
+using PribeRex;
+using VersionedFile;
+using WebServiceProxy;
+using WebServiceProxy.FFProxy;
+using Xunit;
+
+namespace WebService.Tests
+{
+    [TestCaseOrderer("WebService.Tests.ByName", "WebService.Tests")]
+    public class K3000AccessTests
+    {
+        static readonly string Dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "k3000access-" + Guid.NewGuid())).FullName;
+
+        static K3000AccessTests()
+        {
+            File.Delete(Path.GetTempPath() + "sapqueue.txt");
+        }
+
+        static K3000Access Access
+        {
+            get
+            {
+                K3000Access access = K3000Access.GetInstance(StandIn.Service.FFUrl, true, false);
+                if (access.SessionId == null)
+                {
+                    // The login starts K3000Access's BackgroundWorker, which never ends: started under
+                    // xunit's synchronization context it would hold the test open.
+                    SynchronizationContext context = SynchronizationContext.Current;
+                    SynchronizationContext.SetSynchronizationContext(null);
+                    try
+                    {
+                        UserId = access.Login("teacher", "secret", LORNETIXLoginRequestLicenseType.Read).User.UserID;
+                    }
+                    finally
+                    {
+                        SynchronizationContext.SetSynchronizationContext(context);
+                    }
+                }
+                return access;
+            }
+        }
+
+        static string UserId;
+
+        static string WriteFile(string name, string text)
+        {
+            string path = Path.Combine(Dir, name);
+            File.WriteAllText(path, text);
+            return path;
+        }
+
+        /// <summary>Stores data on the service from a second session, as another client would.</summary>
+        static void Seed(Action<FFProxy> store)
+        {
+            using (FFProxy other = new FFProxy(StandIn.Service.FFUrl))
+            {
+                Assert.True(other.Login("teacher", "secret", LORNETIXLoginRequestLicenseType.Read).Success);
+                store(other);
+            }
+        }
+
+        [Fact]
+        public void A_ReadsPerUserDataAndVersions()
+        {
+            K3000Access access = Access;
+            Seed(p =>
+            {
+                p.UpdateWordList(UserId, WriteFile("Science.txt", "atom"));
+                p.UpdateWordList(UserId, WriteFile("Science.txt", "atom\nmolecule"));
+                p.UpdatePageInfo(UserId, WriteFile("pages.xml", "<pages n='3'/>"));
+            });
+
+            Assert.Contains("Science", Access.ReadWordLists(UserId));
+            Assert.Equal(2, Access.ReadWordListVersionNumber(UserId, "Science"));
+            Assert.True(Access.ReadWordList(UserId, "Science", Path.Combine(Dir, "wl.txt")));
+            Assert.Equal("atom\nmolecule", File.ReadAllText(Path.Combine(Dir, "wl.txt")));
+            Assert.Equal(1, Access.ReadPageInfoVersionNumber(UserId));
+            Assert.True(Access.ReadPageInfo(UserId, Path.Combine(Dir, "pi.xml")));
+            Assert.Equal("<pages n='3'/>", File.ReadAllText(Path.Combine(Dir, "pi.xml")));
+            Assert.False(Access.ReadPreferences(UserId, Path.Combine(Dir, "none.xml")));
+        }
+
+        [Fact]
+        public void B_QueuedPreferencesUpdateReachesTheService()
+        {
+            K3000Access access = Access;
+            int before = access.ReadPreferencesVersionNumber(UserId);
+            access.WaitForAsync = true;
+            try
+            {
+                Assert.True(access.UpdatePreferences(UserId, WriteFile("prefs.xml", "<prefs voice='1'/>")));
+            }
+            finally
+            {
+                access.WaitForAsync = false;
+            }
+            Assert.False(File.Exists(K3000Access.QueueFileName));
+            Assert.Equal(before + 1, access.ReadPreferencesVersionNumber(UserId));
+            Assert.True(access.ReadPreferences(UserId, Path.Combine(Dir, "prefs-back.xml")));
+            Assert.Equal("<prefs voice='1'/>", File.ReadAllText(Path.Combine(Dir, "prefs-back.xml")));
+        }
+
+        [Fact]
+        public void C_DataPointsAreSentInBatchesOfTwenty()
+        {
+            K3000Access access = Access;
+            access.WaitForAsync = true;
+            try
+            {
+                for (int i = 0; i < 20; i++)
+                    Assert.True(access.LogDataPoint(4711, new List<string> { "arg" + i }, "asg", "doc", DateTime.Now));
+            }
+            finally
+            {
+                access.WaitForAsync = false;
+            }
+            var sent = StandIn.Service.DataPoints.Where(d => d.action == 4711).ToList();
+            Assert.Equal(20, sent.Count);
+            Assert.Equal("arg19", sent[19].arguments.Single());
+            Assert.Equal("doc", sent[0].documentId);
+        }
+
+        [Fact]
+        public void D_VersionedFileDownloadsNewerAndKeepsCurrent()
+        {
+            K3000Access access = Access;
+            Seed(p => p.UpdateWordList(UserId, WriteFile("History.txt", "pharaoh")));
+            string local = Path.Combine(Dir, "History-local.txt");
+            File.WriteAllText(local, "old");
+
+            new VFile(local, VFile.VFileType.VFILE_WORDLIST, UserId, Access.SessionId, Dir, "History").GetLatestVersion();
+            Assert.Equal("pharaoh", File.ReadAllText(local));
+
+            File.WriteAllText(local, "edited here");
+            new VFile(local, VFile.VFileType.VFILE_WORDLIST, UserId, Access.SessionId, Dir, "History").GetLatestVersion();
+            Assert.Equal("edited here", File.ReadAllText(local));
+        }
+
+        [Fact]
+        public void E_ClientUpdatesArePostedOnceAndNotResent()
+        {
+            K3000Access access = Access;
+            string queue = Path.Combine(Dir, "updates.q"), log = Path.Combine(Dir, "updates.log");
+            ClientUpdateLogger logger = new ClientUpdateLogger(queue, log);
+            string ok = logger.SetUpdateStart("Product", "Read", "16.12", "SER-1");
+            logger.SetUpdateComplete(ok, "16.13");
+            string bad = logger.SetUpdateStart("Product", "Read", "16.12", "SER-2");
+            logger.SetUpdateFailed(bad, "disk full");
+
+            var posted = StandIn.Service.ClientUpdates.Where(u => u.productSerialNumber.StartsWith("SER-")).ToList();
+            Assert.Equal(2, posted.Count);
+            Assert.Equal("16.13", posted.Single(u => u.entryId == ok).updatedProductVersion);
+            Assert.Equal("disk full", posted.Single(u => u.entryId == bad).failureReason);
+            Assert.Equal(2, File.ReadAllLines(log).Length);
+
+            new ClientUpdateLogger(queue, log);
+            Assert.Equal(2, StandIn.Service.ClientUpdates.Count(u => u.productSerialNumber.StartsWith("SER-")));
+        }
+
+        [Fact]
+        public void Z_LoginKeepAliveAndLogout()
+        {
+            K3000Access access = Access;
+            LORNETIXLoginResponse wrong = access.Login("teacher", "wrong", LORNETIXLoginRequestLicenseType.Read);
+            Assert.False(wrong.Success);
+            Assert.Equal((int)WebProxyErrorCode.InvalidUserOrPassword, wrong.Errors[0].Code);
+            LORNETIXLoginResponse refused = access.Login("teacher", "secret", LORNETIXLoginRequestLicenseType.ColorScan);
+            Assert.Equal((int)WebProxyErrorCode.InvalidLicenseType, refused.Errors[0].Code);
+            Assert.NotNull(access.SessionId);
+
+            LORNETIXLoginResponse login = access.Login("teacher", "secret", LORNETIXLoginRequestLicenseType.Read);
+            Assert.True(login.Success);
+            Assert.Equal(LORNETIXRoleType.Teacher, login.User.Role);
+            Assert.Equal(login.SessionId, access.SessionId);
+            Assert.True(access.KeepSessionAlive().Success);
+
+            Assert.True(access.Logout().Success);
+            Assert.Null(access.SessionId);
+            Assert.False(access.Logout().Success);
+        }
+    }
+}
