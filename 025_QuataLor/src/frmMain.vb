@@ -33,6 +33,11 @@ Friend Class frmMain
         End If
 
         Size = New System.Drawing.Size(CInt(Screen.PrimaryScreen.Bounds.Width), CInt(Screen.PrimaryScreen.Bounds.Height))
+        ' The bounds FormClosed saved are read back; the full-screen size stays the default.
+        Left = CInt(GetSetting(My.Application.Info.Title, "Settings", "MainLeft", CStr(Left)))
+        Top = CInt(GetSetting(My.Application.Info.Title, "Settings", "MainTop", CStr(Top)))
+        Width = CInt(GetSetting(My.Application.Info.Title, "Settings", "MainWidth", CStr(Width)))
+        Height = CInt(GetSetting(My.Application.Info.Title, "Settings", "MainHeight", CStr(Height)))
         ' SentColor and WordColor index this table, so they must be in the range 0 to 15.
         ColorNames(0) = "black"
         ColorNames(1) = "navy"
@@ -236,7 +241,7 @@ Friend Class frmMain
         End If
     End Sub
 
-    Private Sub tbSearchbar_ButtonClick(ByVal Button As System.Windows.Forms.ToolStripButton)
+    Private Sub tbSearchbar_ButtonClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles tbSearchbar.Click
         SearchText.Focus()
     End Sub
     Private Sub SearchBtn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SearchBtn.Click

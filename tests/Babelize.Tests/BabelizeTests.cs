@@ -8,7 +8,7 @@ namespace Babelize.Tests
     public class BabelizeTests
     {
         private static string Shipped(string name) =>
-            Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "English", name);
+            Path.Combine(Path.GetDirectoryName(typeof(BabelizeTests).Assembly.Location), "English", name);
 
         [Fact]
         public void GetMessage_ReadsTheCalculatorCatalogue_AndGivesEmptyForAMissingNumber()

@@ -25,7 +25,7 @@ Public Class PatcherTests
             key.Flush()
         End Using
         Try
-            Dim start As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PrePatcher.exe") & """ Standard K3000Patch -k3")
+            Dim start As New ProcessStartInfo("mono", """" & Path.Combine(Path.GetDirectoryName(GetType(PatcherTests).Assembly.Location), "PrePatcher.exe") & """ Standard K3000Patch -k3")
             start.WorkingDirectory = package
             start.UseShellExecute = False
             Using p As Process = Process.Start(start)
