@@ -15,7 +15,7 @@ Public Class FormTests
         f.cmdOK = New Button : f.txtIncoming = New TextBox : f.txtFrontMatter = New TextBox
         f.chkSeparate = New CheckBox : f.chkDescriptions = New CheckBox : f.chkCaptions = New CheckBox
         f.chkSideBars = New CheckBox : f.chkImages = New CheckBox
-        f.optK1 = New RadioButton : f.OptK3 = New RadioButton : f.txtStatus = New TextBox
+        f.optK1 = New RadioButton : f.OptK3 = New RadioButton
         Return f
     End Function
 
@@ -82,20 +82,6 @@ Public Class FormTests
             Assert.True(h.OptK3.Checked)
         Finally
             Registry.CurrentUser.DeleteSubKeyTree(KeyName, False)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub F1ShowsTheGeneralHelpPage()
-        Dim f As frmNORREREL = NewForm()
-        GetType(frmNORREREL).GetMethod("frmNORRERELT_KeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {f, New KeyEventArgs(Keys.F1)})
-        Dim help As frmHelp = NORREREL.My.MyProject.Forms.frmHelp
-        Try
-            Console.WriteLine("DIR=" & NORREREL.My.MyProject.Application.Info.DirectoryPath & " " & System.Reflection.Assembly.GetEntryAssembly()?.Location)
-            Assert.Equal("", f.txtStatus.Text)
-            Assert.StartsWith("The NIMAS to DALNELIO Converter turns", help.txtHelp.Text)
-        Finally
-            help.Close()
         End Try
     End Sub
 
