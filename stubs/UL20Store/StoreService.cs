@@ -64,7 +64,7 @@ namespace UL20Store
         public void Start()
         {
             listener.Start();
-            new Thread(() => { while (true) { try { TcpClient c = listener.AcceptTcpClient(); ThreadPool.QueueUserWorkItem(_ => Serve(c)); } catch (Exception) { return; } } }) { IsBackground = true }.Start();
+            new Thread(() => { while (true) { try { TcpClient c = listener.AcceptTcpClient(); new Thread(() => Serve(c)) { IsBackground = true }.Start(); } catch (Exception) { return; } } }) { IsBackground = true }.Start();
         }
 
         public void Stop()
