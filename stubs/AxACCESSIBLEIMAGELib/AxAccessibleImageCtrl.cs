@@ -3,7 +3,6 @@
 // (UseMemDCForRendering(printer) = ...), kept in DALNELIO\PrinterBehavior.ini under the common application data
 // folder, one section per printer.
 using System;
-using System.Collections.Generic;
 using System.ComponentModel;
 using System.IO;
 using System.Windows.Forms;
@@ -51,53 +50,17 @@ namespace AxACCESSIBLEIMAGELib
         [Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
         public PrinterSetting<short> MemDCColorDepth { get; } = new PrinterSetting<short>("MemDCColorDepth", 24);
 
-        static List<string> ReadLines() => File.Exists(FilePath) ? new List<string>(File.ReadAllLines(FilePath)) : new List<string>();
-
-        /// <summary>The line of key in the printer's section (or -1), and the line after the section (-1 when missing).</summary>
-        static int Find(List<string> lines, string printer, string key, out int sectionEnd)
-        {
-            bool inSection = false;
-            sectionEnd = -1;
-            for (int i = 0; i < lines.Count; i++)
-            {
-                string t = lines[i].Trim();
-                if (t.StartsWith("[") && t.EndsWith("]"))
-                {
-                    if (inSection) return -1;
-                    inSection = string.Equals(t.Substring(1, t.Length - 2), printer, StringComparison.OrdinalIgnoreCase);
-                    if (inSection) sectionEnd = i + 1;
-                    continue;
-                }
-                if (!inSection) continue;
-                if (t.Length > 0) sectionEnd = i + 1;
-                int eq = t.IndexOf('=');
-                if (eq > 0 && string.Equals(t.Substring(0, eq).Trim(), key, StringComparison.OrdinalIgnoreCase))
-                    return i;
-            }
-            return -1;
-        }
-
+        // The file is read and written through the project's own INI class (072).
         internal static string Read(string printer, string key)
         {
-            List<string> lines = ReadLines();
-            int at = Find(lines, printer, key, out int end);
-            return at < 0 ? null : lines[at].Substring(lines[at].IndexOf('=') + 1).Trim();
+            string value = new IniFileIO.IniFileIO { IniFileName = FilePath }.GetProfileItem(printer, key);
+            return string.IsNullOrEmpty(value) ? null : value;
         }
 
         internal static void Write(string printer, string key, string value)
         {
-            List<string> lines = ReadLines();
-            int at = Find(lines, printer, key, out int end);
-            string line = key + "=" + value;
-            if (at >= 0) lines[at] = line;
-            else if (end >= 0) lines.Insert(end, line);
-            else
-            {
-                lines.Add("[" + printer + "]");
-                lines.Add(line);
-            }
             Directory.CreateDirectory(Path.GetDirectoryName(FilePath));
-            File.WriteAllLines(FilePath, lines);
+            new IniFileIO.IniFileIO { IniFileName = FilePath }.SetProfileItem(printer, key, value);
         }
 
         [Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
