@@ -191,6 +191,8 @@ namespace CamPrevCap
 		/// </summary>
 		public bool AcquireTIFF(string strFileName)
 		{
+			// An image left by an earlier AcquireJPEG would be saved in place of the new still.
+			_bmap_acquire = null;
 			if (!m_bRunning)
 				Start();
 			if (!m_bRunning)

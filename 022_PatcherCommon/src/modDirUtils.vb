@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
-' The module 054 and 069 call as PatcherCommon.modDirUtils: 089's modDirUtils (its fullest form),
-' with the folder, version and error-list helpers the patchers call added at the end.
+' Called by 054, 069 and 089; the folder, version and error-list helpers of the patchers are at the end.
 Public Module modDirUtils
 	
 	'A few background routines, including the log file routine and functions to
@@ -181,8 +180,8 @@ CantClear:
 		outName = strName
 		' GetAttr function fails if the name ends with \, so cut it off!
 		If Right(strName, 1) = "\" Then
-			' A single "\" or a name ending in "\" is passed on unchanged.
-			If Len(strName) > 1 And Right(strName, 2) <> "\" Then
+			' A single "\" or a name ending in "\\" is passed on unchanged.
+			If Len(strName) > 1 And Right(strName, 2) <> "\\" Then
 				outName = Left(strName, Len(strName) - 1)
 			End If
 		End If
@@ -220,7 +219,7 @@ NotFound:
 				End If
 			Next
 		End If
-		LogInFile(IIf(GetProgDir = "", 1, 0), String.Format("{0} is installed in [{1}]", strProduct, GetProgDir))
+		LogInFile(0, String.Format("{0} is installed in [{1}]", strProduct, GetProgDir))
 	End Function
 
 	' The shared "Common" folder that sits beside the product folder.

@@ -15,9 +15,6 @@ namespace PREFERENCEFILEMANAGERLib
     [System.Runtime.InteropServices.Guid("B8B1D829-D67D-44DA-B48D-3B2A6C78383F")]
     public class PreferenceFileManagerClass : PREFERENCEFILEMANAGERLib._DPreferenceFileManager, PREFERENCEFILEMANAGERLib.PreferenceFileManager, PREFERENCEFILEMANAGERLib._DPreferenceFileManagerEvents_Event
     {
-        [System.Runtime.InteropServices.DispId(1)]
-        public virtual extern string PrefFileName { [System.Runtime.CompilerServices.MethodImpl((System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig))] [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] get; [System.Runtime.CompilerServices.MethodImpl((System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig))] [param: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] set; }
-
         /// <summary>
         /// With extern and InternalCall, the runtime routes each call to the COM object by DispId.
         /// Each DispId must match both the component and _DPreferenceFileManager.

@@ -13,9 +13,6 @@ namespace PREFERENCEFILEMANAGERLib
     [System.Runtime.InteropServices.Guid("04C0F8CD-C3B4-454A-93C6-3B38EF4A3F69")]
     public interface _DPreferenceFileManager
     {
-        // The file the values live in; DispId 1 is the one free before SetValue (2).
-        [System.Runtime.InteropServices.DispId(1)]
-        string PrefFileName { [System.Runtime.CompilerServices.MethodImpl((System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig))] [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] get; [System.Runtime.CompilerServices.MethodImpl((System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig))] [param: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] set; }
         /// <summary>
         /// DispIds 2, 3 and 4 must stay in step with PreferenceFileManagerClass. A mismatch sends a
         /// call to a different member or fails at run time.

@@ -117,14 +117,6 @@ namespace ACCESSIBLEIMAGELib
         void RenderViaMemDC(int idc, int left, int top, int right, int bottom);
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(55)]
         void RenderViaMemDCAsync(int dc, int left, int top, int right, int bottom);
-        /// <summary>
-        /// Per-printer switch for rendering through a memory DC (035 reads it), in the same form as
-        /// UseMemDCOnlyForAnnotatedImages; it takes DispId 56, the gap after RenderViaMemDCAsync.
-        /// </summary>
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), SpecialName, DispId(56)]
-        int get_UseMemDCForRendering([MarshalAs(UnmanagedType.BStr)] string printerName);
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), SpecialName, DispId(56)]
-        void set_UseMemDCForRendering([MarshalAs(UnmanagedType.BStr)] string printerName, [In] int pVal);
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(57)]
         int GetImageBitsPerPixel();
         /// <summary>

@@ -205,16 +205,6 @@ namespace ACCESSIBLEIMAGELib
         public extern virtual void RenderViaMemDCAsync(int dc, int left, int top, int right, int bottom);
 
         [MethodImpl(MethodImplOptions.InternalCall)]
-        [SpecialName]
-        [DispId(56)]
-        public extern virtual int get_UseMemDCForRendering([MarshalAs(UnmanagedType.BStr)] string printerName);
-
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        [SpecialName]
-        [DispId(56)]
-        public extern virtual void set_UseMemDCForRendering([MarshalAs(UnmanagedType.BStr)] string printerName, [In] int pVal);
-
-        [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(57)]
         public extern virtual int GetImageBitsPerPixel();
 

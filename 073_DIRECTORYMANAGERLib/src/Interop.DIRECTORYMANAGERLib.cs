@@ -373,12 +373,6 @@ namespace DIRECTORYMANAGERLib {
     [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate|System.Runtime.InteropServices.TypeLibTypeFlags.FLicensed|System.Runtime.InteropServices.TypeLibTypeFlags.FControl)]
     [System.Runtime.InteropServices.ComSourceInterfaces("DIRECTORYMANAGERLib._DDirectoryManagerEvents\0\0")]
     public class DirectoryManagerClass : _DDirectoryManager, DirectoryManager, _DDirectoryManagerEvents_Event {
-        [System.Runtime.InteropServices.DispId(1)]
-        public virtual extern string WindowsDirectory { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] get; }
-        [System.Runtime.InteropServices.DispId(2)]
-        public virtual extern string SettingsDirectory { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] get; }
-        [System.Runtime.InteropServices.DispId(3)]
-        public virtual extern string DocumentDirectory { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] get; }
         public virtual extern event _DDirectoryManagerEvents_FileFoundEventHandler FileFound;
         public virtual extern event _DDirectoryManagerEvents_SearchDoneEventHandler SearchDone;
         public virtual extern event _DDirectoryManagerEvents_FileSearchErrorEventHandler FileSearchError;
@@ -533,13 +527,6 @@ namespace DIRECTORYMANAGERLib {
     [System.Runtime.InteropServices.InterfaceType(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIDispatch)]
     [System.Runtime.InteropServices.Guid("7DBBBB61-0A24-11D0-9C96-444553540000")]
     public interface _DDirectoryManager {
-        // The folder properties take DispIds 1 to 3, free before GetFiles (6).
-        [System.Runtime.InteropServices.DispId(1)]
-        string WindowsDirectory { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] get; }
-        [System.Runtime.InteropServices.DispId(2)]
-        string SettingsDirectory { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] get; }
-        [System.Runtime.InteropServices.DispId(3)]
-        string DocumentDirectory { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] get; }
         [System.Runtime.InteropServices.DispId(6)]
         [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.IDispatch)]
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]

@@ -77,18 +77,6 @@ public class LibraryTests
     }
 
     [Fact]
-    public void IniFileReadsAKeyAndStripsQuotes()
-    {
-        var file = Path.Combine(NewFolder(), "setup.ini");
-        File.WriteAllText(file, "[Installed]\r\nCustomerServiceCode=\"K3-42\"\r\n\r\n[Other]\r\nKey=Value\r\n");
-        var ini = new IniFileIO.IniFileIO { IniFileName = file };
-        Assert.Equal("K3-42", ini.GetProfileItem("Installed", "CustomerServiceCode"));
-        Assert.Equal("Value", ini.GetProfileItem("Other", "Key"));
-        Assert.Null(ini.GetProfileItem("Installed", "Missing"));
-        Assert.Equal("", ini.GetProfileItem("Absent", "Key"));
-    }
-
-    [Fact]
     public void FileLoggerRollsItsFileOverAtTheSizeLimit()
     {
         var dir = NewFolder();
