@@ -1,6 +1,6 @@
 // Stand-in for the account and data web service (FireflyEndpoint): command-line start of StandInService.
-// FireflyStand.exe [port] [user:login:password[:Student|Teacher[:ColorScan,BWScan,Read]]]... [lang:code:Name]... [tr:from:to:text:translation]...
-// (default port 8741; with no user given, teacher:teacher as a Teacher with every licence type)
+// FireflyStand.exe [port] [user:login:password[:Student|Teacher]]... [lang:code:Name]... [tr:from:to:text:translation]...
+// (default port 8741; with no user given, teacher:teacher as a Teacher). Every login is refused (203 for a right password).
 using System;
 using System.Linq;
 using IxvaTec;
@@ -17,15 +17,14 @@ namespace FireflyStand
             {
                 string[] p = arg.Split(':');
                 if (p[0] == "user")
-                    service.AddUser(p[1], p[2], p.Length > 3 ? (LORNETIXRoleType)Enum.Parse(typeof(LORNETIXRoleType), p[3]) : LORNETIXRoleType.Student,
-                        p.Length > 4 ? p[4].Split(',').Select(l => (LORNETIXLoginRequestLicenseType)Enum.Parse(typeof(LORNETIXLoginRequestLicenseType), l)).ToArray() : null);
+                    service.AddUser(p[1], p[2], p.Length > 3 ? (LORNETIXRoleType)Enum.Parse(typeof(LORNETIXRoleType), p[3]) : LORNETIXRoleType.Student);
                 else if (p[0] == "lang")
                     service.AddLanguage(p[1], p[2]);
                 else if (p[0] == "tr")
                     service.AddTranslation(p[1], p[2], p[3], p[4]);
             }
             if (!args.Any(a => a.StartsWith("user:")))
-                service.AddUser("teacher", "teacher", LORNETIXRoleType.Teacher, null);
+                service.AddUser("teacher", "teacher", LORNETIXRoleType.Teacher);
             service.Start();
             Console.WriteLine("Account and data service stand-in: FFUrl {0} (Ctrl+C stops)", service.FFUrl);
             System.Threading.Thread.Sleep(System.Threading.Timeout.Infinite);

@@ -1,8 +1,9 @@
 // Stand-in for the account and data web service (FireflyEndpoint, document/literal SOAP 1.1) that
 // 060's FFProxy calls. It listens on 127.0.0.1: a GET on FFUrl answers the service address (as the
 // real FFUrl does), a POST there is one SOAP call, read and answered with XmlSerializer over 060's
-// own message types. Users sign in with their password and a licence type they hold; blobs, data
-// points and client updates are kept in memory and can be listed.
+// own message types. As a licence-server stand-in it refuses every login: a right password gets the
+// licence error (203), anything else 200; OpenSession opens a session for a test in process. Blobs,
+// data points and client updates are kept in memory and can be listed.
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -29,7 +30,6 @@ namespace FireflyStand
         {
             public userBean Bean;
             public string Password;
-            public LORNETIXLoginRequestLicenseType[] Licences;
         }
 
         class Blob
@@ -66,8 +66,7 @@ namespace FireflyStand
 
         public string ServiceUrl { get { return FFUrl + "FireflyService"; } }
 
-        /// <summary>licences null: every licence type.</summary>
-        public string AddUser(string login, string password, LORNETIXRoleType role, LORNETIXLoginRequestLicenseType[] licences)
+        public string AddUser(string login, string password, LORNETIXRoleType role)
         {
             lock (gate)
             {
@@ -75,17 +74,27 @@ namespace FireflyStand
                 users[login] = new User
                 {
                     Bean = new userBean { userId = id, userName = login, firstName = login, lastName = "", active = true, role = role == LORNETIXRoleType.Student ? roleValues.STUDENT : roleValues.NON_STUDENT },
-                    Password = password,
-                    Licences = licences ?? (LORNETIXLoginRequestLicenseType[])Enum.GetValues(typeof(LORNETIXLoginRequestLicenseType))
+                    Password = password
                 };
                 return id;
             }
         }
 
-        /// <summary>An SSO token that signs the given user in through the desktop SSO logins.</summary>
+        /// <summary>An SSO token that names the given user to the desktop SSO logins (refused like every login).</summary>
         public void AddSsoToken(string token, string login)
         {
             lock (gate) ssoTokens[token] = login;
+        }
+
+        /// <summary>Opens a session for the user, as no login does; returns its id.</summary>
+        public string OpenSession(string login)
+        {
+            lock (gate)
+            {
+                string session = Guid.NewGuid().ToString();
+                sessions[session] = users[login];
+                return session;
+            }
         }
 
         public void AddLanguage(string id, string name)
@@ -188,26 +197,11 @@ namespace FireflyStand
             return response;
         }
 
-        static LORNETIXLoginRequestLicenseType Licence(int productCode)
-        {
-            switch ((FireflyProductCode)productCode)
-            {
-                case FireflyProductCode.K3000V12CO_WIN_WEB_MAINT: return LORNETIXLoginRequestLicenseType.ColorScan;
-                case FireflyProductCode.K3000V12BW_WIN_WEB_MAINT: return LORNETIXLoginRequestLicenseType.BWScan;
-                case FireflyProductCode.K3000V12LS_WIN_WEB_MAINT: return LORNETIXLoginRequestLicenseType.Read;
-                default: return (LORNETIXLoginRequestLicenseType)(-1);
-            }
-        }
-
-        loginResponseBean SignIn(User user, int productCode)
+        static loginResponseBean SignIn(User user)
         {
             if (user == null)
                 return Fail(new loginResponseBean(), WebProxyErrorCode.InvalidUserOrPassword, "Invalid user name or password.");
-            if (!user.Licences.Contains(Licence(productCode)))
-                return Fail(new loginResponseBean(), WebProxyErrorCode.InvalidLicenseType, "The user holds no licence of this type.");
-            string session = Guid.NewGuid().ToString();
-            sessions[session] = user;
-            return new loginResponseBean { success = true, sessionId = session, user = user.Bean, districtId = "1", reportingAllowed = true };
+            return Fail(new loginResponseBean(), WebProxyErrorCode.InvalidLicenseType, "The user holds no licence of this type.");
         }
 
         User FindUser(string login)
@@ -228,19 +222,19 @@ namespace FireflyStand
                     {
                         loginRequestBean r = (loginRequestBean)bean;
                         User user = FindUser(r.userName);
-                        return SignIn(user != null && user.Password == r.password ? user : null, r.productCode);
+                        return SignIn(user != null && user.Password == r.password ? user : null);
                     }
                 case "LoginSSO":
                     {
                         loginSSORequestBean r = (loginSSORequestBean)bean;
-                        return SignIn(FindUser(r.userName), r.productCode);
+                        return SignIn(FindUser(r.userName));
                     }
                 case "LoginDesktopSSOUser":
                 case "LoginDesktopSSOUserFromAuthToken":
                     {
                         loginDesktopSSORequestBean r = (loginDesktopSSORequestBean)bean;
                         string login;
-                        return SignIn(r.ssoToken != null && ssoTokens.TryGetValue(r.ssoToken, out login) ? FindUser(login) : null, r.productCode);
+                        return SignIn(r.ssoToken != null && ssoTokens.TryGetValue(r.ssoToken, out login) ? FindUser(login) : null);
                     }
                 case "GetLanguages":
                     return new languageResponseBean { success = true, languages = languages.ToArray() };

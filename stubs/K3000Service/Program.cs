@@ -1,5 +1,5 @@
 // Stand-in for the K3000 SOAP web service: command-line start of StandInService.
-// K3000Stand.exe [port] [login:password[:Role]]...   (default port 8731, default user teacher:teacher:Teacher)
+// K3000Stand.exe [port] [login:password[:Role]]...   (default port 8731, default user teacher:teacher:Teacher; every login is refused)
 using System;
 using NorveVel;
 

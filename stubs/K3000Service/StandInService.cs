@@ -1,6 +1,7 @@
 // Stand-in for the K3000 SOAP web service (document/literal SOAP 1.1) that NorveVel.K3000Service calls.
 // It listens on 127.0.0.1 (plain HTTP, one request per connection), reads each envelope with XmlSerializer over NorveVel's own message types,
-// keeps what is saved in memory (found again until deleted) and signs in the users it was given.
+// keeps what is saved in memory (found again until deleted). As a licence-server stand-in it refuses every login
+// (203 for a right password, 200 otherwise); OpenSession opens a session for a test in process.
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -45,6 +46,17 @@ namespace K3000Stand
         public void AddUser(string login, string password, RoleType role)
         {
             users[login] = new UserType { UserId = (users.Count + 1).ToString(), Login = login, DisplayUsername = login, Password = password, Active = true, Role = role };
+        }
+
+        /// <summary>Opens a session for the user, as no login does; returns its id.</summary>
+        public string OpenSession(string login)
+        {
+            lock (gate)
+            {
+                string sid = Guid.NewGuid().ToString();
+                sessions[sid] = users[login];
+                return sid;
+            }
         }
 
         public void Start()
@@ -150,9 +162,7 @@ namespace K3000Stand
                 UserType u;
                 if (login.Username == null || !users.TryGetValue(login.Username, out u) || u.Password != login.Password)
                     return Fail(new LoginResponse(), 200, "Invalid user or password");
-                string sid = Guid.NewGuid().ToString();
-                sessions[sid] = u;
-                return new LoginResponse { Success = true, SessionId = sid, User = Public(u) };
+                return Fail(new LoginResponse(), 203, "Invalid license type");
             }
             UserType user;
             if (request.SessionId == null || !sessions.TryGetValue(request.SessionId, out user))

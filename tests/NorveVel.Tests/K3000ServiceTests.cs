@@ -32,18 +32,14 @@ namespace NorveVel.Tests
             stand.Stop();
         }
 
-        string LogIn()
-        {
-            LoginResponse r = client.Login(new LoginRequest { Username = "teacher", Password = "pw", LicenseType = LoginRequestLicenseType.Read });
-            Assert.True(r.Success);
-            return r.SessionId;
-        }
-
         [Fact]
-        public void LogInAndOut()
+        public void LoginIsRefusedAndAnOpenedSessionLogsOut()
         {
             Assert.Equal(200, client.Login(new LoginRequest { Username = "teacher", Password = "wrong" }).Errors[0].Code);
-            string sid = LogIn();
+            LoginResponse refused = client.Login(new LoginRequest { Username = "teacher", Password = "pw", LicenseType = LoginRequestLicenseType.Read });
+            Assert.False(refused.Success);
+            Assert.Equal(203, refused.Errors[0].Code);
+            string sid = stand.OpenSession("teacher");
             Assert.True(client.KeepSessionAlive(new KeepSessionAliveRequest { SessionId = sid }).Success);
             Assert.True(client.Logout(new LogoutRequest { SessionId = sid }).Success);
             KeepSessionAliveResponse after = client.KeepSessionAlive(new KeepSessionAliveRequest { SessionId = sid });
@@ -54,7 +50,7 @@ namespace NorveVel.Tests
         [Fact]
         public void SaveTaskAndFindIt()
         {
-            string sid = LogIn();
+            string sid = stand.OpenSession("teacher");
             TaskType saved = client.SaveTask(new SaveTaskRequest { SessionId = sid, Task = new TaskType { Name = "Read chapter 2", State = TaskTypeState.Ready, Tags = new[] { "reading" } } }).Task;
             FindTasksResponse found = client.FindTasks(new FindTasksRequest { SessionId = sid, TaskIds = new[] { saved.TaskId } });
             Assert.Equal("Read chapter 2", found.Tasks.Single().Name);
@@ -64,7 +60,7 @@ namespace NorveVel.Tests
         [Fact]
         public void DeleteTaskAndNoLongerFindIt()
         {
-            string sid = LogIn();
+            string sid = stand.OpenSession("teacher");
             string id = client.SaveTask(new SaveTaskRequest { SessionId = sid, Task = new TaskType { Name = "Old" } }).Task.TaskId;
             Assert.True(client.DeleteTask(new DeleteTaskRequest { SessionId = sid, TaskId = id }).Success);
             Assert.Empty(client.FindTasks(new FindTasksRequest { SessionId = sid }).Tasks ?? new TaskType[0]);
@@ -74,7 +70,7 @@ namespace NorveVel.Tests
         [Fact]
         public void LogDataPoints()
         {
-            string sid = LogIn();
+            string sid = stand.OpenSession("teacher");
             DateTime when = new DateTime(2020, 1, 2, 3, 4, 5, DateTimeKind.Utc);
             LogDataPointsResponse r = client.LogDataPoints(new LogDataPointsRequest { SessionId = sid, DataPoints = new[] {
                 new DataPointType { DataPointId = "1", Action = 7, Arguments = new[] { "a", "b" }, AssignmentId = "3", DocumentId = "4", Time = when } } });
@@ -87,7 +83,7 @@ namespace NorveVel.Tests
         [Fact]
         public void AsyncCallRaisesCompleted()
         {
-            string sid = LogIn();
+            string sid = stand.OpenSession("teacher");
             FindTasksCompletedEventArgs args = null;
             ManualResetEvent done = new ManualResetEvent(false);
             client.FindTasksCompleted += (s, e) => { args = e; done.Set(); };

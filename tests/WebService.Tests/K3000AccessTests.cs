@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
+using System.Reflection;
 using System.Threading;
 using IxvaTec;
 using KClientUpdateLogger;
@@ -30,13 +31,18 @@ namespace WebService.Tests
                 K3000Access access = K3000Access.GetInstance(StandIn.Service.FFUrl, true, false);
                 if (access.SessionId == null)
                 {
-                    // The login starts K3000Access's BackgroundWorker, which never ends: started under
-                    // xunit's synchronization context it would hold the test open.
+                    // Every login is refused, so the opened session goes where a login would put it.
+                    // The worker this starts never ends: started under xunit's synchronization
+                    // context it would hold the test open.
                     SynchronizationContext context = SynchronizationContext.Current;
                     SynchronizationContext.SetSynchronizationContext(null);
                     try
                     {
-                        UserId = access.Login("teacher", "secret", LORNETIXLoginRequestLicenseType.Read).User.UserID;
+                        FFProxy proxy = Opened();
+                        typeof(K3000Access).GetField("ms_WebServiceProxy", BindingFlags.NonPublic | BindingFlags.Static).SetValue(null, proxy);
+                        typeof(K3000Access).GetField("m_AsyncAccess", BindingFlags.NonPublic | BindingFlags.Instance)
+                            .SetValue(access, Activator.CreateInstance(typeof(K3000Access).Assembly.GetType("PribeRex.AsyncAccess"), proxy));
+                        access.SetSessionID(proxy.SessionId);
                     }
                     finally
                     {
@@ -47,7 +53,15 @@ namespace WebService.Tests
             }
         }
 
-        static string UserId;
+        static string UserId = StandIn.UserId;
+
+        /// <summary>A proxy on a session the stand-in opened; FFProxy keeps its session id privately.</summary>
+        static FFProxy Opened()
+        {
+            FFProxy proxy = new FFProxy(StandIn.Service.FFUrl);
+            typeof(FFProxy).GetProperty("SessionId").SetValue(proxy, StandIn.Service.OpenSession("teacher"));
+            return proxy;
+        }
 
         static string WriteFile(string name, string text)
         {
@@ -59,11 +73,8 @@ namespace WebService.Tests
         /// <summary>Stores data on the service from a second session, as another client would.</summary>
         static void Seed(Action<FFProxy> store)
         {
-            using (FFProxy other = new FFProxy(StandIn.Service.FFUrl))
-            {
-                Assert.True(other.Login("teacher", "secret", LORNETIXLoginRequestLicenseType.Read).Success);
+            using (FFProxy other = Opened())
                 store(other);
-            }
         }
 
         [Fact]
@@ -165,20 +176,18 @@ namespace WebService.Tests
         }
 
         [Fact]
-        public void Z_LoginKeepAliveAndLogout()
+        public void Z_LoginIsRefusedAndTheOpenedSessionLogsOut()
         {
             K3000Access access = Access;
+            string session = access.SessionId;
             LORNETIXLoginResponse wrong = access.Login("teacher", "wrong", LORNETIXLoginRequestLicenseType.Read);
             Assert.False(wrong.Success);
             Assert.Equal((int)WebProxyErrorCode.InvalidUserOrPassword, wrong.Errors[0].Code);
-            LORNETIXLoginResponse refused = access.Login("teacher", "secret", LORNETIXLoginRequestLicenseType.ColorScan);
+            LORNETIXLoginResponse refused = access.Login("teacher", "secret", LORNETIXLoginRequestLicenseType.Read);
+            Assert.False(refused.Success);
             Assert.Equal((int)WebProxyErrorCode.InvalidLicenseType, refused.Errors[0].Code);
-            Assert.NotNull(access.SessionId);
+            Assert.Equal(session, access.SessionId);
 
-            LORNETIXLoginResponse login = access.Login("teacher", "secret", LORNETIXLoginRequestLicenseType.Read);
-            Assert.True(login.Success);
-            Assert.Equal(LORNETIXRoleType.Teacher, login.User.Role);
-            Assert.Equal(login.SessionId, access.SessionId);
             Assert.True(access.KeepSessionAlive().Success);
 
             Assert.True(access.Logout().Success);

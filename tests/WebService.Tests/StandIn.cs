@@ -10,6 +10,9 @@ namespace WebService.Tests
     {
         public static readonly StandInService Service = Start();
 
+        /// <summary>The user id of the teacher whose sessions the tests open.</summary>
+        public static string UserId;
+
         static StandInService Start()
         {
             TcpListener probe = new TcpListener(IPAddress.Loopback, 0);
@@ -17,7 +20,7 @@ namespace WebService.Tests
             int port = ((IPEndPoint)probe.LocalEndpoint).Port;
             probe.Stop();
             StandInService s = new StandInService(port);
-            s.AddUser("teacher", "secret", LORNETIXRoleType.Teacher, new[] { LORNETIXLoginRequestLicenseType.Read });
+            UserId = s.AddUser("teacher", "secret", LORNETIXRoleType.Teacher);
             s.AddLanguage("fr", "French");
             s.AddLanguage("en", "English");
             s.AddTranslation("en", "fr", "good morning", "bonjour");
