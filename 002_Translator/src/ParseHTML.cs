@@ -128,6 +128,7 @@ namespace Translator {
         // If no data (no = sig), then this is a 1 param command...the name
         // run away
         if (GetCurrentChar() == '>') {
+          ParseValue = null;
           AddAttribute();
           break;
         }

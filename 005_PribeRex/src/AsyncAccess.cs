@@ -29,8 +29,8 @@ namespace PribeRex
         /// </summary>
         public volatile static bool ThreadRunning = false;
         /// <summary>
-        /// Once set, this is never cleared here, so a later instance's worker would exit its loop
-        /// at once.
+        /// Set by Stop to end the loop; cleared when a worker starts, so a later instance's worker
+        /// runs.
         /// </summary>
         private static volatile bool m_bStopLoop = false;
         
@@ -51,6 +51,7 @@ namespace PribeRex
             // flight still completes.
             m_BW.WorkerSupportsCancellation = true;
             m_BW.DoWork += new DoWorkEventHandler(BW_DoWork);
+            m_bStopLoop = false;
             m_BW.RunWorkerAsync();
         }
         
@@ -314,9 +315,9 @@ namespace PribeRex
 
                         Logger.LogInfo("AsyncAccess.BW_DoWork - end processing for request: {0}", Command.WSRequest);
 
-                        // Stop flushes whatever data points remain, then logs out. It is checked
-                        // after the switch, so a Stop request is handled even though its case
-                        // makes no call.
+                        // Stop flushes whatever data points remain; K3000Access.Logout logs out
+                        // once the worker has stopped. It is checked after the switch, so a Stop
+                        // request is handled even though its case makes no call.
                         if (Command.WSRequest == WSRequestEnum.WSR_Stop)
                         {
                             Logger.LogInfo("AsyncAccess.BW_DoWork - WSR_STOP processing start");
@@ -331,15 +332,9 @@ namespace PribeRex
                                 s_WebServiceProxy.LogDataPoints(accumulatedDataPoints);
                             }
 
-                            // The stop flag is set before Logout, so the loop still ends even if
-                            // Logout throws; that exception is then logged by BW_DoWork. Because
-                            // the dequeue below would be skipped, the Stop request would remain in
-                            // the queue.
                             m_bStopLoop = true;
 
                             Logger.LogInfo("AsyncAccess.BW_DoWork - WSR_STOP processing done");
-
-                            s_WebServiceProxy.Logout();
                         }
 
 

@@ -312,8 +312,7 @@ namespace PribeRex
 
         /// <summary>
         /// Puts Stop behind every request already queued, so the worker sends those first, then
-        /// flushes its data points and logs out. Requests enqueued after Stop are not processed by
-        /// that worker.
+        /// flushes its data points. Requests enqueued after Stop are not processed by that worker.
         /// </summary>
         public void StopServiceApp()
         {

@@ -346,15 +346,15 @@ namespace PribeRex
             Logger.LogInfo("K3000Access.Logout start. SessionID: {0}", SessionId);
             if (null != ms_WebServiceProxy)
             {
+                // The service app is stopped first, so the worker's last flush goes out while the
+                // session lives. StopServiceApp blocks until the async thread has finished.
+                StopServiceApp() ;
                 var logoutResponse = ms_WebServiceProxy.Logout();
 
                 // The session proxy is dropped only if the server accepts the logout. On failure
-                // the proxy and the service app stay in place, so the logout can be tried again.
+                // the proxy stays in place, so the logout can be tried again.
                 if (logoutResponse.Success)
                 {
-                    // The service app is stopped before the proxy is disposed. StopServiceApp
-                    // blocks until the async thread has finished.
-                    StopServiceApp() ;
                     ms_WebServiceProxy.Dispose() ;
                     ms_WebServiceProxy = null ;
                 }

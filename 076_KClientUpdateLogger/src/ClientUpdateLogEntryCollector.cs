@@ -122,15 +122,14 @@ namespace KClientUpdateLogger
 
             // Rewritten records get new positions from ReAddToQueue, so indexes of entries after
             // the removed one move down by one.
-            for (var i = 0; i < _entryMap.Count; ++i)
+            foreach (SWSRequest req in requests)
             {
-                string key = _entryMap.Keys.ElementAt(i);
-                if (key == entryId)
+                if (req.Arguments[0] == entryId)
                 {
                     // Skip the serialized object containing the entry
                     continue;
                 }
-                ReAddToQueue(requests[i], key);
+                ReAddToQueue(req, req.Arguments[0]);
             }
             _entryMap.Remove(entryId);
             sw.Stop();

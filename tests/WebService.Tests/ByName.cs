@@ -5,7 +5,7 @@ using Xunit.Sdk;
 
 namespace WebService.Tests
 {
-    /// <summary>Runs a class's tests in name order (K3000Access is one per process and its logout ends the worker for good).</summary>
+    /// <summary>Runs a class's tests in name order (K3000Access is one per process: its logout and the second session come last).</summary>
     public class ByName : ITestCaseOrderer
     {
         public IEnumerable<TTestCase> OrderTestCases<TTestCase>(IEnumerable<TTestCase> testCases) where TTestCase : ITestCase

@@ -176,7 +176,23 @@ namespace WebService.Tests
         }
 
         [Fact]
-        public void Z_LoginIsRefusedAndTheOpenedSessionLogsOut()
+        public void E_InterleavedClientUpdatesArePostedOnceUnderTheirIds()
+        {
+            K3000Access access = Access;
+            ClientUpdateLogger logger = new ClientUpdateLogger(Path.Combine(Dir, "cde.q"), Path.Combine(Dir, "cde.log"));
+            string c = logger.SetUpdateStart("Product", "Read", "16.12", "CDE-C");
+            string d = logger.SetUpdateStart("Product", "Read", "16.12", "CDE-D");
+            logger.SetUpdateComplete(c, "16.13");
+            string e = logger.SetUpdateStart("Product", "Read", "16.12", "CDE-E");
+            logger.SetUpdateComplete(d, "16.13");
+            logger.SetUpdateComplete(e, "16.13");
+
+            var posted = StandIn.Service.ClientUpdates.Where(u => u.productSerialNumber.StartsWith("CDE-"));
+            Assert.Equal(new[] { c + " CDE-C", d + " CDE-D", e + " CDE-E" }, posted.Select(u => u.entryId + " " + u.productSerialNumber));
+        }
+
+        [Fact]
+        public void Y_LoginIsRefusedAndTheOpenedSessionLogsOut()
         {
             K3000Access access = Access;
             string session = access.SessionId;
@@ -190,9 +206,19 @@ namespace WebService.Tests
 
             Assert.True(access.KeepSessionAlive().Success);
 
+            for (int i = 0; i < 3; i++)
+                Assert.True(access.LogDataPoint(4712, new List<string>(), "asg", "doc", DateTime.Now));
             Assert.True(access.Logout().Success);
+            Assert.Equal(3, StandIn.Service.DataPoints.Count(dp => dp.action == 4712));
             Assert.Null(access.SessionId);
             Assert.False(access.Logout().Success);
+        }
+
+        /// <summary>After Y's logout: the queued path works in a second session.</summary>
+        [Fact]
+        public void Z_ASecondSessionsQueuedUpdateReachesTheService()
+        {
+            B_QueuedPreferencesUpdateReachesTheService();
         }
     }
 }

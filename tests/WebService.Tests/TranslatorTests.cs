@@ -31,5 +31,15 @@ namespace WebService.Tests
                 + "<div class=\"box\" id=\"result_box\" dir=ltr>Hola &amp; adi&oacute;s<br>mundo</div><p>after</p></body></html>";
             Assert.Equal("Hola & adiós\nmundo", parseResult.Invoke(new DALNELIOTranslator(), new object[] { page }));
         }
+
+        [Fact]
+        public void ParseHtmlGivesValuelessAttributesNull()
+        {
+            ParseHTML parse = new ParseHTML { Source = "<input hidden type=text disabled>" };
+            Assert.Equal('\0', parse.Parse());
+            AttributeList tag = parse.GetTag();
+            Assert.Null(tag["hidden"].Value);
+            Assert.Null(tag["disabled"].Value);
+        }
     }
 }
