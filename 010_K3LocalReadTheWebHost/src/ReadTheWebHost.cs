@@ -262,16 +262,9 @@ namespace K3LocalReadTheWebHost
                 return null;
             }
 
-            var buffer = new char[length];
-            using (var reader = new StreamReader(stdin))
-            {
-                while (reader.Peek() >= 0)
-                {
-                    reader.Read(buffer, 0, buffer.Length);
-                }
-            }
+            var buffer = new BinaryReader(stdin).ReadBytes(length);
 
-            var msg = new ReadTheWebMessage(new string(buffer));
+            var msg = new ReadTheWebMessage(Encoding.UTF8.GetString(buffer));
             return string.IsNullOrEmpty(msg.action) ? null : msg;
         }
 
@@ -641,7 +634,6 @@ namespace K3LocalReadTheWebHost
                     Log(LogWriter.LogEventType.ERROR, error);
                 }
                 msg.SetError(110, error);
-                SendMessageToWebApp(msg);
             }
         }
 

@@ -691,9 +691,12 @@ namespace K3LocalReadTheWebHost
                     case MessageAction.Authenticate:
                         var hasUsername = msg.GetRequestDataField("username") != null;
                         var hasPassword = msg.GetRequestDataField("password") != null;
-                        // Username and password must appear together or not at all. Failing this
-                        // sets no error code.
+                        // Username and password must appear together or not at all.
                         isValid = hasUsername == hasPassword; //Only one will be true if they are the same, then both are false or both are true.
+                        if (!isValid)
+                        {
+                            msg.SetError(290, "Missing or invalid data in Authenticate request.");
+                        }
                         break;
                     case MessageAction.GetAuthenticationMethod:
                         isValid = true;

@@ -36,14 +36,20 @@ public class HostTests
         stream.Flush();
     }
 
+    // a host that never answers fails the test instead of stalling it
     static JObject Receive(Process host)
     {
-        var stream = host.StandardOutput.BaseStream;
-        var length = new byte[4];
-        ReadFully(stream, length);
-        var body = new byte[BitConverter.ToInt32(length, 0)];
-        ReadFully(stream, body);
-        return JObject.Parse(Encoding.UTF8.GetString(body));
+        var reply = System.Threading.Tasks.Task.Run(() =>
+        {
+            var stream = host.StandardOutput.BaseStream;
+            var length = new byte[4];
+            ReadFully(stream, length);
+            var body = new byte[BitConverter.ToInt32(length, 0)];
+            ReadFully(stream, body);
+            return JObject.Parse(Encoding.UTF8.GetString(body));
+        });
+        Assert.True(reply.Wait(30000), "no reply within 30 s");
+        return reply.Result;
     }
 
     static void ReadFully(Stream stream, byte[] buffer)
@@ -96,8 +102,13 @@ public class HostTests
             Assert.Equal(2, (int)Data(info)["apiVersion"]);
             Assert.False((bool)Data(info)["isMultiLanguageCapable"]);
 
+            // a username without a password is refused before the next request is answered
+            Send(host, "{\"msgId\":\"2\",\"action\":\"Authenticate\",\"data\":{\"username\":\"ann\"}}");
             // the empty registry gives no web, net or multi-user edition: no sign-in is asked for
-            Send(host, "{\"msgId\":\"2\",\"action\":\"GetAuthenticationMethod\"}");
+            Send(host, "{\"msgId\":\"3\",\"action\":\"GetAuthenticationMethod\"}");
+            var refused = Receive(host);
+            Assert.Equal("2", (string)refused["msgId"]);
+            Assert.Equal(290, (int)refused["error"]["code"]);
             Assert.Equal("NONE", (string)Data(Receive(host))["authMethod"]);
         }
         finally { Stop(host); }
@@ -117,16 +128,16 @@ public class HostTests
             app = StartMono(Path.Combine(Bin, "K3000SimulatorForRtw.exe"), "", false);
             System.Threading.Thread.Sleep(3000);
 
-            Send(host, "{\"msgId\":\"4\",\"action\":\"GetDefinition\",\"data\":{\"word\":\"cat\",\"dictionary\":\"d\"}}");
-            JObject definition;
-            while ((string)(definition = Receive(host))["msgId"] == "3") { }   // the host reports a failed relay twice
-            Assert.Equal("4", (string)definition["msgId"]);
+            // a request of over 2,000 bytes with the next one straight behind it: each is answered once
+            Send(host, "{\"msgId\":\"4\",\"action\":\"GetSpeech\",\"data\":{\"voice\":\"v\",\"text\":\"read this aloud " + new string('a', 2000) + "\",\"format\":\"wav\"}}");
+            Send(host, "{\"msgId\":\"5\",\"action\":\"GetDefinition\",\"data\":{\"word\":\"cat\",\"dictionary\":\"d\"}}");
+            var speech = Receive(host);
+            Assert.Equal("4", (string)speech["msgId"]);
+            Assert.Equal(new[] { 0, 5, 10, 16 }, Data(speech)["cuepoints"].Select(c => (int)c["position"]));
+            Assert.StartsWith("RIFF", Encoding.ASCII.GetString(Convert.FromBase64String((string)Data(speech)["base64Audio"]), 0, 4));
+            var definition = Receive(host);
+            Assert.Equal("5", (string)definition["msgId"]);
             Assert.Equal("cat: a word of 3 letters.", (string)Data(definition)["definition"]);
-
-            Send(host, "{\"msgId\":\"5\",\"action\":\"GetSpeech\",\"data\":{\"voice\":\"v\",\"text\":\"read this aloud\",\"format\":\"wav\"}}");
-            var speech = Data(Receive(host));
-            Assert.Equal(new[] { 0, 5, 10 }, speech["cuepoints"].Select(c => (int)c["position"]));
-            Assert.StartsWith("RIFF", Encoding.ASCII.GetString(Convert.FromBase64String((string)speech["base64Audio"]), 0, 4));
 
             Send(host, "{\"msgId\":\"6\",\"action\":\"GetSpeech\",\"data\":{\"voice\":\"v\"}}");
             var error = Receive(host);
