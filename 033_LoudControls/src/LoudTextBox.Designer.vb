@@ -23,6 +23,8 @@ Partial Class LoudTextBox
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.SuspendLayout()
+        intAscSpell = 12
+        intAscSaySelection = 25
         '
         'LoudTextBox
         '

@@ -1023,8 +1023,9 @@ namespace LoudRTB
                 else
                     spelling = voice.Spelling(txtToSpell);
                 // Releases the COM voice reference from the cast right away rather than waiting
-                // for finalization.
-                Marshal.ReleaseComObject(voice);
+                // for finalization. A voice that is not a COM object has nothing to release.
+                if (Marshal.IsComObject(voice))
+                    Marshal.ReleaseComObject(voice);
                 voice = null;
                 SaySomething(capPrefix + " " + spelling);
             }
@@ -1207,8 +1208,8 @@ namespace LoudRTB
                 return false;
             }
             // Char 0xb is the vertical tab, used for soft line breaks, and 0xd is the CR paragraph
-            // mark. Both count as paragraph ends.
-            int ndPos = Find(new char[] { (char)(0xb), (char)(0xd) }, nPos);
+            // mark (0xa where lines end with LF alone, as under Mono). All count as paragraph ends.
+            int ndPos = Find(new char[] { (char)(0xb), (char)(0xd), (char)(0xa) }, nPos);
             if (ndPos == -1)
                 ndPos = TextLength - 1;
             if (ndPos > iStopAt)
@@ -1597,7 +1598,7 @@ namespace LoudRTB
         {
             stParPos = 0;
             ndParPos = 0;
-            char[] VTorCR = { '\xb', '\xd' };
+            char[] VTorCR = { '\xb', '\xd', '\xa' };
             int stPosSearchingFrom;
             int stParFound;
             int nxtStPosSearchingFrom = stParFound = this.SelectionStart;
@@ -1638,7 +1639,7 @@ namespace LoudRTB
                     stParFound = 0;
                 else
                 {
-                    stParFound = Find("\r", 0, stPosSearchingFrom, RichTextBoxFinds.Reverse);
+                    stParFound = FindParaMarkBefore(stPosSearchingFrom);
                     if (stParFound < 0)
                         stParFound = 0;
                     else
@@ -1727,9 +1728,21 @@ namespace LoudRTB
         {
             if (stPos > ndPos)
                 return "";
+            // Under Mono a selection set over the last one can come back wrong (an empty line's break
+            // as "") unless the last one is cleared first.
+            this.SelectionLength = 0;
             this.SelectionStart = stPos;
             this.SelectionLength = ndPos - stPos + 1;
             return this.SelectedText;
+        }
+
+        // A paragraph ends with CR, or with LF where lines end with LF alone (as under Mono).
+        static readonly char[] ParaMarks = { '\r', '\n' };
+
+        /// <summary>The position of the last paragraph mark before end, or -1.</summary>
+        int FindParaMarkBefore(int end)
+        {
+            return Math.Max(Find("\r", 0, end, RichTextBoxFinds.Reverse), Find("\n", 0, end, RichTextBoxFinds.Reverse));
         }
 
         /// <summary>
@@ -2002,11 +2015,11 @@ namespace LoudRTB
             LockDisplay();
             int iSavedStartPos = this.SelectionStart;
             int iSavedSelectionLength = this.SelectionLength;
-            int stParPos = Find("\r", this.SelectionStart, RichTextBoxFinds.None);
+            int stParPos = Find(ParaMarks, this.SelectionStart);
             if (stParPos >= 0)
             {
                 stParPos++;
-                int ndParPos = Find("\r", stParPos, RichTextBoxFinds.None);
+                int ndParPos = Find(ParaMarks, stParPos);
                 if (ndParPos < 0)
                     ndParPos = this.TextLength - 1;
                 string sPar = GetDelimitedText(stParPos, ndParPos);
@@ -2056,7 +2069,7 @@ namespace LoudRTB
 
             // Reverse Find searches from 0 to the caret. When the caret is already at a paragraph
             // start, the branch below moves one paragraph further back.
-            int ndParPos = Find("\r", 0, this.SelectionStart, RichTextBoxFinds.Reverse);
+            int ndParPos = FindParaMarkBefore(this.SelectionStart);
             if (ndParPos < 0 || (ndParPos > iSavedStartPos))
                 ndParPos = 0;
             else
@@ -2064,7 +2077,7 @@ namespace LoudRTB
             int stParPos;
             if (ndParPos != iSavedStartPos)
             {
-                stParPos = Find("\r", ndParPos, RichTextBoxFinds.None);
+                stParPos = Find(ParaMarks, ndParPos);
                 if (stParPos < 0)
                     stParPos = this.TextLength - 1;
             }
@@ -2072,7 +2085,7 @@ namespace LoudRTB
             {
                 stParPos = ndParPos - 1;
                 if (stParPos > 0)
-                    ndParPos = Find("\r", 0, stParPos, RichTextBoxFinds.Reverse);
+                    ndParPos = FindParaMarkBefore(stParPos);
                 if (ndParPos < 0)
                     ndParPos = 0;
             }

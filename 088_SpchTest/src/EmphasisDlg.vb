@@ -8,7 +8,7 @@ Friend Class EmphasisDlg
     Private voiceChoices As VOICECOLLECTION = Nothing
 
     Private Sub CancelButton_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CancelButton_Renamed.Click
-        Me.Hide()
+        Me.Close()
     End Sub
     Private Sub EngineEmphasisOption_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EngineEmphasisOption.CheckedChanged
         ' Fires on both check and uncheck; only the newly checked option acts.
@@ -188,7 +188,7 @@ Friend Class EmphasisDlg
 
         My.Forms.SpchTest.ActiveVoice.SetEmphasisMode(emphasisMode, modeValue)
 
-        Me.Hide()
+        Me.Close()
         Exit Sub
 
 SetEmphasisMode_Err:

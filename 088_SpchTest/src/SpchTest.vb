@@ -28,7 +28,7 @@ Partial Friend Class SpchTest
 		Else
 			v = TTS.AllVoices(nv)
 		End If
-		If v.SupportsAudioDestinationFile = 0 Then
+		If v.SupportsAudioDestinationFile <> 0 Then
 			Dim response As MsgBoxResult
 			response = MsgBox("Do you want to record speech to a file?", MsgBoxStyle.YesNo, "Activating Voice")
 			If response = MsgBoxResult.Yes Then
@@ -199,7 +199,7 @@ Partial Friend Class SpchTest
             Dim bRepeat As Boolean
 Repeat:
             bRepeat = False
-            SaveDlgSave.ShowDialog()
+            If SaveDlgSave.ShowDialog() = System.Windows.Forms.DialogResult.Cancel Then GoTo ErrorHandler
             If SaveDlgSave.FileName Like "*.wav" Then
                 FileCopy(fInput, SaveDlgSave.FileName)
             ElseIf SaveDlgSave.FileName Like "*.mp3" Then
@@ -214,8 +214,8 @@ Repeat:
                 End If
             End If
             If bRepeat Then GoTo Repeat
-' This label is reached by falling through as well as on an error, so the temporary file is
-' deleted on every way out of the save loop.
+' This label is reached by falling through as well as on Cancel or an error, so the temporary
+' file is deleted on every way out of the save loop.
 ErrorHandler:
             Kill(fInput)
             On Error GoTo 0

@@ -72,6 +72,21 @@ Public Class LoudControlsTests
     End Sub
 
     <Fact>
+    Public Sub TextBox_SpellsItsTextAndSaysItsSelection()
+        Dim box As New LoudTextBox With {.Announcement = "Initials %%", .Text = "Ab cd"}
+        host.Controls.Add(box)
+        box.SetVoice(objVoice)
+        box.SetReferee(objReferee)
+        box.Quiescent = False
+        Focus(box)
+        Press(box, Keys.L, ChrW(12))
+        box.Select(3, 2)
+        Press(box, Keys.Y, ChrW(25))
+        Assert.Equal("Ab cd", box.Text)
+        Assert.Equal({"Initials Ab cd", "Ab cd Cap A b space c d", "cd"}, Said())
+    End Sub
+
+    <Fact>
     Public Sub ListBox_SaysItemNOfMOnAMove()
         Dim list As New LoudListBox With {.ListPosAct = 1, .ListPosStr = "item %% of %%"}
         host.Controls.Add(list)

@@ -81,5 +81,48 @@ namespace LoudRTB.Tests
             Assert.True(bookmarks > 0);
             Assert.Equal(4, stops);
         }
+
+        [Fact]
+        public void ReadsByParagraph_OneParagraphALine()
+        {
+            rtb.Text = "First part.\nSecond part.\nThird part.";
+            rtb.ReadingUnit = LRTBReadingUnit.ByParagraph;
+            rtb.Focus();
+            rtb.SelectionStart = 0;
+            Press(Keys.F5);
+            rtb.SelectionStart = 0;
+            // Ctrl+Down says the next paragraph and the box moves the caret there, so F8 reads the third.
+            Press(Keys.Control | Keys.Down);
+            Press(Keys.F8);
+            // At a paragraph's start Ctrl+Up says the one before; inside one, that paragraph.
+            Press(Keys.Control | Keys.Up);
+            rtb.SelectionStart = 15;
+            Press(Keys.Control | Keys.Up);
+            Assert.Equal(new[] { "First part.", "Second part.", "Third part.", "Second part.", "Second part." }, Said());
+        }
+
+        [Fact]
+        public void ReadsBySentence_OverAnEmptyLine()
+        {
+            rtb.Text = "Line one.\n\nLine three.";
+            rtb.ReadingUnit = LRTBReadingUnit.BySentence;
+            rtb.Focus();
+            rtb.SelectionStart = 0;
+            Press(Keys.F7);
+            Press(Keys.F8);
+            Press(Keys.F8);
+            Assert.Equal(new[] { "Line one.", "Line three." }, Said());
+        }
+
+        [Fact]
+        public void SpellsTheWordAtTheCaret_PlainAndPhonetic()
+        {
+            rtb.Text = "Mr. Smith";
+            rtb.Focus();
+            rtb.SelectionStart = 0;
+            Press(Keys.Control | Keys.L);
+            Press(Keys.Control | Keys.Shift | Keys.L);
+            Assert.Equal(new[] { "Cap M r period", "Cap Mike Romeo period" }, Said());
+        }
     }
 }

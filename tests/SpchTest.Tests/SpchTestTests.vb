@@ -50,13 +50,13 @@ Public Class SpchTestTests
         Return form.EventList.Items.Cast(Of Object)().Select(Function(x) x.ToString()).ToArray()
     End Function
 
-    ' Selects the first voice whose file support is as asked and activates it; a voice without it
+    ' Selects the first voice whose file support is as asked and activates it; a voice with it
     ' makes Activate ask whether to record, which is answered with record.
     Private Function ActivateVoice(supportsFile As Boolean, Optional record As Boolean = False) As TTSLib.voice
         Dim all = form.TTS.AllVoices
         Dim n = Enumerable.Range(1, all.Count).First(Function(i) CType(all(i), TTSLib.voice).SupportsAudioDestinationFile = supportsFile)
         form.VoiceList.SelectedIndex = n
-        If Not supportsFile Then OnNextDialog(Sub(d) d.DialogResult = If(record, DialogResult.Yes, DialogResult.No))
+        If supportsFile Then OnNextDialog(Sub(d) d.DialogResult = If(record, DialogResult.Yes, DialogResult.No))
         form.ActivateBtn.PerformClick()
         Return form.ActiveVoice
     End Function
@@ -108,19 +108,25 @@ Public Class SpchTestTests
     End Sub
 
     <Fact>
-    Public Sub Record_SavesTheSpeechAsWav()
+    Public Sub Record_SavesTheSpeechAsWav_AndCancelKeepsTheLastSave()
         Dim target = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".wav")
+        Dim saved As Byte() = Nothing
         WithForm(Sub()
-                     Dim v = ActivateVoice(False, record:=True)
+                     Dim v = ActivateVoice(True, record:=True)
                      Assert.Equal(1, v.DestinationDevice)
                      form.SaveDlgSave.FileName = target
-                     ' The save dialog is closed as it opens; the code takes the file name it holds.
-                     OnNextDialog(Sub(d) d.DialogResult = DialogResult.Cancel)
+                     ' The save dialog's Save button is pressed as it opens, on the file name set here.
+                     OnNextDialog(Sub(d) d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick())
                      Speak("record this")
                      Assert.Equal("", v.DestinationFile)
+                     saved = File.ReadAllBytes(target)
+                     form.EventList.Items.Clear() ' so that Speak waits for this speech's stop
+                     OnNextDialog(Sub(d) d.DialogResult = DialogResult.Cancel)
+                     Speak("and do not keep this one")
                  End Sub)
         Try
-            Assert.Equal("RIFF", Text.Encoding.ASCII.GetString(File.ReadAllBytes(target), 0, 4))
+            Assert.Equal("RIFF", Text.Encoding.ASCII.GetString(saved, 0, 4))
+            Assert.Equal(saved, File.ReadAllBytes(target))
         Finally
             File.Delete(target)
         End Try
