@@ -6,6 +6,7 @@ using System.Linq;
 using System.Net;
 using System.Net.Sockets;
 using System.Threading;
+using System.Windows.Forms;
 using IxvaTec;
 using Microsoft.Win32;
 using UL20Store;
@@ -27,7 +28,16 @@ namespace DradeTec.Tests
 
         static DradeTecTests()
         {
-            Thread t = new Thread(() => { foreach (Action a in ui.GetConsumingEnumerable()) a(); }) { IsBackground = true };
+            Thread t = new Thread(() =>
+            {
+                // Only this thread gets a WinForms context. Mono gives one to any thread that makes a
+                // form (the synchronous GetFile makes its status form on the test thread), and each
+                // posts to this thread, which pumps only inside a call: a service call from the test
+                // thread posted its continuation here and waited out its 60-second timeout.
+                WindowsFormsSynchronizationContext.AutoInstall = false;
+                SynchronizationContext.SetSynchronizationContext(new WindowsFormsSynchronizationContext());
+                foreach (Action a in ui.GetConsumingEnumerable()) a();
+            }) { IsBackground = true };
             t.SetApartmentState(ApartmentState.STA);
             t.Start();
         }
