@@ -138,7 +138,7 @@ Partial Friend Class frmBusiness
                 FV0 = GetDate(CStr(x))
                 NewFV = DateAdd(DateInterval.Day, y, FV0)
                 newValue = FromDate(NewFV)
-                strNewValue = String.Format(NewFV, "dddd, mmm d yyyy")
+                strNewValue = NewFV.ToString("dddd, MMM d yyyy")
                 txtDisplay.Text = strNewValue
                 ' Leaves before the numeric formatting below so the date text stays in the
                 ' display.

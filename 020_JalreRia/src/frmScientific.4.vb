@@ -532,7 +532,7 @@ Partial Friend Class frmScientific
                     If dblTemp = 1 Then
                         rAngle = Pi / 2
                     ElseIf dblTemp = -1 Then
-                        rAngle = 3 * Pi / 2
+                        rAngle = -Pi / 2
                     Else
                         ' This is arcsine written with Atan. The division is by zero at exactly 1
                         ' or -1, so those inputs are handled separately above.

@@ -612,7 +612,7 @@ Partial Class frmScientific
         Me.lltTrigMode.Circular = False
         Me.lltTrigMode.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
         Me.lltTrigMode.HelpString = Nothing
-        Me.lltTrigMode.ItemHeight = 24
+        Me.lltTrigMode.ItemHeight = 21
         Me.lltTrigMode.ListPosAct = CType(0, Short)
         Me.lltTrigMode.ListPosStr = Nothing
         Me.lltTrigMode.Location = New System.Drawing.Point(430, 120)
@@ -1052,7 +1052,7 @@ Partial Class frmScientific
         Me.lltNumBase.Circular = False
         Me.lltNumBase.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
         Me.lltNumBase.HelpString = Nothing
-        Me.lltNumBase.ItemHeight = 24
+        Me.lltNumBase.ItemHeight = 21
         Me.lltNumBase.ListPosAct = CType(0, Short)
         Me.lltNumBase.ListPosStr = Nothing
         Me.lltNumBase.Location = New System.Drawing.Point(250, 120)

@@ -55,6 +55,8 @@ Public Class BusinessTests
             Typed(f, "3.012026") : Press(f._cmdFinancial_10)                     ' end 1 Mar 2026
             f.GetType().GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {New KeyEventArgs(Keys.W)})
             Assert.Equal("59.00", f.txtDisplay.Text)
+            Typed(f, "3.202026") : Press(f._cmdBiOp_4) : Typed(f, "1") : Press(f.cmdEqual)
+            Assert.Equal("Saturday, Mar 21 2026", f.txtDisplay.Text)             ' a day after 20 Mar 2026
             f.Close()
         End Using
     End Sub

@@ -7,6 +7,14 @@ Public Class ScientificTests
         Application.DoEvents()
     End Sub
 
+    Private Shared Sub ListKey(ByVal list As ListBox, ByVal k As Keys)
+        ' An arrow key as the focused list receives it: its key down and key up messages.
+        For Each msg As Integer In {&H100, &H101}
+            list.WindowTarget.OnMessage(Message.Create(list.Handle, msg, New IntPtr(k), IntPtr.Zero))
+        Next
+        Application.DoEvents()
+    End Sub
+
     <Fact>
     Public Sub TrigWithInvAndHyp_InDegreesRadiansAndGrads()
         Using f As frmScientific = Calc.Open(New frmScientific())
@@ -16,13 +24,16 @@ Public Class ScientificTests
             Press(f._cmdUOp_4)                                                   ' arc sine 0.5
             Assert.Equal("30", f.txtDisplay.Text)
             Assert.False(f.cbInv.Checked)
-            f.lltTrigMode.SelectedIndex = 1                                      ' radians
+            f.cbInv.CheckState = CheckState.Checked
+            Press(f._cmdDigit_1, f._cmdUOp_1, f._cmdUOp_4)                       ' arc sine -1
+            Assert.Equal("-90", f.txtDisplay.Text)
+            Key(f, Keys.T Or Keys.Control) : ListKey(f.lltTrigMode, Keys.Down)   ' radians
             Press(f._cmdDigit_0, f._cmdUOp_5)
             Assert.Equal("1", f.txtDisplay.Text)
             f.cbHyp.CheckState = CheckState.Checked
             Press(f._cmdDigit_0, f._cmdUOp_5)                                    ' cosh 0
             Assert.Equal("1", f.txtDisplay.Text)
-            f.lltTrigMode.SelectedIndex = 2                                      ' grads
+            ListKey(f.lltTrigMode, Keys.Down)                                    ' grads
             Press(f._cmdDigit_5, f._cmdDigit_0, f._cmdUOp_6)                     ' tan 50 grads
             Assert.Equal("1", f.txtDisplay.Text)
             f.Close()
@@ -77,27 +88,17 @@ Public Class ScientificTests
     Public Sub NumberBases_ConvertTheDisplay()
         Using f As frmScientific = Calc.Open(New frmScientific())
             Press(f._cmdDigit_2, f._cmdDigit_5, f._cmdDigit_5)
-            SetBase(f, 0)
+            Key(f, Keys.B Or Keys.Control)                                       ' the base list, on Dec
+            ListKey(f.lltNumBase, Keys.Up)
             Assert.Equal("FF", f.txtDisplay.Text)
-            SetBase(f, 2)
+            ListKey(f.lltNumBase, Keys.Down) : ListKey(f.lltNumBase, Keys.Down)
             Assert.Equal("377", f.txtDisplay.Text)
-            SetBase(f, 3)
+            Dim spoken As String = Listen(Sub() ListKey(f.lltNumBase, Keys.Down))
             Assert.Equal("11111111", f.txtDisplay.Text)
-            SetBase(f, 1)
+            Assert.Equal(1, spoken.Split({"TTS: Bin"}, StringSplitOptions.None).Length - 1)
+            ListKey(f.lltNumBase, Keys.Up) : ListKey(f.lltNumBase, Keys.Up)
             Assert.Equal("255", f.txtDisplay.Text)
             f.Close()
-        End Using
-    End Sub
-
-    Private Shared Sub SetBase(ByVal f As frmScientific, ByVal index As Integer)
-        ' As the arrow keys do: the list moves to the chosen base and draws it, and the view takes
-        ' the base from the list's top item when it is drawn. (Under Mono the one-row list is laid
-        ' out with no visible row, so the draw is raised here.)
-        f.lltNumBase.SelectedIndex = index
-        f.lltNumBase.TopIndex = index
-        Using bmp As New Drawing.Bitmap(122, 24), g As Drawing.Graphics = Drawing.Graphics.FromImage(bmp)
-            Dim e As New DrawItemEventArgs(g, f.lltNumBase.Font, New Drawing.Rectangle(0, 0, 122, 24), index, DrawItemState.Selected)
-            GetType(ListBox).GetMethod("OnDrawItem", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.lltNumBase, New Object() {e})
         End Using
     End Sub
 End Class
