@@ -1046,7 +1046,7 @@ Partial Class frmBusiness
 		Me.lltINTBase.Circular = False
 		Me.lltINTBase.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
 		Me.lltINTBase.HelpString = Nothing
-		Me.lltINTBase.ItemHeight = 24
+		Me.lltINTBase.ItemHeight = 16
 		Me.lltINTBase.ListPosAct = 0
 		Me.lltINTBase.ListPosStr = Nothing
 		Me.lltINTBase.Location = New System.Drawing.Point(50, 120)
@@ -1062,7 +1062,7 @@ Partial Class frmBusiness
 		Me.lltPMTMode.Circular = False
 		Me.lltPMTMode.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
 		Me.lltPMTMode.HelpString = Nothing
-		Me.lltPMTMode.ItemHeight = 24
+		Me.lltPMTMode.ItemHeight = 16
 		Me.lltPMTMode.ListPosAct = 0
 		Me.lltPMTMode.ListPosStr = Nothing
 		Me.lltPMTMode.Location = New System.Drawing.Point(130, 120)
@@ -1078,7 +1078,7 @@ Partial Class frmBusiness
 		Me.lltOddPeriod.Circular = False
 		Me.lltOddPeriod.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
 		Me.lltOddPeriod.HelpString = Nothing
-		Me.lltOddPeriod.ItemHeight = 24
+		Me.lltOddPeriod.ItemHeight = 16
 		Me.lltOddPeriod.ListPosAct = 0
 		Me.lltOddPeriod.ListPosStr = Nothing
 		Me.lltOddPeriod.Location = New System.Drawing.Point(230, 120)

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Class BusinessTests
     Private Shared Sub Typed(ByVal f As frmBusiness, ByVal number As String)
         ' Types a number on the keypad: digits, the point and, for a leading "-", the +/- key.
@@ -53,13 +51,30 @@ Public Class BusinessTests
             Assert.Equal("20.00", f.txtDisplay.Text)                              ' 10 % of 200
             Typed(f, "1.012026") : Press(f._cmdFinancial_9)                      ' begin 1 Jan 2026
             Typed(f, "3.012026") : Press(f._cmdFinancial_10)                     ' end 1 Mar 2026
-            f.GetType().GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {New KeyEventArgs(Keys.W)})
+            Key(f, Keys.W)
             Assert.Equal("59.00", f.txtDisplay.Text)
             Typed(f, "3.202026") : Press(f._cmdBiOp_4) : Typed(f, "1") : Press(f.cmdEqual)
             Assert.Equal("Saturday, Mar 21 2026", f.txtDisplay.Text)             ' a day after 20 Mar 2026
             f.Close()
         End Using
     End Sub
+    <Fact>
+    Public Sub TheThreeLists_ShowTheirValue_AndTheNextAfterDown()
+        Using f As frmBusiness = Calc.Open(New frmBusiness())
+            Dim lists As ListBox() = {f.lltINTBase, f.lltPMTMode, f.lltOddPeriod}
+            Dim hotKeys As Keys() = {Keys.B, Keys.T, Keys.D}
+            For i As Integer = 0 To 2
+                ' The selected item lies inside the list as it is laid out, so it is drawn there.
+                Key(f, hotKeys(i) Or Keys.Control)
+                Assert.True(lists(i).ClientRectangle.Contains(lists(i).GetItemRectangle(0)))
+                ListKey(lists(i), Keys.Down)
+                Assert.Equal(1, lists(i).SelectedIndex)
+                Assert.True(lists(i).ClientRectangle.Contains(lists(i).GetItemRectangle(1)))
+            Next
+            f.Close()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub AmortisationStep_DecliningBalance_SumOfYears_AndBondPrice()
         Using f As frmBusiness = Calc.Open(New frmBusiness())

@@ -1,3 +1,4 @@
+Imports System.Reflection
 ' Starts the calculator's own set-up once (catalogue, InitVars) and drives its forms as a user would.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -47,4 +48,17 @@ Friend Module Calc
                           Next
                       End Sub)
     End Function
+    ''' <summary>The view's own KeyDown handler, as a key press on the form raises it.</summary>
+    Public Sub Key(ByVal f As Form, ByVal k As Keys)
+        f.GetType().GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {New KeyEventArgs(k)})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>An arrow key as the focused list receives it: its key down and key up messages.</summary>
+    Public Sub ListKey(ByVal list As ListBox, ByVal k As Keys)
+        For Each msg As Integer In {&H100, &H101}
+            list.WindowTarget.OnMessage(Message.Create(list.Handle, msg, New IntPtr(k), IntPtr.Zero))
+        Next
+        Application.DoEvents()
+    End Sub
 End Module

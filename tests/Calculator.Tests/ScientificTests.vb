@@ -1,20 +1,4 @@
-Imports System.Reflection
-
 Public Class ScientificTests
-    Private Shared Sub Key(ByVal f As Form, ByVal k As Keys)
-        ' The view's own KeyDown handler, as a key press on the form raises it.
-        f.GetType().GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {New KeyEventArgs(k)})
-        Application.DoEvents()
-    End Sub
-
-    Private Shared Sub ListKey(ByVal list As ListBox, ByVal k As Keys)
-        ' An arrow key as the focused list receives it: its key down and key up messages.
-        For Each msg As Integer In {&H100, &H101}
-            list.WindowTarget.OnMessage(Message.Create(list.Handle, msg, New IntPtr(k), IntPtr.Zero))
-        Next
-        Application.DoEvents()
-    End Sub
-
     <Fact>
     Public Sub TrigWithInvAndHyp_InDegreesRadiansAndGrads()
         Using f As frmScientific = Calc.Open(New frmScientific())
