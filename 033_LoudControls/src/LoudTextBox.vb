@@ -513,7 +513,8 @@ Public Class LoudTextBox
             SpellString(Me.Text, boolShiftDown)
             KeyAscii = 0
         ElseIf KeyAscii = intAscSaySelection Then
-            SpeakMessage(Me.SelectedText)
+            Dim strSelection As String = Me.SelectedText
+            SpeakMessage(strSelection)
             KeyAscii = 0
         End If
         RaiseEvent KeyPress(Me, New KeyPressEventArgs(KeyAscii))

@@ -1,6 +1,7 @@
 // Stands in for the InsertMarks ActiveX control's wrapper (AxTTSLib.AxInsertMarks): a plain Windows Forms
 // control that puts a bookmark \mrk=N\ before every word of Ctltext but the first, N being the word's offset
-// in the text plus FirstMark, so that a voice reports each word's place as it reaches it. A run of one
+// in the text plus FirstMark, so that a voice reports each word's place as it reaches it, and one after the
+// last word, N being the offset just past the text (FirstMark plus its length). A run of one
 // repeated punctuation character longer than RepeatLimit (when above 0) is cut to RepeatLimit characters.
 using System.ComponentModel;
 using System.Text;
@@ -40,6 +41,8 @@ namespace AxTTSLib
                     }
                     sb.Append(c);
                 }
+                if (!firstWord)
+                    sb.Append(" \\mrk=").Append(FirstMark + text.Length).Append("\\");
                 return sb.ToString();
             }
         }

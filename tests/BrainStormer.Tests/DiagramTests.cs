@@ -304,8 +304,11 @@ namespace BrainStormer.Tests
                 finally { Console.SetOut(stdout); }
 
                 Assert.Contains("TTS: one two three", spoken.ToString());
-                Assert.Equal(new[] { "one", "two", "three", "" }, words);
-                Assert.Equal(new[] { 0, 4, 8, -1 }, highlightStarts);
+                // The bookmark just past the text comes after "three", before the stop clears the highlight.
+                Assert.Equal(new[] { "one", "two", "three" }, words.Take(3));
+                Assert.Equal(new[] { 0, 4, 8 }, highlightStarts.Take(3));
+                Assert.Equal("", words.Last());
+                Assert.Equal(-1, highlightStarts.Last());
             }
         }
 

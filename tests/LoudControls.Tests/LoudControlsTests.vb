@@ -82,8 +82,10 @@ Public Class LoudControlsTests
         Press(box, Keys.L, ChrW(12))
         box.Select(3, 2)
         Press(box, Keys.Y, ChrW(25))
+        Press(box, Keys.Y, ChrW(25))
         Assert.Equal("Ab cd", box.Text)
-        Assert.Equal({"Initials Ab cd", "Ab cd Cap A b space c d", "cd"}, Said())
+        Assert.Equal({3, 2}, {box.SelectionStart, box.SelectionLength})
+        Assert.Equal({"Initials Ab cd", "Ab cd Cap A b space c d", "cd", "cd"}, Said())
     End Sub
 
     <Fact>

@@ -76,8 +76,9 @@ namespace LoudRTB.Tests
             Press(Keys.F6);
             Assert.Equal(new[] { "Press F5 to read.", "Press F8 for the next sentence.", "Press F6 to go back.",
                 "Press F8 for the next sentence." }, Said());
-            // The stop leaves the caret one word before the last bookmark reached ("sentence." at 40).
-            Assert.Equal(35, rtb.SelectionStart);
+            // The stop leaves the caret one word before the last bookmark reached, the one just past
+            // the sentence: on "sentence." at 40.
+            Assert.Equal(40, rtb.SelectionStart);
             Assert.True(bookmarks > 0);
             Assert.Equal(4, stops);
         }
@@ -95,6 +96,7 @@ namespace LoudRTB.Tests
             Press(Keys.Control | Keys.Down);
             Press(Keys.F8);
             // At a paragraph's start Ctrl+Up says the one before; inside one, that paragraph.
+            rtb.SelectionStart = 25;
             Press(Keys.Control | Keys.Up);
             rtb.SelectionStart = 15;
             Press(Keys.Control | Keys.Up);
@@ -112,6 +114,35 @@ namespace LoudRTB.Tests
             Press(Keys.F8);
             Press(Keys.F8);
             Assert.Equal(new[] { "Line one.", "Line three." }, Said());
+        }
+
+        [Fact]
+        public void ReadsABoldWordWithEmphasis()
+        {
+            rtb.Text = "Read the bold word now.";
+            rtb.Select(9, 4);
+            rtb.SelectionFont = new System.Drawing.Font(rtb.Font, System.Drawing.FontStyle.Bold);
+            rtb.SpeakwithEmphasis = true;
+            rtb.ReadingUnit = LRTBReadingUnit.BySentence;
+            Heard heard = new Heard();
+            rtb.ReadingRefVoice = heard;
+            rtb.Focus();
+            rtb.SelectionStart = 0;
+            Press(Keys.F7);
+            Assert.Contains("\\emp=1\\ bold \\mrk=14\\ \\emp=0\\ word", heard.Text);
+        }
+
+        /// <summary>A reading voice that keeps what it is given to speak.</summary>
+        class Heard : RefereedVoice
+        {
+            public string Text = "";
+            public void Speak(string text) { Text += text; }
+            public void Queue(string text) { Text += text; }
+            public void SetExtraNotifySinks(object notifySink, object bufNotifySink) { }
+            public void ShutUpAll() { }
+            public void ShutUp() { }
+            public bool IsSpeaking() { return false; }
+            public object voice { get { return null; } }
         }
 
         [Fact]
