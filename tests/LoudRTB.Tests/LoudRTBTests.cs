@@ -63,13 +63,19 @@ namespace LoudRTB.Tests
             Said();
         }
 
+        /// <summary>Puts the text in the focused box, caret at its start, read by that unit.</summary>
+        void Open(string text, LRTBReadingUnit unit)
+        {
+            rtb.Text = text;
+            rtb.ReadingUnit = unit;
+            rtb.Focus();
+            rtb.SelectionStart = 0;
+        }
+
         [Fact]
         public void ReadsBySentence_AndMovesForwardAndBackByUnit()
         {
-            rtb.Text = "Press F5 to read. Press F8 for the next sentence. Press F6 to go back.";
-            rtb.ReadingUnit = LRTBReadingUnit.BySentence;
-            rtb.Focus();
-            rtb.SelectionStart = 0;
+            Open("Press F5 to read. Press F8 for the next sentence. Press F6 to go back.", LRTBReadingUnit.BySentence);
             Press(Keys.F7);
             Press(Keys.F8);
             Press(Keys.F8);
@@ -86,10 +92,7 @@ namespace LoudRTB.Tests
         [Fact]
         public void ReadsByParagraph_OneParagraphALine()
         {
-            rtb.Text = "First part.\nSecond part.\nThird part.";
-            rtb.ReadingUnit = LRTBReadingUnit.ByParagraph;
-            rtb.Focus();
-            rtb.SelectionStart = 0;
+            Open("First part.\nSecond part.\nThird part.", LRTBReadingUnit.ByParagraph);
             Press(Keys.F5);
             rtb.SelectionStart = 0;
             // Ctrl+Down says the next paragraph and the box moves the caret there, so F8 reads the third.
@@ -106,10 +109,7 @@ namespace LoudRTB.Tests
         [Fact]
         public void ReadsBySentence_OverAnEmptyLine()
         {
-            rtb.Text = "Line one.\n\nLine three.";
-            rtb.ReadingUnit = LRTBReadingUnit.BySentence;
-            rtb.Focus();
-            rtb.SelectionStart = 0;
+            Open("Line one.\n\nLine three.", LRTBReadingUnit.BySentence);
             Press(Keys.F7);
             Press(Keys.F8);
             Press(Keys.F8);
@@ -119,15 +119,13 @@ namespace LoudRTB.Tests
         [Fact]
         public void ReadsABoldWordWithEmphasis()
         {
-            rtb.Text = "Read the bold word now.";
+            Open("Read the bold word now.", LRTBReadingUnit.BySentence);
             rtb.Select(9, 4);
             rtb.SelectionFont = new System.Drawing.Font(rtb.Font, System.Drawing.FontStyle.Bold);
+            rtb.Select(0, 0);
             rtb.SpeakwithEmphasis = true;
-            rtb.ReadingUnit = LRTBReadingUnit.BySentence;
             Heard heard = new Heard();
             rtb.ReadingRefVoice = heard;
-            rtb.Focus();
-            rtb.SelectionStart = 0;
             Press(Keys.F7);
             Assert.Contains("\\emp=1\\ bold \\mrk=14\\ \\emp=0\\ word", heard.Text);
         }
