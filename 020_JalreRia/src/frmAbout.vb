@@ -73,7 +73,7 @@ Friend Class frmAbout
         Me.Close()
 	End Sub
 
-	Private Sub lraAbout_ReadingStarted(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub lraAbout_ReadingStarted(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lraAbout.ReadingStarted
         ' Zero marks that no bookmark has arrived yet, which NotifySpeechStopped checks before it
         ' unregisters.
         lngBookMark = 0

@@ -59,7 +59,7 @@ Partial Friend Class frmHotKey
 	End Sub
 	
 	
-	Private Sub lraHotKey_ReadingStarted(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub lraHotKey_ReadingStarted(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lraHotKey.ReadingStarted
 		lngBookMark = 0
 		frmCTLApp.NotifyOnBookMark = Me
 		frmCTLApp.NotifyOnSpeechStopped = Me

@@ -40,7 +40,7 @@ Friend Class frmInv
         Me.Close()
     End Sub
 
-    Private Sub lraInv_ReadingStarted(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub lraInv_ReadingStarted(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lraInv.ReadingStarted
         ' Reset first, so a stop before the first bookmark is ignored. Then route bookmark and
         ' stop notices here.
         lngBookMark = 0

@@ -61,7 +61,7 @@ Friend Class frmStatResult
 		Me.Close()
 	End Sub
 	
-	Private Sub lraResult_ReadingStarted(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub lraResult_ReadingStarted(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lraResult.ReadingStarted
 		lngBookMark = 0
 		frmCTLApp.NotifyOnBookMark = Me
 		frmCTLApp.NotifyOnSpeechStopped = Me

@@ -67,6 +67,7 @@ namespace LoudRTB
         List<int> stopAddenda = new List<int>();
         IVoiceLangCheck _langChecker;
 
+        public event EventHandler ReadingStarted;
 
         #endregion fields
 
@@ -925,6 +926,8 @@ namespace LoudRTB
                 txtToRead = _tempPref + " " + txtToRead;
                 _tempPref = "";
             }
+            if (ReadingStarted != null)
+                ReadingStarted(this, EventArgs.Empty);
             try
             {
                 if (_ReadingRefVoice != null)

@@ -54,8 +54,8 @@ Friend Module Calc
         Application.DoEvents()
     End Sub
 
-    ''' <summary>An arrow key as the focused list receives it: its key down and key up messages.</summary>
-    Public Sub ListKey(ByVal list As ListBox, ByVal k As Keys)
+    ''' <summary>A key as the focused list (or reader box) receives it: its key down and key up messages.</summary>
+    Public Sub ListKey(ByVal list As Control, ByVal k As Keys)
         For Each msg As Integer In {&H100, &H101}
             list.WindowTarget.OnMessage(Message.Create(list.Handle, msg, New IntPtr(k), IntPtr.Zero))
         Next

@@ -31,10 +31,11 @@ Public Class ViewsAndSettingsTests
     End Sub
 
     <Fact>
-    Public Sub HelpReaders_OpenTheViewsRtfAndReadItAloud()
+    Public Sub HelpReaders_OpenTheViewsRtfAndReadItAloud_AndF5ReadsOn()
         Using f As frmStandard = Calc.Open(New frmStandard())
-            f.mnHelpAbout.PerformClick()
-            Assert.Contains("Standard view", Shown(Of frmAbout)().lraAbout.Text)
+            Assert.Contains("TTS: Talking Calculator, Standard view.", Listen(Sub() f.mnHelpAbout.PerformClick()))
+            Shown(Of frmAbout)().lraAbout.Focus()
+            Assert.Contains("TTS: It adds, subtracts", Listen(Sub() ListKey(Shown(Of frmAbout)().lraAbout, Keys.F5)))
             Shown(Of frmAbout)().lcbOK.PerformClick()
             Dim spoken As String = Listen(Sub() f.mnHotKey.PerformClick())
             Assert.Contains("TTS: Standard view hot keys.", spoken)
