@@ -310,6 +310,8 @@ namespace BrainStormer {
             }
 
             e.Graphics.DrawImage(bmap, 0, 0);
+            gr.Dispose();
+            bmap.Dispose();
         }
 
         /// <summary>
@@ -507,6 +509,7 @@ namespace BrainStormer {
         }
 
         public void HandleMouseUp(MouseEventArgs e) {
+            _MoveOccurred = false;
 
             // Dropping on a different node reports a re-link and returns. Dropping on empty space
             // or on the same node ends the drag and snaps the end back to its node.
