@@ -1429,6 +1429,8 @@ namespace BrainStormer
 
             // Draw the bitmap onto the screen
             e.Graphics.DrawImage(bmp, 0, 0);
+            g.Dispose();
+            bmp.Dispose();
         }
 
         protected override void OnResize(EventArgs e)
