@@ -561,9 +561,9 @@ namespace K3LocalReadTheWebHost
             bool hasMore = true;
             while (hasMore)
             {
-                // A full slice is taken while the remainder plus one exceeds maxChunkSize. In the
+                // A full slice is taken while the remainder exceeds dataChunkSize. In the
                 // example, 2,000 splits into 808, 808 and 384.
-                var lastChunkSize = (data.Length - dataOffset + 1) > maxChunkSize
+                var lastChunkSize = (data.Length - dataOffset) > dataChunkSize
                     ? data.Substring(dataOffset, dataChunkSize)
                     : data.Substring(dataOffset);
 
