@@ -170,7 +170,13 @@ namespace CamPrevCap
 			if (m_VidControl != null)
 				DsError.ThrowExceptionForHR(m_VidControl.SetMode(m_pinStill, VideoControlFlags.Trigger));
 			// Returns false if no frame arrives within five seconds.
-			if (!m_PictureReady.WaitOne(5000, false))
+			bool bReady = m_PictureReady.WaitOne(5000, false);
+			bAcquire = false;
+			if (_bmap_acquire != null) {
+				_bmap_acquire.Dispose();
+				_bmap_acquire = null;
+			}
+			if (!bReady)
 				return false;
 			m_PictureReady.Reset();
 
@@ -725,6 +731,7 @@ namespace CamPrevCap
 			// m_Dropped.
 			if (!m_bGotOne && bAcquire) {
 				m_bGotOne = true;
+				try {
 
 				// see what we got
 				if (BufferLen > 0) {
@@ -804,10 +811,11 @@ namespace CamPrevCap
 					else
 						throw new Exception("Buffer is wrong size");
 				}
-
-				// tell the Picture window to refresh and allow it to touch data
-				// before we re-enter the callback
-				m_bGotOne = false;
+				} finally {
+					// tell the Picture window to refresh and allow it to touch data
+					// before we re-enter the callback
+					m_bGotOne = false;
+				}
 				// The event is set only when data arrived, so a zero-length buffer does not
 				// release a waiting acquire.
 				if (BufferLen > 0)
