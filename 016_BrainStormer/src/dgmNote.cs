@@ -630,6 +630,12 @@ namespace BrainStormer
                     // Toggles one style and keeps the other two. The mask keeps only bold, italic
                     // and underline, so Ctrl+B on Bold|Underline leaves Underline.
                     Font sel = rtb.SelectionFont;
+                    if (sel == null)
+                    {
+                        e.SuppressKeyPress = true;
+                        e.Handled = true;
+                        return;
+                    }
                     FontStyle fs = FontStyle.Regular;
                     if (e.KeyCode == Keys.B)
                     {
