@@ -1,6 +1,7 @@
 namespace VersionedFile
 {
 	using System;
+	using System.Collections.Generic;
 	using System.Linq;
 	using System.IO;
 	using FileBackedMap;
@@ -50,9 +51,8 @@ namespace VersionedFile
 
 			m_CurVersion = -1;
 
-			// The map field is static, so every VFile shares the instance built by the most recent
-			// constructor, whatever user directory it was given.
-			m_FileVersionMap = new FBMap<string, VFileValue>( m_sMapFileName );
+			// VFiles of one user directory share the map that the most recent of them built.
+			s_FileVersionMaps[ m_sMapFileName ] = new FBMap<string, VFileValue>( m_sMapFileName );
 		}
 
 		private int CheckWLVersionNumber() 
@@ -113,9 +113,9 @@ namespace VersionedFile
 				return 0;
 			}
 
-			if( m_FileVersionMap.MapExists() && m_FileVersionMap.Keys.Contains( m_sFileName ) ) 
+			if( FileVersionMap.MapExists() && FileVersionMap.Keys.Contains( m_sFileName ) ) 
 			{
-				nLocalVersion = m_FileVersionMap[ m_sFileName ].Version;
+				nLocalVersion = FileVersionMap[ m_sFileName ].Version;
 			}
 
 			return nLocalVersion;
@@ -137,7 +137,7 @@ namespace VersionedFile
 					// and the file marked dirty for upload.
 					if( wordListVersion == 0 ) // assuming a version number of 0 is only for special local installation.
 					{
-						m_FileVersionMap.Add( m_sFileName, new VFileValue( m_CurVersion /* version*/, (int)m_VFileType, true /*dirty*/ ) );
+						FileVersionMap.Add( m_sFileName, new VFileValue( m_CurVersion /* version*/, (int)m_VFileType, true /*dirty*/ ) );
 					}
 					else if( wordListVersion > m_CurVersion ) 
 					{
@@ -197,7 +197,7 @@ namespace VersionedFile
 						// the old version in place. E.g. local 3, server 5: fetch, then store 5,
 						// clean.
 						m_CurVersion = wordListVersion;
-						m_FileVersionMap.Add( m_sFileName, new VFileValue( m_CurVersion, (int)m_VFileType, false ) );
+						FileVersionMap.Add( m_sFileName, new VFileValue( m_CurVersion, (int)m_VFileType, false ) );
 					}
 				}
 			}
@@ -213,16 +213,16 @@ namespace VersionedFile
 			{
 				bool	bDirty = false;
 
-				if( m_FileVersionMap.MapExists() && m_FileVersionMap.Keys.Contains( m_sFileName ) )
+				if( FileVersionMap.MapExists() && FileVersionMap.Keys.Contains( m_sFileName ) )
 				{
-					bDirty = m_FileVersionMap[ m_sFileName ].Dirty;
+					bDirty = FileVersionMap[ m_sFileName ].Dirty;
 				}
 				
 				// An already dirty entry is left alone; otherwise the current local version is
 				// stored with dirty set.
 				if( !bDirty )
 				{
-					m_FileVersionMap.Add( m_sFileName, new VFileValue( CheckLocalVersionNumber(), (int)m_VFileType, true ) );
+					FileVersionMap.Add( m_sFileName, new VFileValue( CheckLocalVersionNumber(), (int)m_VFileType, true ) );
 				}		
 			}
 			catch( System.Exception e )
@@ -237,7 +237,11 @@ namespace VersionedFile
 		private string m_SessionID;
 		private string m_sItemName;
 		private int m_CurVersion;
-    	private static FBMap<string, VFileValue>  m_FileVersionMap;
+    	private static Dictionary<string, FBMap<string, VFileValue>>  s_FileVersionMaps = new Dictionary<string, FBMap<string, VFileValue>>();
+		private FBMap<string, VFileValue> FileVersionMap
+		{
+			get { return s_FileVersionMaps[ m_sMapFileName ]; }
+		}
 		private string m_sMapFileName;
 	}
 }

@@ -150,8 +150,14 @@ namespace WebService.Tests
             Assert.Equal("pharaoh", File.ReadAllText(local));
 
             File.WriteAllText(local, "edited here");
-            new VFile(local, VFile.VFileType.VFILE_WORDLIST, UserId, Access.SessionId, Dir, "History").GetLatestVersion();
+            VFile mine = new VFile(local, VFile.VFileType.VFILE_WORDLIST, UserId, Access.SessionId, Dir, "History");
+            mine.GetLatestVersion();
             Assert.Equal("edited here", File.ReadAllText(local));
+
+            // A file made for another user's folder leaves this file's versions in this folder.
+            new VFile(local, VFile.VFileType.VFILE_WORDLIST, UserId, Access.SessionId, Directory.CreateDirectory(Path.Combine(Dir, "other")).FullName, "History");
+            mine.MakeDirty();
+            Assert.True(new FileBackedMap.FBMap<string, VFileValue>(VFile.MapFileName(Dir))[local].Dirty);
         }
 
         [Fact]
