@@ -3675,7 +3675,7 @@ internal unsafe partial class Module1
                         {
                             // If the doubling request fails, a second, smaller reallocation is
                             // tried before giving up.
-                            IntPtr intPtr4 = new IntPtr((int)(*__pexit_list_size * 4 + 8));
+                            IntPtr intPtr4 = new IntPtr((int)(*__pexit_list_size * 4 + 16));
                             IntPtr hglobal2 = new IntPtr((void*)ptr);
                             IntPtr intPtr6 = Marshal.ReAllocHGlobal(hglobal2, intPtr4);
                             ptr2 = (delegate*<void>*)((byte*)intPtr6.ToPointer() - (byte*)ptr + (byte*)ptr2);
