@@ -387,11 +387,12 @@ namespace BrainStormer
             // are deleted only when it has tree children.
             if (cn.HasTreeChildren())
             {
-                // Every child link is followed here, plain ones too, so a node reached by a plain
-                // link is deleted as well.
+                // Only tree child links are followed here, so a node reached by a plain
+                // link is not deleted.
                 foreach (ConceptLink cl in cn.Children)
                 {
-                    DeleteTree(cl.ConnectedConceptNode, level + 1);
+                    if (cl.IsTreeLink)
+                        DeleteTree(cl.ConnectedConceptNode, level + 1);
                 }
 
                 if (level == 0)
@@ -450,8 +451,7 @@ namespace BrainStormer
         /// <returns></returns>
         public ConceptNode CloneTree(ConceptNode cn)
         {
-            // The clone's children get two parent links: the one added here and the one AddChild
-            // adds.
+            // The clone's children get one parent link: the one AddChild adds.
             ConceptNode ret =  cn.KindOfClone();
 
             if (cn.HasTreeChildren())
@@ -459,13 +459,10 @@ namespace BrainStormer
 
                 foreach (ConceptLink cl in cn.Children)
                 {
-                    // Plain child links are cloned as tree children too.
+                    // Only tree child links are cloned; plain links are skipped.
+                    if (!cl.IsTreeLink)
+                        continue;
                     ConceptNode c = CloneTree(cl.ConnectedConceptNode);
-
-                    ConceptLink par2child = new ConceptLink();
-                    par2child.ConnectedConceptNode = ret;
-                    par2child.IsTreeLink = true;
-                    c.Parents.Add(par2child);
                     ret.AddChild(c, true);
                 }
             }
