@@ -393,11 +393,13 @@ namespace BrainStormer
                 return 1;
 
             int retVal = 1;
-            // retVal is never raised in this loop, so any match returns 1.
+            // retVal counts up from 1 for each child link passed in this loop.
             foreach (ConceptLink link in cnParent.Children)
             {
                 if (link.ConnectedConceptNode == this)
                     return retVal;
+
+                retVal++;
             }
             return -1;
 
