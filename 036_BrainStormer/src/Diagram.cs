@@ -521,9 +521,9 @@ namespace BrainStormer
                     pd.DefaultPageSettings.Landscape = true;
             }
             else if (orientation == DgmPrintOrientation.Landscape)
-                pd.DefaultPageSettings.Landscape = false;
-            else
                 pd.DefaultPageSettings.Landscape = true;
+            else
+                pd.DefaultPageSettings.Landscape = false;
 
             // The page counter is reset here, so this must run before each print job that uses
             // PrintDgmPage.
@@ -558,7 +558,7 @@ namespace BrainStormer
             else
             {
                 //print the next portion of div image on next page
-                int iNumPagesX = (rtRect.Width + e.MarginBounds.Width - 1) / e.MarginBounds.Width;
+                int iNumPagesX = (rtRect.Right + e.MarginBounds.Width - 1) / e.MarginBounds.Width;
                 int iPageY = _printPageNum / iNumPagesX;
                 dX = -(_printPageNum % iNumPagesX) * e.MarginBounds.Width;
                 dY = -iPageY * e.MarginBounds.Height;
@@ -609,9 +609,9 @@ namespace BrainStormer
                 this._printPageNum++;
                 // The job ends on the page whose column reaches the right edge of the diagram and
                 // whose row reaches past its bottom edge.
-                if (-dX + e.MarginBounds.Width >= rtRect.Width)
+                if (-dX + e.MarginBounds.Width >= rtRect.Right)
                 {
-                    if (-dY + e.MarginBounds.Height > rtRect.Height)
+                    if (-dY + e.MarginBounds.Height > rtRect.Bottom)
                         e.HasMorePages = false;
                     else
                         e.HasMorePages = true;
@@ -749,7 +749,11 @@ namespace BrainStormer
         public void Clear()
         {
             this.dgmNodeList.Clear();
+            Control[] oldControls = new Control[this.Controls.Count];
+            this.Controls.CopyTo(oldControls, 0);
             this.Controls.Clear();
+            foreach (Control c in oldControls)
+                c.Dispose();
             this.lastNodeTouched = null;
             this.SpeakingNode = null;
             this.lastChildEntered = null;

@@ -330,5 +330,31 @@ namespace BrainStormer.Tests
                 Assert.Equal(fill.ToArgb(), page.GetPixel(106 + f.Dgm.conceptMap.Nodes[0].OpticalXMid, 106 + f.Dgm.conceptMap.Nodes[0].Top + 5).ToArgb());
             }
         }
+
+        [Fact]
+        public void PrintsInLandscapeOnTilesFromTheOrigin()
+        {
+            ConceptMap cm = HostForm.TwoNodeMap();
+            cm.Nodes[0].Left = 600;
+            cm.Nodes[1].Left = 800;
+            foreach (ConceptNode cn in cm.Nodes) { cn.HasPosition = true; cn.Top = 300; }
+            using (HostForm f = new HostForm(cm))
+            {
+                System.Drawing.Printing.PrintDocument pd = new System.Drawing.Printing.PrintDocument();
+                f.Dgm.PrintDiagram(pd, DgmPrintOrientation.Landscape, false);
+                Assert.True(pd.DefaultPageSettings.Landscape);
+                // Tiles start at the origin, so nodes from x 600 to 980 need a second 650-wide page.
+                int pages = 0;
+                System.Drawing.Printing.PrintPageEventArgs e;
+                do
+                {
+                    e = new System.Drawing.Printing.PrintPageEventArgs(Graphics.FromImage(new Bitmap(850, 1100)),
+                        new Rectangle(100, 100, 650, 900), new Rectangle(0, 0, 850, 1100), pd.DefaultPageSettings);
+                    f.Dgm.PrintDgmPage(pd, e);
+                    pages++;
+                } while (e.HasMorePages && pages < 10);
+                Assert.Equal(2, pages);
+            }
+        }
     }
 }
