@@ -103,17 +103,18 @@ namespace IndexedPictureDictionary
             // Doubling single quotes keeps a word like "o'clock" from ending the DataTable filter
             // literal early.
             string criteria = string.Format("keyword = '{0}'", searchWord);
+            string likeWord = EscapeLikeValue(searchWord);
             // Both queries can return the same row; duplicates are dropped later in
             // AddFoundEntries, keyed on the image path.
             searchResults.AddRange(_index.Tables[0].Select(criteria, "id ASC"));
    
             //perform a partial search (looks for the search crriteria as part of a term in the index, each way)
-            criteria = string.Format("keyword = '{0}' OR keyword LIKE '% {0} %' OR keyword LIKE '%-{0}%' OR keyword LIKE '%{0}-%'OR keyword LIKE '% {0}'", searchWord);
+            criteria = string.Format("keyword = '{0}' OR keyword LIKE '% {1} %' OR keyword LIKE '%-{1}%' OR keyword LIKE '%{1}-%'OR keyword LIKE '% {1}'", searchWord, likeWord);
             if (UseShotgunSearch)
             {
                 // Shotgun mode matches the word anywhere, even inside other words, so "cat" also
                 // finds "location".
-                criteria = string.Format("keyword LIKE '%{0}%'", searchWord);
+                criteria = string.Format("keyword LIKE '%{0}%'", likeWord);
             }
             searchResults.AddRange(_index.Tables[0].Select(criteria, "id ASC"));
             return searchResults;
@@ -144,11 +145,17 @@ namespace IndexedPictureDictionary
 
             //perform a partial search (looks for the search criteria as part of a term in the index, each way)
             //usefull for the synonym index, which are | delimted
-            criteria = string.Format("synonyms = '{0}' OR synonyms LIKE '{0}|%' OR synonyms LIKE '%|{0}|%' OR synonyms LIKE '%|{0}'", searchWord);
+            criteria = string.Format("synonyms = '{0}' OR synonyms LIKE '{1}|%' OR synonyms LIKE '%|{1}|%' OR synonyms LIKE '%|{1}'", searchWord, EscapeLikeValue(searchWord));
             searchResults.AddRange(_index.Tables[0].Select(criteria, "id ASC"));
             return searchResults;
         }
         
+        private static string EscapeLikeValue(string value)
+        {
+            // Brackets and wildcards are wrapped in brackets so LIKE treats them as plain characters.
+            return Regex.Replace(value, @"[\[\]\*%]", "[$0]");
+        }
+
         private void AddFoundEntries(string searchTerm, List<DataRow> found, ref Dictionary<string, PictureEntry> entries)
         {
             if (entries == null) { throw new ArgumentException("The entries list cannot be null."); }
@@ -225,7 +232,7 @@ namespace IndexedPictureDictionary
                             restOfWord = restOfWord.Replace("at", "e");
                             if (restOfWord.EndsWith("me", StringComparison.OrdinalIgnoreCase))
                             {
-                                restOfWord = restOfWord.Substring(restOfWord.Length-1);
+                                restOfWord = restOfWord.Substring(0, restOfWord.Length-1);
                             }
                         }   
                     }                    

@@ -70,6 +70,8 @@ public class LibraryTests
         Assert.Equal("2", stemmed.Id);
         Assert.Equal("berry", stemmed.SearchTerm);
         Assert.Equal("1", dictionary.Search("kitten").Single().Id);
+        // Wildcards and brackets in a search word are plain characters.
+        Assert.Empty(dictionary.Search("c*t [a]"));
 
         dictionary.PerformSynonymSearch = false;
         Assert.Empty(dictionary.Search("kitten"));
