@@ -183,6 +183,8 @@ namespace IniFileIO
 			}
 			catch( Exception )	
 			{
+				_SectionNames.Clear();
+				_ItemNameList.Clear();
 				return false;
 			}
 			return true;
