@@ -244,8 +244,8 @@ namespace IxvaTec.Logging
         }
 
         /// <summary>
-        /// Uses Data.Add, so calling this twice on the same exception throws on the duplicate key;
-        /// each exception should be dumped only once.
+        /// Sets the Data entries by key, so calling this twice on the same exception overwrites
+        /// the earlier values.
         /// </summary>
         public void AddExceptionData(Exception ex)
         {
@@ -256,60 +256,60 @@ namespace IxvaTec.Logging
             {
                 System.Web.Services.Protocols.SoapException se = ex as System.Web.Services.Protocols.SoapException;
 
-                se.Data.Add("Actor", String.IsNullOrEmpty(se.Actor) ? "NA" : se.Actor);
-                se.Data.Add("Code", (se.Code != null) ? se.Code.ToString() : "NA");
+                se.Data["Actor"] = String.IsNullOrEmpty(se.Actor) ? "NA" : se.Actor;
+                se.Data["Code"] = (se.Code != null) ? se.Code.ToString() : "NA";
                 if (se.Detail != null)
                 {
-                    se.Data.Add("Detail", se.Detail.InnerText);
+                    se.Data["Detail"] = se.Detail.InnerText;
                 }
                 else
                 {
-                    se.Data.Add("Detail", "N/A");
+                    se.Data["Detail"] = "N/A";
                 }
-                se.Data.Add("Node", String.IsNullOrEmpty(se.Node) ? "NA" : se.Node);
-                se.Data.Add("Role", String.IsNullOrEmpty(se.Role) ? "NA" : se.Role);
-                se.Data.Add("Lang", String.IsNullOrEmpty(se.Lang) ? "NA" : se.Lang);
+                se.Data["Node"] = String.IsNullOrEmpty(se.Node) ? "NA" : se.Node;
+                se.Data["Role"] = String.IsNullOrEmpty(se.Role) ? "NA" : se.Role;
+                se.Data["Lang"] = String.IsNullOrEmpty(se.Lang) ? "NA" : se.Lang;
                 if (se.SubCode != null)
                 {
-                    se.Data.Add("SubCode", se.SubCode.ToString());
+                    se.Data["SubCode"] = se.SubCode.ToString();
                 }
             }
             else if (ex is System.ServiceModel.FaultException)
             {
                 System.ServiceModel.FaultException fe = ex as System.ServiceModel.FaultException;
-                fe.Data.Add("Action", String.IsNullOrEmpty(fe.Action) ? "NA" : fe.Action);
+                fe.Data["Action"] = String.IsNullOrEmpty(fe.Action) ? "NA" : fe.Action;
                 if (fe.Code != null)
                 {
-                    fe.Data.Add("FaultCode", string.Format("Predefined: {0} Receiver: {1} Sender: {2} Name: {3}", fe.Code.IsPredefinedFault, fe.Code.IsReceiverFault, fe.Code.IsSenderFault, fe.Code.Name));
+                    fe.Data["FaultCode"] = string.Format("Predefined: {0} Receiver: {1} Sender: {2} Name: {3}", fe.Code.IsPredefinedFault, fe.Code.IsReceiverFault, fe.Code.IsSenderFault, fe.Code.Name);
                     if (fe.Code.SubCode != null)
                     {
-                        fe.Data.Add("FaultSubCode", string.Format("Predefined: {0} Receiver: {1} Sender: {2} Name: {3}", fe.Code.SubCode.IsPredefinedFault, fe.Code.SubCode.IsReceiverFault, fe.Code.SubCode.IsSenderFault, fe.Code.SubCode.Name));
+                        fe.Data["FaultSubCode"] = string.Format("Predefined: {0} Receiver: {1} Sender: {2} Name: {3}", fe.Code.SubCode.IsPredefinedFault, fe.Code.SubCode.IsReceiverFault, fe.Code.SubCode.IsSenderFault, fe.Code.SubCode.Name);
                     }
                     else
                     {
-                        fe.Data.Add("FaultSubCode", "NA");
+                        fe.Data["FaultSubCode"] = "NA";
                     }
                 }
                 else
                 {
-                    fe.Data.Add("FaultCode", "NA");
+                    fe.Data["FaultCode"] = "NA";
                 }
                 if (fe.Reason != null)
                 {
-                    fe.Data.Add("Reason", fe.Reason.ToString());
+                    fe.Data["Reason"] = fe.Reason.ToString();
                 }
                 else
                 {
-                    fe.Data.Add("Reason", "N/A");
+                    fe.Data["Reason"] = "N/A";
                 }
             }
             else if (ex is System.Runtime.InteropServices.ExternalException)
             {
                 // The codes are stored as boxed integers and turned into text by the Data dump.
-                ex.Data.Add("ErrorCode", (ex as System.Runtime.InteropServices.ExternalException).ErrorCode);
+                ex.Data["ErrorCode"] = (ex as System.Runtime.InteropServices.ExternalException).ErrorCode;
                 if (ex is System.ComponentModel.Win32Exception)
                 {
-                    ex.Data.Add("NativeErrorCode", (ex as System.ComponentModel.Win32Exception).NativeErrorCode);
+                    ex.Data["NativeErrorCode"] = (ex as System.ComponentModel.Win32Exception).NativeErrorCode;
                 }
             }
         }
