@@ -89,12 +89,15 @@ public class LibraryTests
             logger.Log(false, LoggingLevel.Info, line, null);
         }
         logger.Log(false, LoggingLevel.Verbose, "too detailed", null);
+        // Without arguments the text is written as it is, braces and all.
+        logger.Log(false, LoggingLevel.Info, "plain {text}");
 
         var current = logger.LogName;
         var files = Directory.GetFiles(Path.GetDirectoryName(current), "Roll*.log").Select(Path.GetFileName).OrderBy(n => n).ToArray();
         Assert.Equal(new[] { "Roll.1.log", "Roll.2.log", "Roll.log" }, files);
         Assert.True(new FileInfo(current).Length <= 8 * 1024 + 1002);
         Assert.DoesNotContain("too detailed", File.ReadAllText(current));
+        Assert.Contains("plain {text}", File.ReadAllText(current));
     }
 
     [Fact]

@@ -380,9 +380,9 @@ namespace IxvaTec.Logging
             switch (m_LoggingFormat)
 			{
                 case LoggingFormat.TimeMessage:
-                    // When msgParams is null the text is taken literally, so braces in a plain
+                    // When msgParams is null or empty the text is taken literally, so braces in a plain
                     // message do not throw a FormatException.
-                    if (msgParams != null)
+                    if (msgParams != null && msgParams.Length > 0)
                     {
                         msgOrMsgFormat = String.Format(msgOrMsgFormat, msgParams);
                     }
@@ -393,7 +393,7 @@ namespace IxvaTec.Logging
                     break;
 
                 case LoggingFormat.ThreadLogLevelTimeMessage:
-                    if (msgParams != null)
+                    if (msgParams != null && msgParams.Length > 0)
                     {
                         msgOrMsgFormat = String.Format(msgOrMsgFormat, msgParams);
                     }
@@ -408,7 +408,7 @@ namespace IxvaTec.Logging
                     break;
 
                 case LoggingFormat.MachineThreadLogLevelTimeMessage:
-                    if (msgParams != null)
+                    if (msgParams != null && msgParams.Length > 0)
                     {
                         msgOrMsgFormat = String.Format(msgOrMsgFormat, msgParams);
                     }
@@ -422,7 +422,7 @@ namespace IxvaTec.Logging
                     break;
 
                 default:
-                    if (msgParams != null)
+                    if (msgParams != null && msgParams.Length > 0)
                     {
                         logMsg = String.Format(msgOrMsgFormat, msgParams) + "\r\n";
                     }
