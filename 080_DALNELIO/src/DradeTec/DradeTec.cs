@@ -209,14 +209,14 @@ namespace DALNELIO.DradeTec
         }
 
         /// <summary>
-        /// The finalizer closes the client if it was created. This runs on the finalizer thread at
+        /// The finalizer aborts the client if it was created. This runs on the finalizer thread at
         /// an unpredictable time.
         /// </summary>
         ~DradeTec()
         {
             if (m_UniLib20Client != null)
             {
-                m_UniLib20Client.Close();
+                m_UniLib20Client.Abort();
                 m_UniLib20Client = null;
             }
         }
