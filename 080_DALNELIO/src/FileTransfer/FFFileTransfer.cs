@@ -96,17 +96,17 @@ namespace DALNELIO.FileTransfer
             {
                 using (BinaryReader reader = new BinaryReader( response.GetResponseStream() ))
                 {
-                    // OpenWrite does not truncate, so if an existing local file is longer than the
-                    // download, its trailing bytes remain after the new data.
-                    using (FileStream fs = File.OpenWrite(localFile))
+                    // Create truncates an existing local file, so none of its old bytes remain
+                    // after the new data.
+                    using (FileStream fs = File.Create(localFile))
                     {
                         int bytesRead = 0;
                         var buffer = new byte[1024 * 10];
                         while ((bytesRead = reader.Read(buffer, 0, buffer.Length)) != 0)
                         {
-                            // Progress is raised without a null check, so a handler must be
-                            // attached before calling Download.
-                            Progress();
+                            // Progress is raised only when a handler is attached.
+                            if (Progress != null)
+                                Progress();
                             if (m_bCancel) //This is set inside Progress callback invoked above
                                 break;
 
@@ -209,8 +209,8 @@ namespace DALNELIO.FileTransfer
                 using ( FileStream fileStream = new FileStream( localFilePath, FileMode.Open, FileAccess.Read ) )
                 {
                     // The header bytes, file size and closing boundary are summed up front. A
-                    // cancel writes fewer file bytes than this total, which leaves the request
-                    // short.
+                    // cancel writes fewer file bytes than this total, so the request is aborted
+                    // instead of being completed short.
                     request.ContentLength = memStream.Length + fileStream.Length + boundarybytes.Length;
                     using ( Stream reqStream = request.GetRequestStream() )
                     {
@@ -222,11 +222,13 @@ namespace DALNELIO.FileTransfer
                         long totalBytesRead = 0;
                         while ( ( bytesRead = fileStream.Read( buffer, 0, buffer.Length ) ) != 0 )
                         {
-                            // Like Download, this needs a Progress handler attached, or the call
-                            // throws.
-                            Progress();
+                            if ( Progress != null )
+                                Progress();
                             if ( m_bCancel )
+                            {
+                                request.Abort();
                                 break;
+                            }
 
                             reqStream.Write( buffer, 0, bytesRead );
                             totalBytesRead += bytesRead;
@@ -236,7 +238,8 @@ namespace DALNELIO.FileTransfer
                         }
 
                         // Write the end boundary bytes.
-                        reqStream.Write(boundarybytes, 0, boundarybytes.Length);
+                        if ( !m_bCancel )
+                            reqStream.Write(boundarybytes, 0, boundarybytes.Length);
                     }
                 }
             }
@@ -244,7 +247,7 @@ namespace DALNELIO.FileTransfer
             bool rval = false;
 
             // Get response from servlet
-            HttpWebResponse response = (HttpWebResponse)request.GetResponse();
+            HttpWebResponse response = m_bCancel ? null : (HttpWebResponse)request.GetResponse();
 
             // Cancellation is checked before the status, so a cancelled upload reports only the
             // cancel message and returns false.
