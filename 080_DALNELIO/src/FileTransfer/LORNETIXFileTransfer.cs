@@ -102,10 +102,14 @@ namespace DALNELIO.FileTransfer
                         long totalBytesRead = 0;
                         while ( ( bytesRead = fileStream.Read( buffer, 0, buffer.Length ) ) != 0 )
                         {
-                            // This throws when no Progress handler is attached.
-                            Progress();
+                            // Progress is raised only when a handler is attached.
+                            if ( Progress != null )
+                                Progress();
                             if ( bCancel )
+                            {
+                                request.Abort();
                                 break;
+                            }
 
                             reqStream.Write( buffer, 0, bytesRead );
                             totalBytesRead += bytesRead;
@@ -115,7 +119,8 @@ namespace DALNELIO.FileTransfer
                         }
 
                         // Write the end boundary bytes.
-                        reqStream.Write(boundarybytes, 0, boundarybytes.Length);
+                        if ( !bCancel )
+                            reqStream.Write(boundarybytes, 0, boundarybytes.Length);
                     }
                 }
             }
@@ -123,10 +128,10 @@ namespace DALNELIO.FileTransfer
             bool rval = false;
 
             // Get response from servlet
-            HttpWebResponse response = (HttpWebResponse)request.GetResponse();
+            HttpWebResponse response = bCancel ? null : (HttpWebResponse)request.GetResponse();
 
-            // Cancelling still waits for the server's response; it then reports only the cancel
-            // message.
+            // Cancelling aborts the request without waiting for a response; it then reports only
+            // the cancel message.
             if ( bCancel )
                 Errors.Add( "Transfer cancelled at user request." );
             // If the response was successful check the output stream for "SUCCESS"
@@ -206,15 +211,16 @@ namespace DALNELIO.FileTransfer
             {
                 using ( BinaryReader reader = new BinaryReader( response.GetResponseStream() ) )
                 {
-                    // Existing file contents past the downloaded length are not truncated.
-                    using ( FileStream fs = File.OpenWrite( localFile ) )
+                    // Any existing file is truncated before the downloaded content is written.
+                    using ( FileStream fs = new FileStream( localFile, FileMode.Create, FileAccess.Write ) )
                     {
                         int bytesRead = 0;
                         long totalBytesRead = 0;
                         var buffer = new byte[1024 * 10];
                         while ( ( bytesRead = reader.Read( buffer, 0, buffer.Length ) ) != 0 )
                         {
-                            Progress();
+                            if ( Progress != null )
+                                Progress();
                             if ( bCancel ) //This is set inside Progress callback invoked above
                                 break;
 
