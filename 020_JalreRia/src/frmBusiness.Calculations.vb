@@ -289,12 +289,12 @@ err_main:
         ' Fallback for strings that are not dates as given. The last four characters are taken as
         ' the year, and the rest has the message-1081 separator replaced by "/" before the year is
         ' put back. Strings shorter than four characters make Mid raise an error.
-        Dim lenstr As Short, strHour As String
+        Dim lenstr As Short, strYear As String
         lenstr = Len(strdate)
-        strHour = Mid(strdate, lenstr - 3)
+        strYear = Mid(strdate, lenstr - 3)
         strdate = Mid(strdate, 1, lenstr - 4)
         strdate = Replace(strdate, GetMsg(1081), "/")
-        strdate = strdate & "/" & strHour
+        strdate = strdate & "/" & strYear
         GetDate = CDate(strdate)
     End Function
 
@@ -302,7 +302,7 @@ err_main:
         '-------------------------------------------------------------------------
         '--- convert the date from date format into string format
         '-------------------------------------------------------------------------
-        Dim strHour, strDate As String
+        Dim strYear, strDate As String
         Dim lenstr As Short
         ' The date is converted with the current culture and assumed to end in a separator and a
         ' four-digit year. The year is cut off with its separator, "/" is replaced by the
@@ -310,24 +310,24 @@ err_main:
         ' fallback reads.
         strDate = d
         lenstr = Len(strDate)
-        strHour = Mid(strDate, lenstr - 3)
+        strYear = Mid(strDate, lenstr - 3)
         strDate = Mid(strDate, 1, lenstr - 5)
         strDate = Replace(strDate, "/", GetMsg(1081))
-        strDate = strDate & strHour
+        strDate = strDate & strYear
         FromDate = strDate
     End Function
 
     Private Function GetOddDays(ByVal date1 As Date, ByVal date2 As Date) As Short
-        Dim strHour, strdate As String
+        Dim strYear, strdate As String
         Dim lenstr As Short
         strdate = date1
         lenstr = Len(strdate)
-        strHour = Mid(strdate, lenstr - 3)
+        strYear = Mid(strdate, lenstr - 3)
         strdate = date2
         lenstr = Len(strdate)
         ' Puts date1's year on date2's month and day. The result is the number of days from date1
         ' to that day, negative if it falls earlier.
-        strdate = Mid(strdate, 1, lenstr - 4) & strHour
+        strdate = Mid(strdate, 1, lenstr - 4) & strYear
         date2 = CDate(strdate)
         GetOddDays = DateDiff(DateInterval.Day, date1, date2)
     End Function
