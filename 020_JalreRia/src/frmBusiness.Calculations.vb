@@ -594,7 +594,7 @@ err_renamed:
 
         ' At most 200 halvings. If ACCURACY is not reached, the last midpoint is returned as a
         ' percentage.
-        For i = 1 To 200
+        For i = 1 To MAX_ITERATIONS
             diff = bondPrice(y_mid, c, f) - pv_Renamed
             If (Math.Abs(diff) < ACCURACY) Then
                 YTM = y_mid * 100
@@ -643,7 +643,7 @@ err_renamed:
         '--- use the bisection method to find the solution
         Ymid = 0.5 * (upperbound + lowerbound)
 
-        For i = 1 To 200
+        For i = 1 To MAX_ITERATIONS
             Y1 = PV(Ymid, n, pmt_Renamed, fvalue)
             Y1 = PVOddPeriod(Y1, Ymid, f)
             diff = Y1 - pvalue
