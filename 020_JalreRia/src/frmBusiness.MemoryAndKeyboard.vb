@@ -97,12 +97,11 @@ err_cmdMemoryList_Click:
 		' example, Ctrl+V gives &H20056 \ &H10000 = 2.
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
 		Dim Index As Short = cmdMemoryList.IndexOf(eventSender)
-		' 112 is F1, which speaks the help text last set by AnnounceMemory. 118 is F7, which
-		' repeats the key name.
-		If KeyCode = 112 Then
+		' F1 speaks the help text last set by AnnounceMemory. F7 repeats the key name.
+		If KeyCode = System.Windows.Forms.Keys.F1 Then
 			SpeakMessage(GetMsg(intHelpMsg))
 		End If
-		If KeyCode = 118 Then
+		If KeyCode = System.Windows.Forms.Keys.F7 Then
 			AnnounceMemory(Index)
 		End If
 	End Sub
@@ -121,8 +120,8 @@ err_cmdMemoryList_Click:
 	Private Sub cmdRecall_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cmdRecall.KeyDown
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
-		If KeyCode = 112 Then SpeakMessage(GetMsg(1557))
-		If KeyCode = 118 Then SpeakMessage(GetMsg(1556))
+		If KeyCode = System.Windows.Forms.Keys.F1 Then SpeakMessage(GetMsg(1557))
+		If KeyCode = System.Windows.Forms.Keys.F7 Then SpeakMessage(GetMsg(1556))
 	End Sub
 	
 	Private Sub cmdSTO_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSTO.Click
@@ -139,8 +138,8 @@ err_cmdMemoryList_Click:
 	Private Sub cmdSTO_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cmdSTO.KeyDown
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
-		If KeyCode = 112 Then SpeakMessage(GetMsg(1555))
-		If KeyCode = 118 Then SpeakMessage(GetMsg(1554))
+		If KeyCode = System.Windows.Forms.Keys.F1 Then SpeakMessage(GetMsg(1555))
+		If KeyCode = System.Windows.Forms.Keys.F7 Then SpeakMessage(GetMsg(1554))
 	End Sub
 	
 	
@@ -207,10 +206,10 @@ err_cmdMemoryList_Click:
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
 		Dim Index As Short = cmdUOpList.IndexOf(eventSender)
-		If KeyCode = 112 Then
+		If KeyCode = System.Windows.Forms.Keys.F1 Then
 			SpeakMessage(GetMsg(intHelpMsg))
 		End If
-		If KeyCode = 118 Then
+		If KeyCode = System.Windows.Forms.Keys.F7 Then
 			AnnounceUOp(Index)
 		End If
 	End Sub
@@ -253,8 +252,8 @@ err_cmdMemoryList_Click:
 	Private Sub cmdXchange_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cmdXchange.KeyDown
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
-		If KeyCode = 112 Then SpeakMessage(GetMsg(1561))
-		If KeyCode = 118 Then SpeakMessage(GetMsg(1560))
+		If KeyCode = System.Windows.Forms.Keys.F1 Then SpeakMessage(GetMsg(1561))
+		If KeyCode = System.Windows.Forms.Keys.F7 Then SpeakMessage(GetMsg(1560))
 	End Sub
 	Private Sub frmBusiness_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 		
@@ -267,7 +266,7 @@ err_cmdMemoryList_Click:
 		End If
 		' F1 to F9 (112 to 120) are left to each control's own KeyDown, so they do not move focus
 		' to equals.
-		If KeyCode >= 112 And KeyCode <= 120 Then
+		If KeyCode >= System.Windows.Forms.Keys.F1 And KeyCode <= System.Windows.Forms.Keys.F9 Then
 			Exit Sub
 		End If
 		
@@ -437,9 +436,8 @@ err_cmdMemoryList_Click:
 	Private Sub frmBusiness_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
 		Dim KeyCode As Short = eventArgs.KeyCode
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
-		' 144 is Num Lock, 20 is Caps Lock and 145 is Scroll Lock. These are announced on key
-		' release.
-		If KeyCode = 144 Or KeyCode = 20 Or KeyCode = 145 Then
+		' Num Lock, Caps Lock and Scroll Lock are announced on key release.
+		If KeyCode = System.Windows.Forms.Keys.NumLock Or KeyCode = System.Windows.Forms.Keys.CapsLock Or KeyCode = System.Windows.Forms.Keys.Scroll Then
 			AnnounceKeyState(KeyCode)
 		End If
 	End Sub
