@@ -238,13 +238,13 @@ Partial Friend Class frmScientific
                 cmdMemoryList_Click(cmdMemoryList(5), New System.EventArgs())
 
             ' This reads as D0 To (D9 And Shift = 0). The range is 48 to 57 when no modifier is
-            ' held and empty otherwise. KeyCode - 48 relies on _cmdDigit_N sitting at list
+            ' held and empty otherwise. KeyCode - D0 relies on _cmdDigit_N sitting at list
             ' position N.
             Case System.Windows.Forms.Keys.D0 To System.Windows.Forms.Keys.D9 And Shift = 0
-                cmdDigitList_Click(cmdDigitList(KeyCode - 48), New System.EventArgs())
+                cmdDigitList_Click(cmdDigitList(KeyCode - System.Windows.Forms.Keys.D0), New System.EventArgs())
 
             Case System.Windows.Forms.Keys.NumPad0 To System.Windows.Forms.Keys.NumPad9
-                cmdDigitList_Click(cmdDigitList(KeyCode - 96), New System.EventArgs())
+                cmdDigitList_Click(cmdDigitList(KeyCode - System.Windows.Forms.Keys.NumPad0), New System.EventArgs())
 
 
             ' A (65) minus 55 gives 10, up to F at 15. This applies only while intNewBase is 0.
