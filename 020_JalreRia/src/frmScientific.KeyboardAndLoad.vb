@@ -606,23 +606,23 @@ Partial Friend Class frmScientific
     Private Sub VoiceControls()
 
         'TTS needs to object about VoiceChange for c LL boxes
-        Dim X As System.Windows.Forms.Control
+        Dim ctlControl As System.Windows.Forms.Control
 
-        Dim Y As Short
+        Dim intMsgBase As Short
 
         ' GetMsg(99) must hold text that CShort can convert, or the conversion throws.
-        Y = CShort(GetMsg(99))
+        intMsgBase = CShort(GetMsg(99))
 
         ' Only direct children of the form are visited. A LoudListBox inside a container control
         ' is not configured here.
-        For Each X In Me.Controls
-            If TypeOf X Is LoudControls.LoudListBox Then
-                CType(X, LoudControls.LoudListBox).MsgBase = Y
-                CType(X, LoudControls.LoudListBox).SetVoice(objVoice)
-                CType(X, LoudControls.LoudListBox).SetReferee(objReferee)
-                CType(X, LoudControls.LoudListBox).Quiescent = False
+        For Each ctlControl In Me.Controls
+            If TypeOf ctlControl Is LoudControls.LoudListBox Then
+                CType(ctlControl, LoudControls.LoudListBox).MsgBase = intMsgBase
+                CType(ctlControl, LoudControls.LoudListBox).SetVoice(objVoice)
+                CType(ctlControl, LoudControls.LoudListBox).SetReferee(objReferee)
+                CType(ctlControl, LoudControls.LoudListBox).Quiescent = False
             End If
-        Next X
+        Next ctlControl
 
     End Sub
 End Class
