@@ -454,13 +454,13 @@ Partial Friend Class frmScientific
         ' The index comes from the sender's place in cmdDigitList. The button's own Text is
         ' spoken.
         Dim index As Short = cmdDigitList.IndexOf(eventSender)
-        Dim text1 As String
+        Dim strToSpeak As String
         With cmdDigitList.Item(index)
             'UPGRADE_WARNING: Couldn't resolve default property of object cmdDigitList().Text. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-            text1 = .Text
-            modTTSApp.SpeakMessage(text1)
+            strToSpeak = .Text
+            modTTSApp.SpeakMessage(strToSpeak)
             'UPGRADE_WARNING: Couldn't resolve default property of object cmdDigitList().Text. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-            .Text = text1
+            .Text = strToSpeak
         End With
     End Sub
 
@@ -469,7 +469,7 @@ Partial Friend Class frmScientific
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
         Dim index As Short = cmdDigitList.IndexOf(eventSender)
-        Dim text1 As String
+        Dim strToSpeak As String
         Dim lngMsg As Short
 
         If KeyCode = System.Windows.Forms.Keys.F1 Then
@@ -477,21 +477,21 @@ Partial Friend Class frmScientific
             ' message 1066, and all later ones get 1067.
             If index < 10 Then
                 lngMsg = 1066
-                text1 = modUtlApp.GetMsg(lngMsg)
-                modTTSApp.SpeakMessage(text1)
+                strToSpeak = modUtlApp.GetMsg(lngMsg)
+                modTTSApp.SpeakMessage(strToSpeak)
             Else
                 lngMsg = 1067
-                text1 = modUtlApp.GetMsg(lngMsg)
-                modTTSApp.SpeakMessage(text1)
+                strToSpeak = modUtlApp.GetMsg(lngMsg)
+                modTTSApp.SpeakMessage(strToSpeak)
             End If
         End If
         If KeyCode = System.Windows.Forms.Keys.F7 Then
             With cmdDigitList.Item(index)
                 'UPGRADE_WARNING: Couldn't resolve default property of object cmdDigitList().Text. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-                text1 = .Text
-                modTTSApp.SpeakMessage(text1)
+                strToSpeak = .Text
+                modTTSApp.SpeakMessage(strToSpeak)
                 'UPGRADE_WARNING: Couldn't resolve default property of object cmdDigitList().Text. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-                .Text = text1
+                .Text = strToSpeak
             End With
         End If
     End Sub
