@@ -306,8 +306,8 @@ ERR_SetupVoice:
         End If
 
         ' Space out the digits that follow the prefix message
-        Dim get_strRead As String = GetMsg(1081S) ' The string mapped as the prefix
-        Dim idxOfStringToStart As Integer = strIn.IndexOf(get_strRead)
+        Dim strDecimalPoint As String = GetMsg(1081S) ' The string mapped as the prefix
+        Dim idxOfStringToStart As Integer = strIn.IndexOf(strDecimalPoint)
         If idxOfStringToStart <> -1 Then
             Dim strFirstPart As String = strIn.Substring(0, idxOfStringToStart)
             Dim strSecondPart As String = strIn.Substring(idxOfStringToStart + 1)
@@ -332,11 +332,11 @@ ERR_SetupVoice:
                 End If
             Next
 
-            str = strFirstPart + get_strRead + strResult
+            str = strFirstPart + strDecimalPoint + strResult
         End If
 
         ' Clean up weird things in the string:
-        str = Replace(str, get_strRead, GetMsg(1073S))
+        str = Replace(str, strDecimalPoint, GetMsg(1073S))
         ' The prefix is replaced only after spacing, because the spacing step finds it by its
         ' text. Dashes and asterisks are then given spoken words.
         str = Replace(str, "-", GetMsg(1204S))
