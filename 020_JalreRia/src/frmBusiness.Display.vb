@@ -130,10 +130,10 @@ Partial Friend Class frmBusiness
         e.DrawFocusRectangle()
         ' Item text is drawn in white over the background drawn above.
         Dim myBrush As SolidBrush = New SolidBrush(Color.White)
-        e.Graphics.DrawString(DirectCast(lltINTBase, ListBox).Items(e.Index), e.Font, myBrush, New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+        e.Graphics.DrawString(lltINTBase.Items(e.Index), e.Font, myBrush, New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
         ' Each redraw selects the top visible item, so scrolling the list also changes its
         ' selection.
-        DirectCast(lltINTBase, ListBox).SelectedIndex = DirectCast(lltINTBase, ListBox).TopIndex
+        lltINTBase.SelectedIndex = lltINTBase.TopIndex
     End Sub
 
     Private Sub lltPMTMode_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles lltPMTMode.DrawItem
@@ -141,8 +141,8 @@ Partial Friend Class frmBusiness
         e.DrawBackground()
         e.DrawFocusRectangle()
         Dim myBrush As SolidBrush = New SolidBrush(Color.White)
-        e.Graphics.DrawString(DirectCast(lltPMTMode, ListBox).Items(e.Index), e.Font, myBrush, New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
-        DirectCast(lltPMTMode, ListBox).SelectedIndex = DirectCast(lltPMTMode, ListBox).TopIndex
+        e.Graphics.DrawString(lltPMTMode.Items(e.Index), e.Font, myBrush, New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+        lltPMTMode.SelectedIndex = lltPMTMode.TopIndex
     End Sub
 
     Private Sub lltOddPeriod_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles lltOddPeriod.DrawItem
@@ -150,7 +150,7 @@ Partial Friend Class frmBusiness
         e.DrawBackground()
         e.DrawFocusRectangle()
         Dim myBrush As SolidBrush = New SolidBrush(Color.White)
-        e.Graphics.DrawString(DirectCast(lltOddPeriod, ListBox).Items(e.Index), e.Font, myBrush, New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
-        DirectCast(lltOddPeriod, ListBox).SelectedIndex = DirectCast(lltOddPeriod, ListBox).TopIndex
+        e.Graphics.DrawString(lltOddPeriod.Items(e.Index), e.Font, myBrush, New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+        lltOddPeriod.SelectedIndex = lltOddPeriod.TopIndex
     End Sub
 End Class

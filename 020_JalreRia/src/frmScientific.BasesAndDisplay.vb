@@ -236,11 +236,11 @@ Partial Friend Class frmScientific
 		eventArgs.DrawBackground()
 		eventArgs.DrawFocusRectangle()
 		Dim b As New System.Drawing.SolidBrush(System.Drawing.Color.White)
-		eventArgs.Graphics.DrawString(CStr(CType(lltNumBase, System.Windows.Forms.ListBox).Items(eventArgs.Index)), eventArgs.Font, b, New System.Drawing.RectangleF(eventArgs.Bounds.X, eventArgs.Bounds.Y, eventArgs.Bounds.Width, eventArgs.Bounds.Height))
+		eventArgs.Graphics.DrawString(CStr(lltNumBase.Items(eventArgs.Index)), eventArgs.Font, b, New System.Drawing.RectangleF(eventArgs.Bounds.X, eventArgs.Bounds.Y, eventArgs.Bounds.Width, eventArgs.Bounds.Height))
 		' Every redraw forces the selection to the top visible item, so scrolling the list is what
 		' picks the base.
-		CType(lltNumBase, System.Windows.Forms.ListBox).SelectedIndex = CType(lltNumBase, System.Windows.Forms.ListBox).TopIndex
-		intNewBase = CType(lltNumBase, System.Windows.Forms.ListBox).SelectedIndex
+		lltNumBase.SelectedIndex = lltNumBase.TopIndex
+		intNewBase = lltNumBase.SelectedIndex
 		
 		ResetButtonStatus(intNewBase)
 		' Converts from the last drawn base, then records the new one. A redraw with no change
@@ -393,9 +393,9 @@ Partial Friend Class frmScientific
 		e.DrawBackground()
 		e.DrawFocusRectangle()
 		Dim b As New System.Drawing.SolidBrush(System.Drawing.Color.White)
-        e.Graphics.DrawString(CStr(CType(lltTrigMode, System.Windows.Forms.ListBox).Items(e.Index)), e.Font, b, New System.Drawing.RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+        e.Graphics.DrawString(CStr(lltTrigMode.Items(e.Index)), e.Font, b, New System.Drawing.RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
         ' Same selection rule as the number base list, with no conversion.
-        CType(lltTrigMode, System.Windows.Forms.ListBox).SelectedIndex = CType(lltTrigMode, System.Windows.Forms.ListBox).TopIndex
+        lltTrigMode.SelectedIndex = lltTrigMode.TopIndex
 	End Sub
 	
 End Class

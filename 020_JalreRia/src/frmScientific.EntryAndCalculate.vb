@@ -504,7 +504,7 @@ Partial Friend Class frmScientific
         ' for display, and newValue is read back from the converted text.
         If intNewBase <> 1 Then
             Call ConvertBWNumBases(1, intNewBase, strNewValue)
-            newValue = CDbl(ConvertToDouble(strNewValue))
+            newValue = ConvertToDouble(strNewValue)
         End If
 
         txtDisplay.Text = strNewValue
