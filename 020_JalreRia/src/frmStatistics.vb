@@ -844,7 +844,7 @@ Friend Class frmStatistics
 
         Dim index As Short
         Dim MidCount As Short
-        Dim tempData As Short
+        Dim KeptCount As Short
 
         Count = CShort(lvwData.Items.Count)
         ' Data is used from index 1 to Count and slot 0 is never filled. QuickSort, the median and
@@ -857,25 +857,25 @@ Friend Class frmStatistics
         Sum2 = 0
 
 
-        tempData = 0
+        KeptCount = 0
 
         'Sum the data values and store them in the Data array
         For index = 0 To Count - 1
             ' A value is kept unless it is zero while Ignore 0 is checked. Kept values are packed
-            ' into Data(1..tempData), so the zeros that were skipped never reach the sort.
+            ' into Data(1..KeptCount), so the zeros that were skipped never reach the sort.
             If CDbl(lvwData.Items(index).Text) <> 0 Or cbIgnoreZero.CheckState = CheckState.Unchecked Then
 
                 'store in the data array
-                tempData = CShort(tempData + 1)
-                Data(tempData) = CDbl(lvwData.Items(index).Text)
-                Sum = Sum + Data(tempData)
-                Sum2 = Sum2 + (Data(tempData) * Data(tempData))
+                KeptCount = CShort(KeptCount + 1)
+                Data(KeptCount) = CDbl(lvwData.Items(index).Text)
+                Sum = Sum + Data(KeptCount)
+                Sum2 = Sum2 + (Data(KeptCount) * Data(KeptCount))
             End If
         Next
 
         ' From here on, Count is the number of kept values, not the list length. Every later
         ' statistic divides by this figure, including the list-2 proportions.
-        Count = tempData
+        Count = KeptCount
 
         ' Find the anverage of the data set
         Dim Average As Double
