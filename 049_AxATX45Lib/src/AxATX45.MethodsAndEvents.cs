@@ -347,11 +347,11 @@ namespace AxATX45Lib
             {
                 // The cast is needed because Delegate.Combine returns the base Delegate type. It
                 // always succeeds here because both operands share the event's handler type.
-                this.j = ((_DATX45Events_DropFileEventHandler)(System.Delegate.Combine(this.j, value)));
+                this.dropFileHandler = ((_DATX45Events_DropFileEventHandler)(System.Delegate.Combine(this.dropFileHandler, value)));
             }
             remove
             {
-                this.j = ((_DATX45Events_DropFileEventHandler)(System.Delegate.Remove(this.j, value)));
+                this.dropFileHandler = ((_DATX45Events_DropFileEventHandler)(System.Delegate.Remove(this.dropFileHandler, value)));
             }
         }
         
@@ -359,11 +359,11 @@ namespace AxATX45Lib
         {
             add
             {
-                this.k = ((_DATX45Events_DropFileStartEventHandler)(System.Delegate.Combine(this.k, value)));
+                this.dropFileStartHandler = ((_DATX45Events_DropFileStartEventHandler)(System.Delegate.Combine(this.dropFileStartHandler, value)));
             }
             remove
             {
-                this.k = ((_DATX45Events_DropFileStartEventHandler)(System.Delegate.Remove(this.k, value)));
+                this.dropFileStartHandler = ((_DATX45Events_DropFileStartEventHandler)(System.Delegate.Remove(this.dropFileStartHandler, value)));
             }
         }
         
@@ -371,11 +371,11 @@ namespace AxATX45Lib
         {
             add
             {
-                this.m = ((_DATX45Events_ExternOleActionEventHandler)(System.Delegate.Combine(this.m, value)));
+                this.externOleActionEventHandler = ((_DATX45Events_ExternOleActionEventHandler)(System.Delegate.Combine(this.externOleActionEventHandler, value)));
             }
             remove
             {
-                this.m = ((_DATX45Events_ExternOleActionEventHandler)(System.Delegate.Remove(this.m, value)));
+                this.externOleActionEventHandler = ((_DATX45Events_ExternOleActionEventHandler)(System.Delegate.Remove(this.externOleActionEventHandler, value)));
             }
         }
         
@@ -383,11 +383,11 @@ namespace AxATX45Lib
         {
             add
             {
-                this.o = ((_DATX45Events_KeyDownEventHandler)(System.Delegate.Combine(this.o, value)));
+                this.keyDownEventHandler = ((_DATX45Events_KeyDownEventHandler)(System.Delegate.Combine(this.keyDownEventHandler, value)));
             }
             remove
             {
-                this.o = ((_DATX45Events_KeyDownEventHandler)(System.Delegate.Remove(this.o, value)));
+                this.keyDownEventHandler = ((_DATX45Events_KeyDownEventHandler)(System.Delegate.Remove(this.keyDownEventHandler, value)));
             }
         }
         
@@ -395,11 +395,11 @@ namespace AxATX45Lib
         {
             add
             {
-                this.p = ((_DATX45Events_KeyPressEventHandler)(System.Delegate.Combine(this.p, value)));
+                this.keyPressEventHandler = ((_DATX45Events_KeyPressEventHandler)(System.Delegate.Combine(this.keyPressEventHandler, value)));
             }
             remove
             {
-                this.p = ((_DATX45Events_KeyPressEventHandler)(System.Delegate.Remove(this.p, value)));
+                this.keyPressEventHandler = ((_DATX45Events_KeyPressEventHandler)(System.Delegate.Remove(this.keyPressEventHandler, value)));
             }
         }
         
@@ -407,11 +407,11 @@ namespace AxATX45Lib
         {
             add
             {
-                this.q = ((_DATX45Events_KeyUpEventHandler)(System.Delegate.Combine(this.q, value)));
+                this.keyUpEventHandler = ((_DATX45Events_KeyUpEventHandler)(System.Delegate.Combine(this.keyUpEventHandler, value)));
             }
             remove
             {
-                this.q = ((_DATX45Events_KeyUpEventHandler)(System.Delegate.Remove(this.q, value)));
+                this.keyUpEventHandler = ((_DATX45Events_KeyUpEventHandler)(System.Delegate.Remove(this.keyUpEventHandler, value)));
             }
         }
         
@@ -419,11 +419,11 @@ namespace AxATX45Lib
         {
             add
             {
-                this.r = ((_DATX45Events_MouseDownEventHandler)(System.Delegate.Combine(this.r, value)));
+                this.mouseDownEventHandler = ((_DATX45Events_MouseDownEventHandler)(System.Delegate.Combine(this.mouseDownEventHandler, value)));
             }
             remove
             {
-                this.r = ((_DATX45Events_MouseDownEventHandler)(System.Delegate.Remove(this.r, value)));
+                this.mouseDownEventHandler = ((_DATX45Events_MouseDownEventHandler)(System.Delegate.Remove(this.mouseDownEventHandler, value)));
             }
         }
         
@@ -431,11 +431,11 @@ namespace AxATX45Lib
         {
             add
             {
-                this.s = ((_DATX45Events_MouseMoveEventHandler)(System.Delegate.Combine(this.s, value)));
+                this.mouseMoveEventHandler = ((_DATX45Events_MouseMoveEventHandler)(System.Delegate.Combine(this.mouseMoveEventHandler, value)));
             }
             remove
             {
-                this.s = ((_DATX45Events_MouseMoveEventHandler)(System.Delegate.Remove(this.s, value)));
+                this.mouseMoveEventHandler = ((_DATX45Events_MouseMoveEventHandler)(System.Delegate.Remove(this.mouseMoveEventHandler, value)));
             }
         }
         
@@ -443,11 +443,11 @@ namespace AxATX45Lib
         {
             add
             {
-                this.t = ((_DATX45Events_MouseUpEventHandler)(System.Delegate.Combine(this.t, value)));
+                this.mouseUpEventHandler = ((_DATX45Events_MouseUpEventHandler)(System.Delegate.Combine(this.mouseUpEventHandler, value)));
             }
             remove
             {
-                this.t = ((_DATX45Events_MouseUpEventHandler)(System.Delegate.Remove(this.t, value)));
+                this.mouseUpEventHandler = ((_DATX45Events_MouseUpEventHandler)(System.Delegate.Remove(this.mouseUpEventHandler, value)));
             }
         }
         
@@ -455,11 +455,11 @@ namespace AxATX45Lib
         {
             add
             {
-                this.u = ((_DATX45Events_PrintEndPageEventHandler)(System.Delegate.Combine(this.u, value)));
+                this.printEndPageHandler = ((_DATX45Events_PrintEndPageEventHandler)(System.Delegate.Combine(this.printEndPageHandler, value)));
             }
             remove
             {
-                this.u = ((_DATX45Events_PrintEndPageEventHandler)(System.Delegate.Remove(this.u, value)));
+                this.printEndPageHandler = ((_DATX45Events_PrintEndPageEventHandler)(System.Delegate.Remove(this.printEndPageHandler, value)));
             }
         }
         
@@ -467,11 +467,11 @@ namespace AxATX45Lib
         {
             add
             {
-                this.v = ((_DATX45Events_PrintStartPageEventHandler)(System.Delegate.Combine(this.v, value)));
+                this.printStartPageHandler = ((_DATX45Events_PrintStartPageEventHandler)(System.Delegate.Combine(this.printStartPageHandler, value)));
             }
             remove
             {
-                this.v = ((_DATX45Events_PrintStartPageEventHandler)(System.Delegate.Remove(this.v, value)));
+                this.printStartPageHandler = ((_DATX45Events_PrintStartPageEventHandler)(System.Delegate.Remove(this.printStartPageHandler, value)));
             }
         }
         
@@ -479,11 +479,11 @@ namespace AxATX45Lib
         {
             add
             {
-                this.w = ((_DATX45Events_PrintThisPageEventHandler)(System.Delegate.Combine(this.w, value)));
+                this.printThisPageHandler = ((_DATX45Events_PrintThisPageEventHandler)(System.Delegate.Combine(this.printThisPageHandler, value)));
             }
             remove
             {
-                this.w = ((_DATX45Events_PrintThisPageEventHandler)(System.Delegate.Remove(this.w, value)));
+                this.printThisPageHandler = ((_DATX45Events_PrintThisPageEventHandler)(System.Delegate.Remove(this.printThisPageHandler, value)));
             }
         }
         
@@ -491,11 +491,11 @@ namespace AxATX45Lib
         {
             add
             {
-                this.z = ((_DATX45Events_ATXHScrollClickEventHandler)(System.Delegate.Combine(this.z, value)));
+                this.atxHScrollClickHandler = ((_DATX45Events_ATXHScrollClickEventHandler)(System.Delegate.Combine(this.atxHScrollClickHandler, value)));
             }
             remove
             {
-                this.z = ((_DATX45Events_ATXHScrollClickEventHandler)(System.Delegate.Remove(this.z, value)));
+                this.atxHScrollClickHandler = ((_DATX45Events_ATXHScrollClickEventHandler)(System.Delegate.Remove(this.atxHScrollClickHandler, value)));
             }
         }
         
@@ -503,11 +503,11 @@ namespace AxATX45Lib
         {
             add
             {
-                this.aa = ((_DATX45Events_TagProtectionFaultEventHandler)(System.Delegate.Combine(this.aa, value)));
+                this.tagProtectionFaultHandler = ((_DATX45Events_TagProtectionFaultEventHandler)(System.Delegate.Combine(this.tagProtectionFaultHandler, value)));
             }
             remove
             {
-                this.aa = ((_DATX45Events_TagProtectionFaultEventHandler)(System.Delegate.Remove(this.aa, value)));
+                this.tagProtectionFaultHandler = ((_DATX45Events_TagProtectionFaultEventHandler)(System.Delegate.Remove(this.tagProtectionFaultHandler, value)));
             }
         }
         
@@ -519,11 +519,11 @@ namespace AxATX45Lib
         {
             add
             {
-                this.ab = ((System.EventHandler)(System.Delegate.Combine(this.ab, value)));
+                this.atxHtmlEndParsingHandler = ((System.EventHandler)(System.Delegate.Combine(this.atxHtmlEndParsingHandler, value)));
             }
             remove
             {
-                this.ab = ((System.EventHandler)(System.Delegate.Remove(this.ab, value)));
+                this.atxHtmlEndParsingHandler = ((System.EventHandler)(System.Delegate.Remove(this.atxHtmlEndParsingHandler, value)));
             }
         }
         
@@ -535,11 +535,11 @@ namespace AxATX45Lib
         {
             add
             {
-                this.ac = ((_DATX45Events_ATXHtmlTagEventHandler)(System.Delegate.Combine(this.ac, value)));
+                this.atxHtmlTagHandler = ((_DATX45Events_ATXHtmlTagEventHandler)(System.Delegate.Combine(this.atxHtmlTagHandler, value)));
             }
             remove
             {
-                this.ac = ((_DATX45Events_ATXHtmlTagEventHandler)(System.Delegate.Remove(this.ac, value)));
+                this.atxHtmlTagHandler = ((_DATX45Events_ATXHtmlTagEventHandler)(System.Delegate.Remove(this.atxHtmlTagHandler, value)));
             }
         }
         
@@ -547,11 +547,11 @@ namespace AxATX45Lib
         {
             add
             {
-                this.ad = ((_DATX45Events_ATXRtfTagEventHandler)(System.Delegate.Combine(this.ad, value)));
+                this.atxRtfTagHandler = ((_DATX45Events_ATXRtfTagEventHandler)(System.Delegate.Combine(this.atxRtfTagHandler, value)));
             }
             remove
             {
-                this.ad = ((_DATX45Events_ATXRtfTagEventHandler)(System.Delegate.Remove(this.ad, value)));
+                this.atxRtfTagHandler = ((_DATX45Events_ATXRtfTagEventHandler)(System.Delegate.Remove(this.atxRtfTagHandler, value)));
             }
         }
         
@@ -559,11 +559,11 @@ namespace AxATX45Lib
         {
             add
             {
-                this.ae = ((_DATX45Events_ATXHtmlDeleteUnknownTagEventHandler)(System.Delegate.Combine(this.ae, value)));
+                this.atxHtmlDeleteUnknownTagHandler = ((_DATX45Events_ATXHtmlDeleteUnknownTagEventHandler)(System.Delegate.Combine(this.atxHtmlDeleteUnknownTagHandler, value)));
             }
             remove
             {
-                this.ae = ((_DATX45Events_ATXHtmlDeleteUnknownTagEventHandler)(System.Delegate.Remove(this.ae, value)));
+                this.atxHtmlDeleteUnknownTagHandler = ((_DATX45Events_ATXHtmlDeleteUnknownTagEventHandler)(System.Delegate.Remove(this.atxHtmlDeleteUnknownTagHandler, value)));
             }
         }
         
@@ -571,11 +571,11 @@ namespace AxATX45Lib
         {
             add
             {
-                this.af = ((_DATX45Events_HtmlTagFoundEventHandler)(System.Delegate.Combine(this.af, value)));
+                this.htmlTagFoundHandler = ((_DATX45Events_HtmlTagFoundEventHandler)(System.Delegate.Combine(this.htmlTagFoundHandler, value)));
             }
             remove
             {
-                this.af = ((_DATX45Events_HtmlTagFoundEventHandler)(System.Delegate.Remove(this.af, value)));
+                this.htmlTagFoundHandler = ((_DATX45Events_HtmlTagFoundEventHandler)(System.Delegate.Remove(this.htmlTagFoundHandler, value)));
             }
         }
     }

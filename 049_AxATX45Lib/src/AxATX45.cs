@@ -34,132 +34,132 @@ namespace AxATX45Lib
 		/// Warning 0067 is suppressed around each handler field because the compiler would
 		/// otherwise report it as never used.
 		/// </summary>
-		private _DATX45Events_ATXChangeEventHandler a;
+		private _DATX45Events_ATXChangeEventHandler atxChangeHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_ATXErrorEventHandler b;
+		private _DATX45Events_ATXErrorEventHandler atxErrorHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_ATXGetEventHandler d;
+		private _DATX45Events_ATXGetEventHandler atxGetHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_ATXPutEventHandler f;
+		private _DATX45Events_ATXPutEventHandler atxPutHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_ATXVScrollClickEventHandler g;
+		private _DATX45Events_ATXVScrollClickEventHandler atxVScrollClickHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private System.EventHandler h;
+		private System.EventHandler clickEventHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private System.EventHandler i;
+		private System.EventHandler dblClickHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_DropFileEventHandler j;
+		private _DATX45Events_DropFileEventHandler dropFileHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_DropFileStartEventHandler k;
+		private _DATX45Events_DropFileStartEventHandler dropFileStartHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_ExternOleActionEventHandler m;
+		private _DATX45Events_ExternOleActionEventHandler externOleActionEventHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_KeyDownEventHandler o;
+		private _DATX45Events_KeyDownEventHandler keyDownEventHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_KeyPressEventHandler p;
+		private _DATX45Events_KeyPressEventHandler keyPressEventHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_KeyUpEventHandler q;
+		private _DATX45Events_KeyUpEventHandler keyUpEventHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_MouseDownEventHandler r;
+		private _DATX45Events_MouseDownEventHandler mouseDownEventHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_MouseMoveEventHandler s;
+		private _DATX45Events_MouseMoveEventHandler mouseMoveEventHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_MouseUpEventHandler t;
+		private _DATX45Events_MouseUpEventHandler mouseUpEventHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_PrintEndPageEventHandler u;
+		private _DATX45Events_PrintEndPageEventHandler printEndPageHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_PrintStartPageEventHandler v;
+		private _DATX45Events_PrintStartPageEventHandler printStartPageHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_PrintThisPageEventHandler w;
+		private _DATX45Events_PrintThisPageEventHandler printThisPageHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_ATXHScrollClickEventHandler z;
+		private _DATX45Events_ATXHScrollClickEventHandler atxHScrollClickHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_TagProtectionFaultEventHandler aa;
+		private _DATX45Events_TagProtectionFaultEventHandler tagProtectionFaultHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private System.EventHandler ab;
+		private System.EventHandler atxHtmlEndParsingHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_ATXHtmlTagEventHandler ac;
+		private _DATX45Events_ATXHtmlTagEventHandler atxHtmlTagHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_ATXRtfTagEventHandler ad;
+		private _DATX45Events_ATXRtfTagEventHandler atxRtfTagHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_ATXHtmlDeleteUnknownTagEventHandler ae;
+		private _DATX45Events_ATXHtmlDeleteUnknownTagEventHandler atxHtmlDeleteUnknownTagHandler;
 #pragma warning restore 0067
 
 
 #pragma warning disable 0067
-		private _DATX45Events_HtmlTagFoundEventHandler af;
+		private _DATX45Events_HtmlTagFoundEventHandler htmlTagFoundHandler;
 #pragma warning restore 0067
 
 		#endregion // Event delegates

@@ -1113,41 +1113,41 @@ namespace AxATX45Lib
         /// </summary>
         internal void RaiseOnATXChange(object sender, _DATX45Events_ATXChangeEvent e) 
         {
-            if ((this.a != null)) 
+            if ((this.atxChangeHandler != null)) 
             {
-                this.a(sender, e);
+                this.atxChangeHandler(sender, e);
             }
         }
 
         internal void RaiseOnATXError(object sender, _DATX45Events_ATXErrorEvent e) 
         {
-            if ((this.b != null)) 
+            if ((this.atxErrorHandler != null)) 
             {
-                this.b(sender, e);
+                this.atxErrorHandler(sender, e);
             }
         }
 
         internal void RaiseOnATXGet(object sender, _DATX45Events_ATXGetEvent e) 
         {
-            if ((this.d != null)) 
+            if ((this.atxGetHandler != null)) 
             {
-                this.d(sender, e);
+                this.atxGetHandler(sender, e);
             }
         }
 
         internal void RaiseOnATXPut(object sender, _DATX45Events_ATXPutEvent e) 
         {
-            if ((this.f != null)) 
+            if ((this.atxPutHandler != null)) 
             {
-                this.f(sender, e);
+                this.atxPutHandler(sender, e);
             }
         }
 
         internal void RaiseOnATXVScrollClick(object sender, _DATX45Events_ATXVScrollClickEvent e) 
         {
-            if ((this.g != null)) 
+            if ((this.atxVScrollClickHandler != null)) 
             {
-                this.g(sender, e);
+                this.atxVScrollClickHandler(sender, e);
             }
         }
 
@@ -1157,129 +1157,129 @@ namespace AxATX45Lib
         /// </summary>
         internal void RaiseOnClickEvent(object sender, System.EventArgs e) 
         {
-            if ((this.h != null)) 
+            if ((this.clickEventHandler != null)) 
             {
-                this.h(sender, e);
+                this.clickEventHandler(sender, e);
             }
         }
 
         internal void RaiseOnDblClick(object sender, System.EventArgs e) 
         {
-            if ((this.i != null)) 
+            if ((this.dblClickHandler != null)) 
             {
-                this.i(sender, e);
+                this.dblClickHandler(sender, e);
             }
         }
 
         internal void RaiseOnDropFile(object sender, _DATX45Events_DropFileEvent e) 
         {
-            if ((this.j != null)) 
+            if ((this.dropFileHandler != null)) 
             {
-                this.j(sender, e);
+                this.dropFileHandler(sender, e);
             }
         }
 
         internal void RaiseOnDropFileStart(object sender, _DATX45Events_DropFileStartEvent e) 
         {
-            if ((this.k != null)) 
+            if ((this.dropFileStartHandler != null)) 
             {
-                this.k(sender, e);
+                this.dropFileStartHandler(sender, e);
             }
         }
 
         internal void RaiseOnExternOleActionEvent(object sender, _DATX45Events_ExternOleActionEvent e) 
         {
-            if ((this.m != null)) 
+            if ((this.externOleActionEventHandler != null)) 
             {
-                this.m(sender, e);
+                this.externOleActionEventHandler(sender, e);
             }
         }
 
         internal void RaiseOnKeyDownEvent(object sender, _DATX45Events_KeyDownEvent e) 
         {
-            if ((this.o != null)) 
+            if ((this.keyDownEventHandler != null)) 
             {
-                this.o(sender, e);
+                this.keyDownEventHandler(sender, e);
             }
         }
 
         internal void RaiseOnKeyPressEvent(object sender, _DATX45Events_KeyPressEvent e) 
         {
-            if ((this.p != null)) 
+            if ((this.keyPressEventHandler != null)) 
             {
-                this.p(sender, e);
+                this.keyPressEventHandler(sender, e);
             }
         }
 
         internal void RaiseOnKeyUpEvent(object sender, _DATX45Events_KeyUpEvent e) 
         {
-            if ((this.q != null)) 
+            if ((this.keyUpEventHandler != null)) 
             {
-                this.q(sender, e);
+                this.keyUpEventHandler(sender, e);
             }
         }
 
         internal void RaiseOnMouseDownEvent(object sender, _DATX45Events_MouseDownEvent e) 
         {
-            if ((this.r != null)) 
+            if ((this.mouseDownEventHandler != null)) 
             {
-                this.r(sender, e);
+                this.mouseDownEventHandler(sender, e);
             }
         }
 
         internal void RaiseOnMouseMoveEvent(object sender, _DATX45Events_MouseMoveEvent e) 
         {
-            if ((this.s != null)) 
+            if ((this.mouseMoveEventHandler != null)) 
             {
-                this.s(sender, e);
+                this.mouseMoveEventHandler(sender, e);
             }
         }
 
         internal void RaiseOnMouseUpEvent(object sender, _DATX45Events_MouseUpEvent e) 
         {
-            if ((this.t != null)) 
+            if ((this.mouseUpEventHandler != null)) 
             {
-                this.t(sender, e);
+                this.mouseUpEventHandler(sender, e);
             }
         }
 
         internal void RaiseOnPrintEndPage(object sender, _DATX45Events_PrintEndPageEvent e) 
         {
-            if ((this.u != null)) 
+            if ((this.printEndPageHandler != null)) 
             {
-                this.u(sender, e);
+                this.printEndPageHandler(sender, e);
             }
         }
 
         internal void RaiseOnPrintStartPage(object sender, _DATX45Events_PrintStartPageEvent e) 
         {
-            if ((this.v != null)) 
+            if ((this.printStartPageHandler != null)) 
             {
-                this.v(sender, e);
+                this.printStartPageHandler(sender, e);
             }
         }
 
         internal void RaiseOnPrintThisPage(object sender, _DATX45Events_PrintThisPageEvent e) 
         {
-            if ((this.w != null)) 
+            if ((this.printThisPageHandler != null)) 
             {
-                this.w(sender, e);
+                this.printThisPageHandler(sender, e);
             }
         }
 
         internal void RaiseOnATXHScrollClick(object sender, _DATX45Events_ATXHScrollClickEvent e) 
         {
-            if ((this.z != null)) 
+            if ((this.atxHScrollClickHandler != null)) 
             {
-                this.z(sender, e);
+                this.atxHScrollClickHandler(sender, e);
             }
         }
 
         internal void RaiseOnTagProtectionFault(object sender, _DATX45Events_TagProtectionFaultEvent e) 
         {
-            if ((this.aa != null)) 
+            if ((this.tagProtectionFaultHandler != null)) 
             {
-                this.aa(sender, e);
+                this.tagProtectionFaultHandler(sender, e);
             }
         }
 
@@ -1288,41 +1288,41 @@ namespace AxATX45Lib
         /// </summary>
         internal void RaiseOnATXHtmlEndParsing(object sender, System.EventArgs e) 
         {
-            if ((this.ab != null)) 
+            if ((this.atxHtmlEndParsingHandler != null)) 
             {
-                this.ab(sender, e);
+                this.atxHtmlEndParsingHandler(sender, e);
             }
         }
 
         internal void RaiseOnATXHtmlTag(object sender, _DATX45Events_ATXHtmlTagEvent e) 
         {
-            if ((this.ac != null)) 
+            if ((this.atxHtmlTagHandler != null)) 
             {
-                this.ac(sender, e);
+                this.atxHtmlTagHandler(sender, e);
             }
         }
 
         internal void RaiseOnATXRtfTag(object sender, _DATX45Events_ATXRtfTagEvent e) 
         {
-            if ((this.ad != null)) 
+            if ((this.atxRtfTagHandler != null)) 
             {
-                this.ad(sender, e);
+                this.atxRtfTagHandler(sender, e);
             }
         }
 
         internal void RaiseOnATXHtmlDeleteUnknownTag(object sender, _DATX45Events_ATXHtmlDeleteUnknownTagEvent e) 
         {
-            if ((this.ae != null)) 
+            if ((this.atxHtmlDeleteUnknownTagHandler != null)) 
             {
-                this.ae(sender, e);
+                this.atxHtmlDeleteUnknownTagHandler(sender, e);
             }
         }
 
         internal void RaiseOnHtmlTagFound(object sender, _DATX45Events_HtmlTagFoundEvent e) 
         {
-            if ((this.af != null)) 
+            if ((this.htmlTagFoundHandler != null)) 
             {
-                this.af(sender, e);
+                this.htmlTagFoundHandler(sender, e);
             }
         }
     }

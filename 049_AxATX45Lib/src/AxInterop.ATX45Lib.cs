@@ -618,7 +618,7 @@ namespace AxATX45Lib {
         /// </summary>
         public event _DATX45Events_ATXChangeEventHandler ATXChange {
             add {
-                _DATX45Events_ATXChangeEventHandler current = a;
+                _DATX45Events_ATXChangeEventHandler current = atxChangeHandler;
                 _DATX45Events_ATXChangeEventHandler prev;
                 do {
                     prev = current;
@@ -634,14 +634,14 @@ namespace AxATX45Lib {
                     // fresh read. For example, thread one reads a list with one handler while
                     // thread two stores a list with two; thread one's exchange fails, and it
                     // retries from the two-handler list, ending with three.
-                    current = System.Threading.Interlocked.CompareExchange(ref a, combined, prev);
+                    current = System.Threading.Interlocked.CompareExchange(ref atxChangeHandler, combined, prev);
                 }
                 while ((current != prev));
             }
             // Removal follows the same retry pattern as add, so concurrent unsubscribes and
             // subscribes do not lose each other's changes.
             remove {
-                _DATX45Events_ATXChangeEventHandler current = a;
+                _DATX45Events_ATXChangeEventHandler current = atxChangeHandler;
                 _DATX45Events_ATXChangeEventHandler prev;
                 do {
                     prev = current;
@@ -650,7 +650,7 @@ namespace AxATX45Lib {
                     // at once and nothing changes. Removing the only remaining handler yields
                     // null, so readers of the list must expect null.
                     _DATX45Events_ATXChangeEventHandler removed = ((_DATX45Events_ATXChangeEventHandler)(System.Delegate.Remove(prev, value)));
-                    current = System.Threading.Interlocked.CompareExchange(ref a, removed, prev);
+                    current = System.Threading.Interlocked.CompareExchange(ref atxChangeHandler, removed, prev);
                 }
                 while ((current != prev));
             }
@@ -662,22 +662,22 @@ namespace AxATX45Lib {
         /// </summary>
         public event _DATX45Events_ATXErrorEventHandler ATXError {
             add {
-                _DATX45Events_ATXErrorEventHandler current = b;
+                _DATX45Events_ATXErrorEventHandler current = atxErrorHandler;
                 _DATX45Events_ATXErrorEventHandler prev;
                 do {
                     prev = current;
                     _DATX45Events_ATXErrorEventHandler combined = ((_DATX45Events_ATXErrorEventHandler)(System.Delegate.Combine(prev, value)));
-                    current = System.Threading.Interlocked.CompareExchange(ref b, combined, prev);
+                    current = System.Threading.Interlocked.CompareExchange(ref atxErrorHandler, combined, prev);
                 }
                 while ((current != prev));
             }
             remove {
-                _DATX45Events_ATXErrorEventHandler current = b;
+                _DATX45Events_ATXErrorEventHandler current = atxErrorHandler;
                 _DATX45Events_ATXErrorEventHandler prev;
                 do {
                     prev = current;
                     _DATX45Events_ATXErrorEventHandler removed = ((_DATX45Events_ATXErrorEventHandler)(System.Delegate.Remove(prev, value)));
-                    current = System.Threading.Interlocked.CompareExchange(ref b, removed, prev);
+                    current = System.Threading.Interlocked.CompareExchange(ref atxErrorHandler, removed, prev);
                 }
                 while ((current != prev));
             }
@@ -689,22 +689,22 @@ namespace AxATX45Lib {
         /// </summary>
         public event _DATX45Events_ATXGetEventHandler ATXGet {
             add {
-                _DATX45Events_ATXGetEventHandler current = d;
+                _DATX45Events_ATXGetEventHandler current = atxGetHandler;
                 _DATX45Events_ATXGetEventHandler prev;
                 do {
                     prev = current;
                     _DATX45Events_ATXGetEventHandler combined = ((_DATX45Events_ATXGetEventHandler)(System.Delegate.Combine(prev, value)));
-                    current = System.Threading.Interlocked.CompareExchange(ref d, combined, prev);
+                    current = System.Threading.Interlocked.CompareExchange(ref atxGetHandler, combined, prev);
                 }
                 while ((current != prev));
             }
             remove {
-                _DATX45Events_ATXGetEventHandler current = d;
+                _DATX45Events_ATXGetEventHandler current = atxGetHandler;
                 _DATX45Events_ATXGetEventHandler prev;
                 do {
                     prev = current;
                     _DATX45Events_ATXGetEventHandler removed = ((_DATX45Events_ATXGetEventHandler)(System.Delegate.Remove(prev, value)));
-                    current = System.Threading.Interlocked.CompareExchange(ref d, removed, prev);
+                    current = System.Threading.Interlocked.CompareExchange(ref atxGetHandler, removed, prev);
                 }
                 while ((current != prev));
             }
@@ -716,22 +716,22 @@ namespace AxATX45Lib {
         /// </summary>
         public event _DATX45Events_ATXPutEventHandler ATXPut {
             add {
-                _DATX45Events_ATXPutEventHandler current = f;
+                _DATX45Events_ATXPutEventHandler current = atxPutHandler;
                 _DATX45Events_ATXPutEventHandler prev;
                 do {
                     prev = current;
                     _DATX45Events_ATXPutEventHandler combined = ((_DATX45Events_ATXPutEventHandler)(System.Delegate.Combine(prev, value)));
-                    current = System.Threading.Interlocked.CompareExchange(ref f, combined, prev);
+                    current = System.Threading.Interlocked.CompareExchange(ref atxPutHandler, combined, prev);
                 }
                 while ((current != prev));
             }
             remove {
-                _DATX45Events_ATXPutEventHandler current = f;
+                _DATX45Events_ATXPutEventHandler current = atxPutHandler;
                 _DATX45Events_ATXPutEventHandler prev;
                 do {
                     prev = current;
                     _DATX45Events_ATXPutEventHandler removed = ((_DATX45Events_ATXPutEventHandler)(System.Delegate.Remove(prev, value)));
-                    current = System.Threading.Interlocked.CompareExchange(ref f, removed, prev);
+                    current = System.Threading.Interlocked.CompareExchange(ref atxPutHandler, removed, prev);
                 }
                 while ((current != prev));
             }
@@ -743,22 +743,22 @@ namespace AxATX45Lib {
         /// </summary>
         public event _DATX45Events_ATXVScrollClickEventHandler ATXVScrollClick {
             add {
-                _DATX45Events_ATXVScrollClickEventHandler current = g;
+                _DATX45Events_ATXVScrollClickEventHandler current = atxVScrollClickHandler;
                 _DATX45Events_ATXVScrollClickEventHandler prev;
                 do {
                     prev = current;
                     _DATX45Events_ATXVScrollClickEventHandler combined = ((_DATX45Events_ATXVScrollClickEventHandler)(System.Delegate.Combine(prev, value)));
-                    current = System.Threading.Interlocked.CompareExchange(ref g, combined, prev);
+                    current = System.Threading.Interlocked.CompareExchange(ref atxVScrollClickHandler, combined, prev);
                 }
                 while ((current != prev));
             }
             remove {
-                _DATX45Events_ATXVScrollClickEventHandler current = g;
+                _DATX45Events_ATXVScrollClickEventHandler current = atxVScrollClickHandler;
                 _DATX45Events_ATXVScrollClickEventHandler prev;
                 do {
                     prev = current;
                     _DATX45Events_ATXVScrollClickEventHandler removed = ((_DATX45Events_ATXVScrollClickEventHandler)(System.Delegate.Remove(prev, value)));
-                    current = System.Threading.Interlocked.CompareExchange(ref g, removed, prev);
+                    current = System.Threading.Interlocked.CompareExchange(ref atxVScrollClickHandler, removed, prev);
                 }
                 while ((current != prev));
             }
@@ -770,22 +770,22 @@ namespace AxATX45Lib {
         /// </summary>
         public event System.EventHandler ClickEvent {
             add {
-                System.EventHandler current = h;
+                System.EventHandler current = clickEventHandler;
                 System.EventHandler prev;
                 do {
                     prev = current;
                     System.EventHandler combined = ((System.EventHandler)(System.Delegate.Combine(prev, value)));
-                    current = System.Threading.Interlocked.CompareExchange(ref h, combined, prev);
+                    current = System.Threading.Interlocked.CompareExchange(ref clickEventHandler, combined, prev);
                 }
                 while ((current != prev));
             }
             remove {
-                System.EventHandler current = h;
+                System.EventHandler current = clickEventHandler;
                 System.EventHandler prev;
                 do {
                     prev = current;
                     System.EventHandler removed = ((System.EventHandler)(System.Delegate.Remove(prev, value)));
-                    current = System.Threading.Interlocked.CompareExchange(ref h, removed, prev);
+                    current = System.Threading.Interlocked.CompareExchange(ref clickEventHandler, removed, prev);
                 }
                 while ((current != prev));
             }
@@ -797,22 +797,22 @@ namespace AxATX45Lib {
         /// </summary>
         public event System.EventHandler DblClick {
             add {
-                System.EventHandler current = i;
+                System.EventHandler current = dblClickHandler;
                 System.EventHandler prev;
                 do {
                     prev = current;
                     System.EventHandler combined = ((System.EventHandler)(System.Delegate.Combine(prev, value)));
-                    current = System.Threading.Interlocked.CompareExchange(ref i, combined, prev);
+                    current = System.Threading.Interlocked.CompareExchange(ref dblClickHandler, combined, prev);
                 }
                 while ((current != prev));
             }
             remove {
-                System.EventHandler current = i;
+                System.EventHandler current = dblClickHandler;
                 System.EventHandler prev;
                 do {
                     prev = current;
                     System.EventHandler removed = ((System.EventHandler)(System.Delegate.Remove(prev, value)));
-                    current = System.Threading.Interlocked.CompareExchange(ref i, removed, prev);
+                    current = System.Threading.Interlocked.CompareExchange(ref dblClickHandler, removed, prev);
                 }
                 while ((current != prev));
             }
