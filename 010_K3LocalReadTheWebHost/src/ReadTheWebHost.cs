@@ -541,7 +541,7 @@ namespace K3LocalReadTheWebHost
                 return string.Empty;
             }
 
-            //CORE-28834 - If the message contains Unicode, the byte count will be different to the string length (because one character can comprise multiple bytes).
+            //If the message contains Unicode, the byte count will be different to the string length (because one character can comprise multiple bytes).
             //To ensure consistent behaviour, don't base logic on a string length, use the byteCount instead.
             string str = Encoding.UTF8.GetString(bytes, 0, byteCount);
 
