@@ -54,10 +54,10 @@ namespace K3LocalReadTheWebHost
             _maxFailedConnections = Settings.Default.MaximumFailedConnections;
 
             //     if service port has been set
-            var svcPriv = ApplicationSettingsHelper.K3ServicePort;
-            if (svcPriv > 0)
+            var svcPort = ApplicationSettingsHelper.K3ServicePort;
+            if (svcPort > 0)
             {
-                _k3AppServicePort = svcPriv;
+                _k3AppServicePort = svcPort;
             }
             //     if RTWh port has been set
             var rtwPort = ApplicationSettingsHelper.K3RtwHostPort;
@@ -364,9 +364,9 @@ namespace K3LocalReadTheWebHost
                 location = ApplicationSettingsHelper.DebugK3Location;
             }
 
-            foreach (var key2 in hives)
+            foreach (var hive in hives)
             {
-                key2.Close();
+                hive.Close();
             }
 
             return location;
@@ -388,12 +388,12 @@ namespace K3LocalReadTheWebHost
                 }
                 _userAuthReceivedFalse = false;
 
-                var un = string.Empty;
-                var pa = string.Empty;
+                var userName = string.Empty;
+                var password = string.Empty;
                 if (msg.GetRequestDataField("username") != null)
                 {
-                    un = msg.GetRequestDataField("username").ToString();
-                    pa = msg.GetRequestDataField("password").ToString();
+                    userName = msg.GetRequestDataField("username").ToString();
+                    password = msg.GetRequestDataField("password").ToString();
                 }
 
                 var maximumRetries = _authenticationMethod == RtwAuthenticationMethod.NONE
@@ -414,13 +414,13 @@ namespace K3LocalReadTheWebHost
                 }
 
                 Log(LogWriter.LogEventType.INFO, "Starting K3000 from {0}", k3Location);
-                Log(LogWriter.LogEventType.DEBUG, "User {0}", un);
+                Log(LogWriter.LogEventType.DEBUG, "User {0}", userName);
                 k3Process.StartInfo.FileName = k3Location;
                 k3Process.StartInfo.Arguments = 
                     String.Format(
                         "-localreadtheweb{0}{1}", 
-                        String.IsNullOrEmpty(un) ? string.Empty : string.Format(" -user {0}", QuoteArgument(un)),
-                        String.IsNullOrEmpty(pa) ? string.Empty : string.Format(" -pwd {0}", QuoteArgument(pa)));
+                        String.IsNullOrEmpty(userName) ? string.Empty : string.Format(" -user {0}", QuoteArgument(userName)),
+                        String.IsNullOrEmpty(password) ? string.Empty : string.Format(" -pwd {0}", QuoteArgument(password)));
                 k3Process.StartInfo.UseShellExecute = true;
                 k3Process.Start();
                 int waitCounter = 0;
