@@ -563,18 +563,18 @@ namespace K3LocalReadTheWebHost
             {
                 // A full slice is taken while the remainder exceeds dataChunkSize. In the
                 // example, 2,000 splits into 808, 808 and 384.
-                var lastChunkSize = (data.Length - dataOffset) > dataChunkSize
+                var chunkData = (data.Length - dataOffset) > dataChunkSize
                     ? data.Substring(dataOffset, dataChunkSize)
                     : data.Substring(dataOffset);
 
-                dataOffset += lastChunkSize.Length;
+                dataOffset += chunkData.Length;
                 // hasMore is false only on the last chunk.
                 hasMore = dataOffset < data.Length;
 
                 var jo = new JObject();
                 jo.Add("msgId", messageId);
                 jo.Add("hasMore", hasMore);
-                jo.Add("data", lastChunkSize);
+                jo.Add("data", chunkData);
 
                 jsonList.Add(jo);
             }
