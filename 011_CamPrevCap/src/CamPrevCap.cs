@@ -118,10 +118,10 @@ namespace CamPrevCap
 			// and rebuilds it, restarting only if it was running.
 			set	{
 				if (value != _pBox) {
-					bool b = IsRunning;
+					bool wasRunning = IsRunning;
 					CloseInterfaces();
 					_pBox = value;
-					if(b) Start();
+					if(wasRunning) Start();
 				}
 			}
 		}
@@ -682,8 +682,8 @@ namespace CamPrevCap
 		/// </summary>
 		private void SetPinParams(IPin pin, int width, int height, int bpp)
 		{
-			IAMStreamConfig ib = pin as IAMStreamConfig;
-			int hr = ib.GetFormat(out AMMediaType media);
+			IAMStreamConfig videoStreamConfig = pin as IAMStreamConfig;
+			int hr = videoStreamConfig.GetFormat(out AMMediaType media);
 			DsError.ThrowExceptionForHR(hr);
 			try
 			{
@@ -693,7 +693,7 @@ namespace CamPrevCap
 				v.BmiHeader.Height = height;
 				v.BmiHeader.BitCount =(short) bpp;
 				Marshal.StructureToPtr(v, media.formatPtr, false);
-				hr = ib.SetFormat(media);
+				hr = videoStreamConfig.SetFormat(media);
 				DsError.ThrowExceptionForHR(hr);
 			}
 			finally
