@@ -759,32 +759,32 @@ namespace CamPrevCap
 
 						Marshal.Copy(pBuffer, imageIn, 0, (m_imageHeight * m_imageWidth * 2));
 						int jj, ii=0;
-						int valULA, valYA, valUHA, valYHA;
+						int valV, valY0, valU, valY1;
 						int c;
 						// Each 4-byte YUY2 group holds two luma samples sharing one chroma pair
 						// (second and fourth bytes) and yields two pixels, so 640x480 reads 614400
 						// bytes and writes 921600.
 						for(jj=0; jj<imageIn.Length; jj+=4)	{
-							valYA = imageIn[jj];
-							valUHA = imageIn[jj+1];
-							valYHA = imageIn[jj+2];
-							valULA = imageIn[jj+3];
+							valY0 = imageIn[jj];
+							valU = imageIn[jj+1];
+							valY1 = imageIn[jj+2];
+							valV = imageIn[jj+3];
 
-							c = valYA - 16;
-							int noStripeD = valUHA - 128;
-							int noStripeE = valULA - 128;
+							c = valY0 - 16;
+							int d = valU - 128;
+							int e = valV - 128;
 
 							// Fixed-point conversion scaled by 256 with +128 for rounding; bytes
 							// are written blue, green, red, the in-memory order Format24bppRgb
 							// expects.
-							imageOut[ii++] = clip255((298 * c + 516 * noStripeD + 128) >> 8);
-							imageOut[ii++] = clip255((298 * c - 100 * noStripeD - 208 * noStripeE + 128) >> 8);
-							imageOut[ii++] = clip255((298 * c + 409 * noStripeE + 128) >> 8);
-							c = valYHA - 16;
+							imageOut[ii++] = clip255((298 * c + 516 * d + 128) >> 8);
+							imageOut[ii++] = clip255((298 * c - 100 * d - 208 * e + 128) >> 8);
+							imageOut[ii++] = clip255((298 * c + 409 * e + 128) >> 8);
+							c = valY1 - 16;
 
-							imageOut[ii++] = clip255((298 * c + 516 * noStripeD + 128) >> 8);
-							imageOut[ii++] = clip255((298 * c - 100 * noStripeD - 208 * noStripeE + 128) >> 8);
-							imageOut[ii++] = clip255((298 * c + 409 * noStripeE + 128) >> 8);
+							imageOut[ii++] = clip255((298 * c + 516 * d + 128) >> 8);
+							imageOut[ii++] = clip255((298 * c - 100 * d - 208 * e + 128) >> 8);
+							imageOut[ii++] = clip255((298 * c + 409 * e + 128) >> 8);
 						}
 
 						IntPtr iPtr = Marshal.AllocHGlobal(iSizeOut);
