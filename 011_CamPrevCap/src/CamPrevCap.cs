@@ -712,7 +712,6 @@ namespace CamPrevCap
 				IntPtr pBuffer;
 				m_bGotOne = true;
 				pSample.GetPointer(out pBuffer);
-				int iSize = pSample.GetSize();
 				if (pSample.GetSize() > (m_stride*m_videoHeight))
 					throw new Exception("Buffer is wrong size");
 				_bmap = new Bitmap(m_videoWidth, m_videoHeight, m_stride, PixelFormat.Format24bppRgb, pBuffer);
