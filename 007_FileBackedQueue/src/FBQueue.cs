@@ -240,7 +240,7 @@ namespace FileBackedQueue
 
                 BinaryFormatter qFormatter = new BinaryFormatter ();
 
-                foreach (var item in (IEnumerable<T>)((FBQueue<T>)qFormatter.Deserialize (qUnEncryptedStream)))
+                foreach (var item in (FBQueue<T>)qFormatter.Deserialize (qUnEncryptedStream))
                 {
                     base.Enqueue (item);
                 }
