@@ -153,7 +153,7 @@ namespace FileBackedMap
         //stuff for file encryption
         private static byte[] m_EntropyBytes =
         {
-            (byte)(0),(byte)(0), (byte)(0), (byte)(0), (byte)(0), (byte)(0), (byte)(0)
+            0, 0, 0, 0, 0, 0, 0
         };
 
     }
