@@ -55,51 +55,51 @@ namespace VersionedFile
 			s_FileVersionMaps[ m_sMapFileName ] = new FBMap<string, VFileValue>( m_sMapFileName );
 		}
 
-		private int CheckWLVersionNumber() 
+		private int CheckServerVersionNumber() 
 		{
-			int nWLVersion = 0;
+			int nServerVersion = 0;
 			PribeRex.K3000Access lornetixA = PribeRex.K3000Access.GetInstance() ;
 
 			// Offline only when both hold: no server session and the offline session id. Either
 			// alone still queries the server.
 			if( string.IsNullOrEmpty(lornetixA.SessionId) && m_SessionID.Equals( OfflineModeSessionId ) )
 			{
-				return nWLVersion;
+				return nServerVersion;
 			}
 			else
 			{
 				switch( m_VFileType ) 
 				{
 					case VFileType.VFILE_PREFERENCES:
-						nWLVersion = lornetixA.ReadPreferencesVersionNumber( m_UserID );
+						nServerVersion = lornetixA.ReadPreferencesVersionNumber( m_UserID );
 						break;
 					case VFileType.VFILE_WORDLIST:
-						nWLVersion = lornetixA.ReadWordListVersionNumber( m_UserID, m_sItemName );
+						nServerVersion = lornetixA.ReadWordListVersionNumber( m_UserID, m_sItemName );
 						break;
 					case VFileType.VFILE_OCRCORRECTIONS:
-						nWLVersion = lornetixA.ReadOCRCorrectionsVersionNumber( m_UserID );
+						nServerVersion = lornetixA.ReadOCRCorrectionsVersionNumber( m_UserID );
 						break;
 					case VFileType.VFILE_PRONUNCIATION:
-						nWLVersion = lornetixA.ReadVoiceEngineVersionNumber( m_UserID, m_sItemName );
+						nServerVersion = lornetixA.ReadVoiceEngineVersionNumber( m_UserID, m_sItemName );
 						break;
 					case VFileType.VFILE_TOOLBARSET:
 						// Toolbar sets always report version 1, so a download happens only while
 						// the local version is 0.
-						nWLVersion = 1;
+						nServerVersion = 1;
 						break;
 					case VFileType.VFILE_PAGEINFO:
-						nWLVersion = lornetixA.ReadPageInfoVersionNumber( m_UserID );
+						nServerVersion = lornetixA.ReadPageInfoVersionNumber( m_UserID );
 						break;
 					case VFileType.VFILE_MODUITOOLBARSET:
-						nWLVersion = lornetixA.ReadModUIToolbarSetVersionNumber( m_UserID, m_sItemName );
+						nServerVersion = lornetixA.ReadModUIToolbarSetVersionNumber( m_UserID, m_sItemName );
 						break;
 					case VFileType.VFILE_LOCALPAGEINFO:
-						nWLVersion = lornetixA.ReadLocalPageInfoVersionNumber( m_UserID );
+						nServerVersion = lornetixA.ReadLocalPageInfoVersionNumber( m_UserID );
 						break;
 				}
 			}
 
-			return nWLVersion;
+			return nServerVersion;
 		}
 
 		private int CheckLocalVersionNumber() 
@@ -131,15 +131,15 @@ namespace VersionedFile
 				{
 					m_CurVersion = CheckLocalVersionNumber();
 
-					int wordListVersion = CheckWLVersionNumber();
+					int serverVersion = CheckServerVersionNumber();
 
 					// Version 0 means offline or a server reporting 0: the local version is kept
 					// and the file marked dirty for upload.
-					if( wordListVersion == 0 ) // assuming a version number of 0 is only for special local installation.
+					if( serverVersion == 0 ) // assuming a version number of 0 is only for special local installation.
 					{
 						FileVersionMap.Add( m_sFileName, new VFileValue( m_CurVersion /* version*/, (int)m_VFileType, true /*dirty*/ ) );
 					}
-					else if( wordListVersion > m_CurVersion ) 
+					else if( serverVersion > m_CurVersion ) 
 					{
 						PribeRex.K3000Access lornetixA = PribeRex.K3000Access.GetInstance() ;
 						switch( m_VFileType ) 
@@ -196,7 +196,7 @@ namespace VersionedFile
 						// Recorded only after the download returns, so a failed download leaves
 						// the old version in place. E.g. local 3, server 5: fetch, then store 5,
 						// clean.
-						m_CurVersion = wordListVersion;
+						m_CurVersion = serverVersion;
 						FileVersionMap.Add( m_sFileName, new VFileValue( m_CurVersion, (int)m_VFileType, false ) );
 					}
 				}
