@@ -237,22 +237,22 @@ namespace KClientUpdateLogger
             // its prefix decides which field it fills.
             if (request.Arguments.Count >= 13)
             {
-                var condition1 = (request.Arguments.Count >= 13) ? request.Arguments[MIN_ARG_COUNT] : string.Empty;
+                var firstOptionalArg = (request.Arguments.Count >= 13) ? request.Arguments[MIN_ARG_COUNT] : string.Empty;
 
-                if (condition1.StartsWith(FAILURE_REASON_PREAMBLE))
+                if (firstOptionalArg.StartsWith(FAILURE_REASON_PREAMBLE))
                 {
-                    FailureReason = condition1.Replace(FAILURE_REASON_PREAMBLE, string.Empty);
+                    FailureReason = firstOptionalArg.Replace(FAILURE_REASON_PREAMBLE, string.Empty);
                 }
-                if (condition1.StartsWith(ADDITIONAL_INFO_PREABLE))
+                if (firstOptionalArg.StartsWith(ADDITIONAL_INFO_PREABLE))
                 {
-                    AdditionalInformation = condition1.Replace(ADDITIONAL_INFO_PREABLE, string.Empty);
+                    AdditionalInformation = firstOptionalArg.Replace(ADDITIONAL_INFO_PREABLE, string.Empty);
                 }
                 // A fourteenth argument exists only when both optional fields were written, and
                 // then it is always additional information.
-                var condition2 = (request.Arguments.Count == MIN_ARG_COUNT + 2) ? request.Arguments[MIN_ARG_COUNT + 1] : string.Empty;
-                if (condition2.StartsWith(ADDITIONAL_INFO_PREABLE))
+                var secondOptionalArg = (request.Arguments.Count == MIN_ARG_COUNT + 2) ? request.Arguments[MIN_ARG_COUNT + 1] : string.Empty;
+                if (secondOptionalArg.StartsWith(ADDITIONAL_INFO_PREABLE))
                 {
-                    AdditionalInformation = condition2.Replace(ADDITIONAL_INFO_PREABLE, string.Empty);
+                    AdditionalInformation = secondOptionalArg.Replace(ADDITIONAL_INFO_PREABLE, string.Empty);
                 }
             }
         }
