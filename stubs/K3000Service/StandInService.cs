@@ -131,13 +131,13 @@ namespace K3000Stand
             }
             catch (Exception ex)
             {
-                reply = "<s:Fault><faultcode>s:Server</faultcode><faultstring>" + SecurityElement(ex.Message) + "</faultstring></s:Fault>";
+                reply = "<s:Fault><faultcode>s:Server</faultcode><faultstring>" + EscapeXml(ex.Message) + "</faultstring></s:Fault>";
                 status = 500;
             }
             return reply;
         }
 
-        static string SecurityElement(string s)
+        static string EscapeXml(string s)
         {
             return System.Security.SecurityElement.Escape(s);
         }
