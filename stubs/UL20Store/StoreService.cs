@@ -367,9 +367,8 @@ namespace UL20Store
 
         string Upload(Request req)
         {
-            byte[] body = req.Body;
             string boundary = req.Headers["Content-Type"].Split(new[] { "boundary=" }, StringSplitOptions.None)[1];
-            Dictionary<string, byte[]> parts = Multipart(body, boundary);
+            Dictionary<string, byte[]> parts = Multipart(req.Body, boundary);
             string user = Encoding.UTF8.GetString(parts["userMemberId"]);
             FileSystemNode node = new FileSystemNode { ownerMemberId = Encoding.UTF8.GetString(parts["ownerMemberId"]), relativePath = Encoding.UTF8.GetString(parts["relativePath"]) };
             try
