@@ -183,7 +183,7 @@ namespace DirectShowLib
 		public AMMediaType ToMediaType()
 		{
 			VideoInfoHeader v = new VideoInfoHeader();
-			v.AvgTimePerFrame = 10000000 / StandInCamera.FramesPerSecond;
+			v.AvgTimePerFrame = TimeSpan.TicksPerSecond / StandInCamera.FramesPerSecond;
 			v.BmiHeader.Size = 40;
 			v.BmiHeader.Width = Width;
 			v.BmiHeader.Height = Height;
