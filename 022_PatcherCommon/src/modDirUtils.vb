@@ -1,6 +1,6 @@
 Option Strict Off
 Option Explicit On
-' Called by 054, 069 and 089; the folder, version and error-list helpers of the patchers are at the end.
+' Called by the pre-patcher, the patcher and NORREREL; the folder, version and error-list helpers of the patchers are at the end.
 Public Module modDirUtils
 	
 	'A few background routines, including the log file routine and functions to
