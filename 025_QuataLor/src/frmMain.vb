@@ -32,7 +32,7 @@ Friend Class frmMain
             Me.Text = sTitle
         End If
 
-        Size = New System.Drawing.Size(CInt(Screen.PrimaryScreen.Bounds.Width), CInt(Screen.PrimaryScreen.Bounds.Height))
+        Size = New System.Drawing.Size(Screen.PrimaryScreen.Bounds.Width, Screen.PrimaryScreen.Bounds.Height)
         ' The bounds FormClosed saved are read back; the full-screen size stays the default.
         Left = CInt(GetSetting(My.Application.Info.Title, "Settings", "MainLeft", CStr(Left)))
         Top = CInt(GetSetting(My.Application.Info.Title, "Settings", "MainTop", CStr(Top)))
