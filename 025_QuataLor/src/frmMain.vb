@@ -149,13 +149,13 @@ Friend Class frmMain
         ' The zoom range is read again on every page load, and both zoom buttons are re-enabled
         ' against it.
         HTMLCtrl.GetZoomRange(MinZoom, MaxZoom)
-        Dim m_zoom As Short = HTMLCtrl.Zoom
-        If m_zoom > MinZoom Then
+        Dim currentZoom As Short = HTMLCtrl.Zoom
+        If currentZoom > MinZoom Then
             _tbToolbar_Smaller.Enabled = True
         Else
             _tbToolbar_Smaller.Enabled = False
         End If
-        If m_zoom < MaxZoom Then
+        If currentZoom < MaxZoom Then
             _tbToolbar_Bigger.Enabled = True
         Else
             _tbToolbar_Bigger.Enabled = False
