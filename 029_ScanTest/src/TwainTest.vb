@@ -53,7 +53,7 @@ Friend Class TwainTest
 	End Sub
 	
 	Sub BW_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BW.Click
-		Twain.PixelType = 0
+		Twain.PixelType = TWAININTERFACELib.enumPixelType.BW
 		UncheckAll()
 		BW.Checked = True
 	End Sub
@@ -67,7 +67,7 @@ Friend Class TwainTest
 	End Sub
 	
 	Sub ColorMenu_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ColorMenu.Click
-		Twain.PixelType = 2
+		Twain.PixelType = TWAININTERFACELib.enumPixelType.TrueColor
 		UncheckAll()
 		ColorMenu.Checked = True
 	End Sub
@@ -97,7 +97,7 @@ Friend Class TwainTest
 	End Sub
 	
 	Sub Grayscale_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Grayscale.Click
-		Twain.PixelType = 1
+		Twain.PixelType = TWAININTERFACELib.enumPixelType.Gray256
 		UncheckAll()
 		Grayscale.Checked = True
 	End Sub
