@@ -229,18 +229,18 @@ Friend Class TwainTest
 		' handler without a message.
 		On Error GoTo GetFileError
 		OpenDlgOpen.ShowDialog()
-		Dim _System_obj As Object
-		_System_obj = CreateObject("TWAINInterface.STIInterface", "")
-		_System_obj.RegisterSTILaunch(OpenDlgOpen.FileName, OpenDlgOpen.FileName)
+		Dim objSTI As Object
+		objSTI = CreateObject("TWAINInterface.STIInterface", "")
+		objSTI.RegisterSTILaunch(OpenDlgOpen.FileName, OpenDlgOpen.FileName)
 GetFileError: 
 	End Sub
 	
 	Sub STIUnregister_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles STIUnregister.Click
 		On Error GoTo GetFileError
 		OpenDlgOpen.ShowDialog()
-		Dim _System_obj As Object
-		_System_obj = CreateObject("TWAINInterface.STIInterface", "")
-		_System_obj.UnregisterSTILaunch(OpenDlgOpen.FileName)
+		Dim objSTI As Object
+		objSTI = CreateObject("TWAINInterface.STIInterface", "")
+		objSTI.UnregisterSTILaunch(OpenDlgOpen.FileName)
 GetFileError: 
 	End Sub
 	
