@@ -469,7 +469,7 @@ Public Class LoudListBox
 
         ' A non-zero ListPosAct appends ListPosStr filled with the 1-based position and the item
         ' count. Template "item %% of %%" on the third of 12 items gives "Cherry, item 3 of 12".
-        If intListPosAct <> 0 Then
+        If intListPosAct <> ACT_SILENCE Then
             strT = AddSeparator(strT) + InsertAtWildCard(strListPosMsg, CType((Me.SelectedIndex + 1), String), CType((Me.Items.Count), String))
         End If
         SpeakMessage(strT)
@@ -533,7 +533,7 @@ Public Class LoudListBox
         ' Every item must have been added through AddItem, which keeps arrStrMsg parallel to
         ' Items.
         strT = arrStrMsg(SelectedIndex)
-        If intListPosAct <> 0 Then
+        If intListPosAct <> ACT_SILENCE Then
             strT = AddSeparator(strT) + InsertAtWildCard(strListPosMsg, CType((Me.SelectedIndex + 1), String), CType((Me.Items.Count), String))
         End If
         QueueMessage(strT)
