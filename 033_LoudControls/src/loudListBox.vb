@@ -790,29 +790,29 @@ Public Class LoudListBox
             If intLboxIdx < 0 Then intLboxIdx = 0
         ElseIf KeyCode >= Keys.A And KeyCode <= Keys.Z Then
             Dim strT As String
-            Dim idx3 As Short
+            Dim idxSearch As Short
 
             ' Keys.A to Keys.Z equal the character codes of "A" to "Z", so this gives an uppercase
             ' letter. It is compared with the uppercased first character of each item.
             strT = Chr(KeyCode)
-            idx3 = SelectedIndex + 1
-            If idx3 = Items.Count Then idx3 = 0
+            idxSearch = SelectedIndex + 1
+            If idxSearch = Items.Count Then idxSearch = 0
             ' Searches forward from the item after the selection, wraps to 0 and stops back at the
             ' selection, which is itself never tested. Example: with Apple, Banana, Cherry,
             ' Avocado and Apple selected, A lands on Avocado, and A again wraps to Apple. With no
-            ' match, idx3 ends on the selection and nothing moves.
-            While idx3 <> SelectedIndex
-                If UCase(Strings.Left(Items.Item(idx3).ToString, 1)) = strT Then Exit While
-                idx3 += 1
-                If idx3 = Items.Count Then
-                    idx3 = 0
-                    ' This is only true when nothing is selected (SelectedIndex = -1). idx3 can
+            ' match, idxSearch ends on the selection and nothing moves.
+            While idxSearch <> SelectedIndex
+                If UCase(Strings.Left(Items.Item(idxSearch).ToString, 1)) = strT Then Exit While
+                idxSearch += 1
+                If idxSearch = Items.Count Then
+                    idxSearch = 0
+                    ' This is only true when nothing is selected (SelectedIndex = -1). idxSearch can
                     ' never equal -1, so without this test the search would not end. With no
                     ' selection and no match, the target becomes 0.
-                    If idx3 > SelectedIndex Then Exit While
+                    If idxSearch > SelectedIndex Then Exit While
                 End If
             End While
-            intLboxIdx = idx3
+            intLboxIdx = idxSearch
         End If
         'No drop through keys if we handled this key event.
         If KeyCode <> 0 Then RaiseEvent KeyDown(Me, New KeyDownEventArgs(KeyCode, shiftDown))
@@ -944,14 +944,14 @@ Public Class LoudListBox
         ' intAscSpell and intAscSaySelection are set in InitializeComponent. Shift held at the
         ' preceding KeyDown selects phonetic spelling of the selected item's text.
         If KeyAscii = intAscSpell Then  'Spell & return on terminate (control key, enter key).
-            Dim strArtistName As String = Me.Items(SelectedIndex).ToString
-            SpellString(strArtistName, boolShiftDown)
+            Dim strItemText As String = Me.Items(SelectedIndex).ToString
+            SpellString(strItemText, boolShiftDown)
             KeyAscii = 0
         Else
             If KeyAscii = intAscSaySelection Then
                 ' Active listboxes report the name of the object to be chosen.
-                Dim strArtistName As String = Items(SelectedIndex).ToString()
-                SpeakMessage(strArtistName) 'Quickly report the activity.
+                Dim strItemText As String = Items(SelectedIndex).ToString()
+                SpeakMessage(strItemText) 'Quickly report the activity.
                 KeyAscii = 0 ' Eat that key
             End If
         End If
