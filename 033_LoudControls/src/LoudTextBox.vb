@@ -110,7 +110,7 @@ Public Class LoudTextBox
         ' Control and 4 for Alt; Shift+Control+Left gives 3.
         Dim Shift As Short = CInt(e.KeyData) \ &H10000
         RaiseEvent KeyUp(Me, New KeyUpEventArgs(KeyCode, Shift))
-        Dim bArrow As Short
+        Dim intMsgID As Short
 
         If KeyCode = Keys.Left Or KeyCode = Keys.Right Or KeyCode = Keys.Home Or KeyCode = Keys.End Or _
             KeyCode = Keys.Up Or KeyCode = Keys.Down Then
@@ -132,8 +132,8 @@ Public Class LoudTextBox
                 strLine = Mid(strLine, idx + 1, 1)
                 Dim strPref As String
                 If (strLine >= "A" And strLine <= "Z") Then
-                    bArrow = 41
-                    strPref = GetMessage(bArrow) + " "
+                    intMsgID = 41
+                    strPref = GetMessage(intMsgID) + " "
                 Else
                     strPref = ""
                 End If
@@ -285,7 +285,7 @@ Public Class LoudTextBox
             Dim strWdPref As String
             Dim boolBS As Boolean
             Dim boolObvLower As Boolean, boolObvUpper As Boolean
-            Dim bArrow As Short
+            Dim intMsgID As Short
 
             p = Len(strWord)
             strW = ""
@@ -312,8 +312,8 @@ Public Class LoudTextBox
             Next idx
             ' Uppercase letters with no lowercase letter add message 40 once before the spelling.
             If (boolObvUpper And boolObvLower) Then
-                bArrow = 40
-                strWdPref = GetMessage(bArrow) + " "
+                intMsgID = 40
+                strWdPref = GetMessage(intMsgID) + " "
             Else
                 strWdPref = ""
             End If
@@ -324,8 +324,8 @@ Public Class LoudTextBox
                 For idx As Short = 1 To p
                     strChar = Mid(strW, idx, 1)
                     If Asc(strChar) >= Asc("A") And Asc(strChar) <= Asc("Z") Then
-                        bArrow = 41
-                        strWdPref = strWdPref + GetMessage(bArrow) + " "
+                        intMsgID = 41
+                        strWdPref = strWdPref + GetMessage(intMsgID) + " "
                     End If
                     If boolUseMnemonic Then
                         strWdPref = strWdPref & objVoice.PhoneticSpelling(strChar)
@@ -384,10 +384,10 @@ Public Class LoudTextBox
         If (KeyChar = "") Then
             AudibleChar = ""
         ElseIf Asc(KeyChar) = 13 Or Asc(KeyChar) = 11 Or Asc(KeyChar) = 10 Then
-            Dim bArrow As Short
+            Dim intMsgID As Short
 
-            bArrow = 42
-            AudibleChar = GetMessage(bArrow) + " "
+            intMsgID = 42
+            AudibleChar = GetMessage(intMsgID) + " "
         ElseIf objVoice Is Nothing Then
             AudibleChar = KeyChar
         Else
@@ -397,10 +397,10 @@ Public Class LoudTextBox
     Public Function AudibleCharWCase(ByRef strChar As String) As String
         Dim strPref As String
         If (strChar >= "A" And strChar <= "Z") Then
-            Dim bArrow As Short
+            Dim intMsgID As Short
 
-            bArrow = 41
-            strPref = GetMessage(bArrow) + " "
+            intMsgID = 41
+            strPref = GetMessage(intMsgID) + " "
         Else
             strPref = ""
         End If
