@@ -176,7 +176,7 @@ Public Class LoudTextBox
                     If Len(strLine) > 0 And idx > 0 Then
                         ' SelectionStart is zero-based and Mid is one-based, so position idx is
                         ' the character just left of the caret, which is the one just typed.
-                        strLine = Mid(strLine, CInt(idx), 1)
+                        strLine = Mid(strLine, idx, 1)
                         If boolEchoPrevChar Then
                             strMsg = AudibleCharWCase(strLine)
                             SpeakMessage(strMsg)
@@ -197,7 +197,7 @@ Public Class LoudTextBox
             ElseIf boolChangeNextChar Then
                 idx = Me.SelectionStart
                 If idx + 1 <= Len(strLine) Then
-                    strLine = Mid(strLine, CInt(idx + 1), 1)
+                    strLine = Mid(strLine, idx + 1, 1)
                     strMsg = AudibleCharWCase(strLine)
                     SpeakMessage(strMsg)
                 End If
