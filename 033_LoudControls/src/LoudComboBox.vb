@@ -319,7 +319,7 @@ Partial Public Class LoudComboBox
     'the mnemonic is the code used to invoke the
     'key.  It was not always the letter of the
     'first word of the key.
-    If KeyCode = 112 Then 'F1 Key
+    If KeyCode = Keys.F1 Then 'F1 Key
       ' A second F1 in a row speaks the extra message intMoreID. Any other key resets this, so the
       ' next F1 starts over with the basic help.
       If boolMoreHelp Then
@@ -342,7 +342,7 @@ Partial Public Class LoudComboBox
     Else
       boolMoreHelp = False
     End If
-    If KeyCode = 113 Then 'F2 Key
+    If KeyCode = Keys.F2 Then 'F2 Key
       ' Any modifier turns F2 into repeat-last-message.
       If Shift = 0 Then
         intMsgId = &H1S
@@ -353,7 +353,7 @@ Partial Public Class LoudComboBox
       End If
     End If
     ' F7 speaks the mnemonic here, and KeyUp also speaks the text on F7.
-    If KeyCode = 118 Then 'F7 Key
+    If KeyCode = Keys.F7 Then 'F7 Key
       strMsg = StripAmper(strMnemonic)
       SpeakMessage(strMsg)
     End If
@@ -376,12 +376,12 @@ Partial Public Class LoudComboBox
     strEchoChar = ""
     boolShiftDown = ((Shift And 1) <> 0)
     ' After Delete the caret stays put, so TextChanged speaks the character that slid under it.
-    If KeyCode = 46 Then
+    If KeyCode = Keys.Delete Then
       boolChangePrevChar = False
       boolChangeNextChar = True
-    ElseIf KeyCode = 40 Or KeyCode = 38 Or KeyCode = 16 Then
+    ElseIf KeyCode = Keys.Down Or KeyCode = Keys.Up Or KeyCode = Keys.ShiftKey Then
       boolChangePrevChar = False
-    ElseIf KeyCode = 8 Then
+    ElseIf KeyCode = Keys.Back Then
       intPos = SelectionStart
       ' A zero SelectionStart would make Mid start at 0 and throw, and Backspace there deletes
       ' nothing anyway.
@@ -391,7 +391,7 @@ Partial Public Class LoudComboBox
     End If
     ' Down on the last item wraps to the first. With an empty list SelectedIndex is -1, so -1 + 1
     ' = 0 = Count, and the inner check skips the assignment.
-    If KeyCode = 40 And (SelectedIndex() + 1) = Items.Count Then
+    If KeyCode = Keys.Down And (SelectedIndex() + 1) = Items.Count Then
       If Items.Count > 0 Then
         SelectedIndex() = 0
       End If
@@ -399,7 +399,7 @@ Partial Public Class LoudComboBox
     End If
     ' Up on the first item wraps to the last. An empty list has SelectedIndex -1, so it never
     ' wraps.
-    If KeyCode = 38 And SelectedIndex() = 0 Then
+    If KeyCode = Keys.Up And SelectedIndex() = 0 Then
       SelectedIndex() = Items.Count - 1
       KeyCode = 0
     End If
@@ -552,9 +552,9 @@ Partial Public Class LoudComboBox
     Dim intSelLength As Short
     Dim strMsg As String
     RaiseEvent KeyUp(Me, New KeyUpEventArgs(KeyCode, Shift))
-    ' 37, 39, 36 and 35 are Left, Right, Home and End. Shift speaks the selection change, Control
+    ' On Left, Right, Home and End, Shift speaks the selection change, Control
     ' speaks the word after the caret, and Home/End alone speak the whole text.
-    If KeyCode = 37 Or KeyCode = 39 Or KeyCode = 36 Or KeyCode = 35 Then
+    If KeyCode = Keys.Left Or KeyCode = Keys.Right Or KeyCode = Keys.Home Or KeyCode = Keys.End Then
       Temp = Text
       intPos = SelectionStart
       If Shift And 1 Then
@@ -564,7 +564,7 @@ Partial Public Class LoudComboBox
       ElseIf Shift And 2 Then
         SayNextWord(Temp, intPos)
         Exit Sub
-      ElseIf KeyCode = 36 Or KeyCode = 35 Then
+      ElseIf KeyCode = Keys.Home Or KeyCode = Keys.End Then
         strMsg = Text
         SpeakMessage(strMsg)
         Exit Sub
@@ -581,7 +581,7 @@ Partial Public Class LoudComboBox
         SpeakMessage(strMsg)
         Exit Sub
       End If
-    ElseIf KeyCode = 118 Then
+    ElseIf KeyCode = Keys.F7 Then
       strMsg = Text
       SpeakMessage(strMsg)
     End If
