@@ -73,8 +73,8 @@ Friend Class PrinterRenderingControlForm
 
 
     Private Sub HelpBtn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles HelpBtn.Click
-        Dim _this As New PrRenderHelp
-        _this.ShowDialog()
+        Dim helpForm As New PrRenderHelp
+        helpForm.ShowDialog()
     End Sub
 
     Private Sub OKBtn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OKBtn.Click
