@@ -97,8 +97,7 @@ Friend Class PrinterRenderingControlForm
             Dim File As String = System.IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "DALNELIO\\PrinterBehavior.ini")
             Dim FileSecurity As System.Security.AccessControl.FileSecurity = System.IO.File.GetAccessControl(File)
             Dim Everyone As System.Security.Principal.SecurityIdentifier = New System.Security.Principal.SecurityIdentifier(System.Security.Principal.WellKnownSidType.WorldSid, Nothing)
-            Dim EveryoneI As System.Security.Principal.IdentityReference = Everyone
-            Dim FileAccessRule As System.Security.AccessControl.FileSystemAccessRule = New System.Security.AccessControl.FileSystemAccessRule(EveryoneI, System.Security.AccessControl.FileSystemRights.Modify, System.Security.AccessControl.AccessControlType.Allow)
+            Dim FileAccessRule As System.Security.AccessControl.FileSystemAccessRule = New System.Security.AccessControl.FileSystemAccessRule(Everyone, System.Security.AccessControl.FileSystemRights.Modify, System.Security.AccessControl.AccessControlType.Allow)
             FileSecurity.AddAccessRule(FileAccessRule)
             System.IO.File.SetAccessControl(File, FileSecurity)
         Catch ex As Exception
