@@ -832,16 +832,16 @@ Friend Class frmPatcher
 
         If boolRebootNeeded Then
             lbl_OneLineStatus.Text = "Patch completed, pending reboot."
-            Dim boolforcertbtmsgret As MsgBoxResult
+            Dim rebootAnswer As MsgBoxResult
             If Not SilentUpdate Then
-                boolforcertbtmsgret = MsgBox("A reboot will be required to install the update." & vbCrLf & "Click Yes to reboot now or click No to reboot later.", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Restart Prompt")
+                rebootAnswer = MsgBox("A reboot will be required to install the update." & vbCrLf & "Click Yes to reboot now or click No to reboot later.", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Restart Prompt")
             Else
-                boolforcertbtmsgret = MsgBoxResult.Yes
+                rebootAnswer = MsgBoxResult.Yes
             End If
             ' Accepting the reboot exits before SetUpdateComplete or SetUpdateFailed runs, and
             ' before the patch is archived. shutdown -r -f -t 0 forces running programs closed
             ' with no delay. Silent updates always take this path.
-            If boolforcertbtmsgret = MsgBoxResult.Yes Then
+            If rebootAnswer = MsgBoxResult.Yes Then
                 Shell(String.Format("shutdown -r -f -t 0"), AppWinStyle.MinimizedFocus, False, -1)
                 Exit Sub
             End If
