@@ -80,7 +80,7 @@ Partial Friend Class SpchTest
 		If nv > 0 Then
 			v = TTS.AllVoices(nv)
 			' Index 0 has no Ignore flag, so only real voices are written.
-			If IgnoreInApps.CheckState = 0 Then
+			If IgnoreInApps.CheckState = CheckState.Unchecked Then
 				v.Ignore = 0
 			Else
 				v.Ignore = True
@@ -122,7 +122,7 @@ Partial Friend Class SpchTest
 	End Sub
 
 	Private Sub PauseCheck_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PauseCheck.CheckStateChanged
-		If PauseCheck.CheckState = 1 Then
+		If PauseCheck.CheckState = CheckState.Checked Then
 			PauseTimer.Enabled = True
 		Else
 			PauseTimer.Enabled = False
