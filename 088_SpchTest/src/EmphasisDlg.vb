@@ -104,12 +104,12 @@ Friend Class EmphasisDlg
         VoiceOption.Enabled = (emphasisChoices And 4L) <> 0
         If VoiceOption.Enabled = True Then
             For i As Short = 1 To voiceChoices.Count
-                VoiceList.Items.Add(voiceChoices.Item(CInt(i)).SpeakerName)
+                VoiceList.Items.Add(voiceChoices.Item(i).SpeakerName)
 
                 'check if this item is selected and set it accordingly
                 If Not selectedVoice Is Nothing Then
                     ' Both names must match; if several items match, the last one stays selected.
-                    If (voiceChoices.Item(CInt(i)).ProductName = selectedVoice.ProductName) And (voiceChoices.Item(CInt(i)).SpeakerName = selectedVoice.SpeakerName) Then
+                    If (voiceChoices.Item(i).ProductName = selectedVoice.ProductName) And (voiceChoices.Item(i).SpeakerName = selectedVoice.SpeakerName) Then
                         VoiceList.SelectedIndex = VoiceList.Items.Count - 1
                     End If
                 End If
