@@ -124,8 +124,8 @@ Module modBubbleNote
 		Dim currSearchPos As Short
 		Dim nextSepPos As Short
 		Dim CoordPrefix As String
-		Dim choiceheight(8) As Short
-		Dim matchRHSheight(8) As Short
+		Dim choiceLen(8) As Short
+		Dim matchRHSLen(8) As Short
 		Dim i As Short
 		Dim keywordlen, strhelplen As Short
 		Dim strAnsLen, indx As Short
@@ -244,7 +244,7 @@ Module modBubbleNote
 						GoTo failed
 					End If
 					CoordPrefix = Mid(tempStr, currSearchPos, nextSepPos - currSearchPos)
-					choiceheight(i) = CShort(CoordPrefix)
+					choiceLen(i) = CShort(CoordPrefix)
 				Next 
 				' Match questions carry a second set of lengths for the right-hand captions, after
 				' all the left-hand ones.
@@ -256,7 +256,7 @@ Module modBubbleNote
 							GoTo failed
 						End If
 						CoordPrefix = Mid(tempStr, currSearchPos, nextSepPos - currSearchPos)
-						matchRHSheight(i) = CShort(CoordPrefix)
+						matchRHSLen(i) = CShort(CoordPrefix)
 					Next 
 				End If
 			End If
@@ -292,13 +292,13 @@ Module modBubbleNote
 				(returnBubNote.questFlag = gTeacherNoteQuestionCheckBox) Or _
 				(returnBubNote.questFlag = gTeacherNoteQuestionMatch)) And (returnBubNote.nChoices > 0) Then
 				For i = 0 To returnBubNote.nChoices - 1
-					returnBubNote.strChoiceCaptions(i) = Mid(NoteText, currSearchPos, choiceheight(i))
-					currSearchPos = currSearchPos + choiceheight(i)
+					returnBubNote.strChoiceCaptions(i) = Mid(NoteText, currSearchPos, choiceLen(i))
+					currSearchPos = currSearchPos + choiceLen(i)
 				Next 
 				If returnBubNote.questFlag = gTeacherNoteQuestionMatch Then
 					For i = 0 To returnBubNote.nChoices - 1
-						returnBubNote.strMatchRHSCaptions(i) = Mid(NoteText, currSearchPos, matchRHSheight(i))
-						currSearchPos = currSearchPos + matchRHSheight(i)
+						returnBubNote.strMatchRHSCaptions(i) = Mid(NoteText, currSearchPos, matchRHSLen(i))
+						currSearchPos = currSearchPos + matchRHSLen(i)
 					Next 
 				End If
 			End If
@@ -434,16 +434,16 @@ failed:
 	
 	' check if bubble note has a hyperlink in it
 	Public Function BubbleNoteHasHyperlink(ByVal notestr As String) As Boolean
-		Dim bbl2 As BubbleNote
+		Dim decodedNote As BubbleNote
 		Dim strFail, strUrl As String
 		strFail = ""
 		strUrl = ""
 		' first grab
-		bbl2 = DecodeBubbleNote(notestr, strFail)
-		If bbl2 Is Nothing Then
+		decodedNote = DecodeBubbleNote(notestr, strFail)
+		If decodedNote Is Nothing Then
 			BubbleNoteHasHyperlink = False
 		Else
-			BubbleNoteHasHyperlink = IsBubbleKeyWordURL(bbl2.strKeyword, strUrl)
+			BubbleNoteHasHyperlink = IsBubbleKeyWordURL(decodedNote.strKeyword, strUrl)
 		End If
 	End Function
 	
