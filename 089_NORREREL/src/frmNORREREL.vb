@@ -121,7 +121,7 @@ errhand:
 	
 	Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
 		Dim strOutFileName As String
-		Dim i, x As Short
+		Dim i, idxEndChapter As Short
 		Dim idxStartChapter As Short
 		Dim posStartChapter, posEndChapter As Integer
 		Dim strChapterName As String
@@ -181,23 +181,23 @@ errhand:
 		If chkSeparate.CheckState = 1 Then
 			'Loop through the chapters
 			i = 1
-            x = 0
+            idxEndChapter = 0
 			Do 
-				' x holds the chapter's end page, and each chapter starts where the previous one
+				' idxEndChapter holds the chapter's end page, and each chapter starts where the previous one
 				' ended. With no level1 at all, the first pass writes the whole book to one file.
-				GetNextChapterBounds(idxStartChapter, x, posStartChapter, posEndChapter, strChapterName)
+				GetNextChapterBounds(idxStartChapter, idxEndChapter, posStartChapter, posEndChapter, strChapterName)
 				If idxStartChapter = -1 Then
 					If i = 1 Then
 						idxStartChapter = 1
 						posStartChapter = 0
-						x = objRTFNames.Count
+						idxEndChapter = objRTFNames.Count
 						posEndChapter = -1
 					Else
 						Exit Do
 					End If
 				End If
-				If x = -1 Then
-					x = objRTFNames.Count
+				If idxEndChapter = -1 Then
+					idxEndChapter = objRTFNames.Count
 					posEndChapter = -1
 				End If
 				
@@ -205,11 +205,11 @@ errhand:
 				strOutFileName = GetNextOutFileName(i, strChapterName)
 				CreateTELSAVIAFile(strOutFileName)
 				
-				WriteTELSAVIAFile(idxStartChapter, posStartChapter, x, posEndChapter)
+				WriteTELSAVIAFile(idxStartChapter, posStartChapter, idxEndChapter, posEndChapter)
 				' Stops after the chapter that runs to the end of the book.
-				If x = objRTFNames.Count And posEndChapter = -1 Then Exit Do
+				If idxEndChapter = objRTFNames.Count And posEndChapter = -1 Then Exit Do
 				i = i + 1
-				idxStartChapter = x
+				idxStartChapter = idxEndChapter
 				posStartChapter = posEndChapter
 			Loop 
 			PostStatus("All Chapters have written.")
