@@ -458,13 +458,13 @@ errhand:
 		End If
 		
 		Dim strFallIn() As String
-		Dim fno As Short
+		Dim intAnswer As Short
 		
 		strFallIn = System.IO.Directory.GetFiles(Path.GetDirectoryName(strBase), Path.GetFileName(strBase))
 		
 		If UBound(strFallIn) > -1 Then
-			fno = MsgBox("One or more existing TELSAVIA files may be overwritten. Do you want to proceed?", MsgBoxStyle.YesNo)
-			If fno <> MsgBoxResult.Yes Then overWriteOK = False
+			intAnswer = MsgBox("One or more existing TELSAVIA files may be overwritten. Do you want to proceed?", MsgBoxStyle.YesNo)
+			If intAnswer <> MsgBoxResult.Yes Then overWriteOK = False
 		End If
 		
 	End Function
@@ -889,7 +889,7 @@ errhand:
 	Private Sub AddBMtoATX(ByVal intPage As Short, ByVal objPage As Object, ByRef intStBM As Short, ByRef intNdBM As Short, ByVal lngStPos As Integer, ByVal lngNdPos As Integer)
 		Dim i, M As Integer
 		Dim objIDPos As IDPosition
-		Dim d, strLevel As String
+		Dim strTag, strLevel As String
 		Dim n As Short
 		Dim objMark As Object
 		Dim strMaxLevel As String
@@ -898,7 +898,7 @@ errhand:
 		objMark = Nothing
 		intStBM = 0
 		intNdBM = 0
-		d = ""
+		strTag = ""
 		
 		' When splitting by chapter, level1 starts each file, so bookmarks begin at level2.
 		If chkSeparate.CheckState = 1 Then
@@ -924,11 +924,11 @@ errhand:
 			End If
 			If objIDPos.Position >= lngStPos Then
 				
-				d = objIDPos.Tag
+				strTag = objIDPos.Tag
 				
-				If Len(d) > 5 Then
-					If StrComp(Strings.Left(d, 5), "level", CompareMethod.Text) = 0 Then
-						strLevel = Mid(d, 6, 1)
+				If Len(strTag) > 5 Then
+					If StrComp(Strings.Left(strTag, 5), "level", CompareMethod.Text) = 0 Then
+						strLevel = Mid(strTag, 6, 1)
 						' Single-digit strings compare like numbers here.
 						If strLevel >= strMaxLevel And strLevel <= "6" Then
 							'next bookmark setup starts here.
@@ -957,9 +957,9 @@ errhand:
 					End If
 				End If
 				
-				If Len(d) > 1 Then
-					If StrComp(Strings.Left(d, 1), "h", CompareMethod.Text) = 0 Then
-						strLevel = Mid(d, 2, 1)
+				If Len(strTag) > 1 Then
+					If StrComp(Strings.Left(strTag, 1), "h", CompareMethod.Text) = 0 Then
+						strLevel = Mid(strTag, 2, 1)
 						If strLevel >= strMaxLevel And strLevel <= "6" Then
 							If Not objMark Is Nothing Then
 								' The first matching heading after a level tag names its mark. The
