@@ -1236,7 +1236,7 @@ errhand:
 		Dim objHighlightBox As Object
 		Dim i As Short
         Dim objRtfPageSection As Object
-        Dim objPageNote_Renamed As Object
+        Dim objPageNote As Object
         Dim boolK3Note As Boolean
 		boolK3Note = True
 		
@@ -1296,22 +1296,22 @@ errhand:
                 objRtfPageSection = objFile.RootSection.SubSections.Add
                 objRtfPageSection.Name = "Notes"
             End If
-            objPageNote_Renamed = objFile.FindPageByFullName((objFile.RootSection.Name & ";Notes;Note " & intLastK3Note))
-            If objPageNote_Renamed Is Nothing Then
-                objPageNote_Renamed = objRtfPageSection.pages.Add
-                objPageNote_Renamed.Name = "Note " & intLastK3Note
+            objPageNote = objFile.FindPageByFullName((objFile.RootSection.Name & ";Notes;Note " & intLastK3Note))
+            If objPageNote Is Nothing Then
+                objPageNote = objRtfPageSection.pages.Add
+                objPageNote.Name = "Note " & intLastK3Note
             End If
 
             'Copy RTF text:
-            Dim strTempFolder As String
+            Dim strTempFile As String
             Dim fnum As Short
-            strTempFolder = System.IO.Path.Combine(System.IO.Path.GetTempPath, System.Guid.NewGuid.ToString & ".rtf")
+            strTempFile = System.IO.Path.Combine(System.IO.Path.GetTempPath, System.Guid.NewGuid.ToString & ".rtf")
             fnum = FreeFile()
-            FileOpen(fnum, strTempFolder, OpenMode.Binary)
+            FileOpen(fnum, strTempFile, OpenMode.Binary)
             FilePut(fnum, strTempSel)
             FileClose(fnum)
-            objPageNote_Renamed.CopyRTFTextToPage(strTempFolder, True)
-            ReleaseComObj(objPageNote_Renamed)
+            objPageNote.CopyRTFTextToPage(strTempFile, True)
+            ReleaseComObj(objPageNote)
             ReleaseComObj(objRtfPageSection)
             ReleaseComObj(objMark)
             ReleaseComObj(objHighlightBox)
