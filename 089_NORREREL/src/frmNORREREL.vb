@@ -178,7 +178,7 @@ errhand:
 		' Forces the first page load into ATX.
 		intLoadedPage = -1
 		
-		If chkSeparate.CheckState = 1 Then
+		If chkSeparate.CheckState = CheckState.Checked Then
 			'Loop through the chapters
 			i = 1
             idxEndChapter = 0
@@ -448,7 +448,7 @@ errhand:
 		strBase = Replace(strNovo, "^H", "*", 1, -1, CompareMethod.Text) 'wildcard chapter name
 		strBase = Replace(strBase, "^S", "*", 1, -1, CompareMethod.Text) 'wildcard seq num
 		' Placeholders are used only when splitting, so a single-file run must not contain them.
-		If chkSeparate.CheckState <> 1 Then
+		If chkSeparate.CheckState <> CheckState.Checked Then
 			If strBase <> strNovo Then
 				'Pattern designating chapter or #seq was not checked
 				MsgBox("Your TELSAVIA file name suggests that you plan to create multiple files, but you have not checked the box that would separate documents into chapters. You should remove the patterns from the TELSAVIA file name, or check the appropriate setting.")
@@ -492,7 +492,7 @@ errhand:
 		End If
 		SplitName(strNuName, strName, strExt)
 		If StrComp(strExt, ".telsavia", CompareMethod.Text) <> 0 Then strExt = ".telsavia"
-		If chkSeparate.CheckState = 1 Then
+		If chkSeparate.CheckState = CheckState.Checked Then
 			If InStr(1, strName, "^S", CompareMethod.Text) = 0 And InStr(1, strName, "^H", CompareMethod.Text) = 0 Then strName = strName & "-^S"
 		End If
 		
@@ -901,7 +901,7 @@ errhand:
 		strTag = ""
 		
 		' When splitting by chapter, level1 starts each file, so bookmarks begin at level2.
-		If chkSeparate.CheckState = 1 Then
+		If chkSeparate.CheckState = CheckState.Checked Then
 			strMaxLevel = "2"
 		Else
 			strMaxLevel = "1"
@@ -943,7 +943,7 @@ errhand:
 							n = strLevel
 							n = n - 1
 							'Only place top level header (level 2 or 1, depending on settings) in the menu:
-							If chkSeparate.CheckState = 1 Then
+							If chkSeparate.CheckState = CheckState.Checked Then
 								n = n - 1
 							End If
 							objMark = objFile.Marks("Bookmark").Add
@@ -1113,7 +1113,7 @@ errhand:
 		intStNote = 0
 		intNdNote = 0
 		
-		If chkCaptions.CheckState <> 1 And chkDescriptions.CheckState <> 1 And chkSideBars.CheckState <> 1 Then Exit Sub
+		If chkCaptions.CheckState <> CheckState.Checked And chkDescriptions.CheckState <> CheckState.Checked And chkSideBars.CheckState <> CheckState.Checked Then Exit Sub
 		
 		j = RTFPageSplitter.IDPositions.Count
 		i = - 1
@@ -1206,14 +1206,14 @@ errhand:
 	''' </summary>
 	Private Function SaveIDPosAsNote(ByVal objIDPos As IDPosition, ByRef strPrefix As String) As Boolean
 		
-		If chkCaptions.CheckState = 1 Then
+		If chkCaptions.CheckState = CheckState.Checked Then
 			If StrComp(objIDPos.Tag, "caption", CompareMethod.Text) = 0 Then
 				strPrefix = "Caption"
 				SaveIDPosAsNote = True
 				Exit Function
 			End If
 		End If
-		If chkDescriptions.CheckState = 1 Then
+		If chkDescriptions.CheckState = CheckState.Checked Then
 			If StrComp(objIDPos.Tag, "prodnote", CompareMethod.Text) = 0 Then
 				strPrefix = "Picture Description"
 				SaveIDPosAsNote = True
@@ -1221,7 +1221,7 @@ errhand:
 			End If
 		End If
 		
-		If chkSideBars.CheckState = 1 Then
+		If chkSideBars.CheckState = CheckState.Checked Then
 			If StrComp(objIDPos.Tag, "sidebar", CompareMethod.Text) = 0 Then
 				strPrefix = "Sidebar"
 				SaveIDPosAsNote = True
@@ -1330,7 +1330,7 @@ errhand:
 		objMark = Nothing
 		stILink = 0
 		ndILink = 0
-		If chkImages.CheckState <> 1 Then
+		If chkImages.CheckState <> CheckState.Checked Then
 			Exit Sub
 		End If
 		
