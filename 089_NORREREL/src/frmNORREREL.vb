@@ -1250,7 +1250,7 @@ errhand:
 		atxBox.CtlSelect = 0
 		atxBox.SelStart = objIDPos.Position
 		atxBox.SelLength = objIDPos.EndPosition - objIDPos.Position
-		atxBox.SelFType = 63
+		atxBox.SelFType = ATX45API.FULLRTF_MASK
 		
 		'Insert a visible flag character for the note:
 		Dim strTempSel As String
@@ -1608,7 +1608,7 @@ errhand:
 		atxBox.CtlSelect = 0
 		atxBox.SelStart = 0
 		atxBox.SelLength = atxBox.TextLength
-		atxBox.SelFType = 63
+		atxBox.SelFType = ATX45API.FULLRTF_MASK
 		strRTF = atxBox.SelFText()
 		atxBox.CtlSelect = 0
 		
