@@ -275,7 +275,7 @@ errhand:
 		' non-zero.
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
 		Dim KeyCode As Short = eventArgs.KeyCode
-		If KeyCode = 112 Then 'F1
+		If KeyCode = Keys.F1 Then 'F1
 			' F1 alone shows general help the first time and control help after that; with a
 			' modifier the two swap.
 			If Shift = 0 And Not boolGeneralHelpDone Or Shift <> 0 And boolGeneralHelpDone Then
