@@ -27,7 +27,7 @@ namespace BrainStormer
         // version 1 additions
         // we added _BackColor as a field to the Map after version 0
         // and it will be null for OLD maps so
-        // Added OptionalFieldAttribute - Fix for bug 1521424
+        // Added OptionalFieldAttribute
         [OptionalField(VersionAdded = 2)]
         private int     _BackColor;
 
