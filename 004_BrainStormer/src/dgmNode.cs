@@ -1192,7 +1192,7 @@ namespace BrainStormer
                                             // this may now be no longer true. It theoretically is okay to
                                             // have no position - it will be generated
 
-            if ((float)System.Math.Abs(rtbCaption.ZoomFactor - _Parent.CurrentZoom()) > 0.01)
+            if (System.Math.Abs(rtbCaption.ZoomFactor - _Parent.CurrentZoom()) > 0.01)
             {
                 rtbCaption.ZoomFactor = _Parent.CurrentZoom();
                 if (rtbCaption.ReadOnly)

@@ -851,7 +851,7 @@ namespace BrainStormer
             {
                 dgmNode dn;
                 if (lastChildEntered is dgmNote)
-                    dn = (dgmNode)GetNodeforNote((dgmNote)lastChildEntered);
+                    dn = GetNodeforNote((dgmNote)lastChildEntered);
                 else
                     dn = (dgmNode)lastChildEntered;
                 sTextToRead = dn.GetCaptionOrSelection(out iStartHere,
@@ -1802,7 +1802,7 @@ namespace BrainStormer
             }
             for (int i = iFirstNewDgmNode; i < dgmNodeList.Count; i++)
             {
-                dgmNode dgmN = (dgmNode)dgmNodeList[i];
+                dgmNode dgmN = dgmNodeList[i];
                 foreach (ConceptLink cl in dgmN.Node.Children)
                 {
                     dgmNode dgmChild = GetDgmNodeForConcept(cl.ConnectedConceptNode);
@@ -1921,7 +1921,7 @@ namespace BrainStormer
 
             if (dgmNodeList.Count > 0)
             {
-                lastNodeTouched = (dgmNode)dgmNodeList[0];
+                lastNodeTouched = dgmNodeList[0];
                 // Focus is set only while the control is visible.
                 if (this.Visible)
                 {
@@ -2264,7 +2264,7 @@ namespace BrainStormer
             CMTreeEnumerator iterator = new CMTreeEnumerator(treeTop);
             while (iterator.MoveNext())
             {
-                ((ConceptNode)iterator.Current).Move(xOffset, yOffset);
+                iterator.Current.Move(xOffset, yOffset);
             }
         }
 
@@ -2277,7 +2277,7 @@ namespace BrainStormer
             CMTreeEnumerator itr = new CMTreeEnumerator(treeTop);
             while (itr.MoveNext())
             {
-                ConceptNode cn = (ConceptNode)itr.Current;
+                ConceptNode cn = itr.Current;
                 newLimits = Rectangle.Union(newLimits, cn.Bounds);
             }
             return newLimits;
@@ -2767,9 +2767,9 @@ namespace BrainStormer
                 iLeft = 0;
             int iLeftLimit = iLeft + 16;
             if (ptTempNode.X < iLeftLimit)
-                ptTempNode.X = (int)iLeftLimit;
+                ptTempNode.X = iLeftLimit;
             else if (ptTempNode.X > iRightLimit)
-                ptTempNode.X = (int)iRightLimit;
+                ptTempNode.X = iRightLimit;
             int iBottom = rtNow.Bottom + AutoScrollPosition.Y;
             if (iBottom < Bounds.Bottom)
                 iBottom = Bounds.Bottom;
@@ -2779,9 +2779,9 @@ namespace BrainStormer
                 iTop = 0;
             int iTopLimit = iTop + 16;
             if (ptTempNode.Y < iTopLimit)
-                ptTempNode.Y = (int)iTopLimit;
+                ptTempNode.Y = iTopLimit;
             else if (ptTempNode.Y > iBottomLimit)
-                ptTempNode.Y = (int)iBottomLimit;
+                ptTempNode.Y = iBottomLimit;
 
             //Node Proximity Test
 
