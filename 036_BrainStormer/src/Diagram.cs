@@ -901,17 +901,17 @@ namespace BrainStormer
 
         public void SetShape(NodeShape Shape)
         {
-            // bDidUndo is true while no undo point has been pushed yet. The call adds exactly one
+            // bNeedUndoPoint is true while no undo point has been pushed yet. The call adds exactly one
             // undo point when at least one node is selected and none when nothing is selected. The
             // same pattern holds in the other Set methods.
-            bool bDidUndo = true;
+            bool bNeedUndoPoint = true;
             foreach (dgmNode dn in dgmNodeList)
             {
                 if (dn.Selected)
                 {
-                    if (bDidUndo)
+                    if (bNeedUndoPoint)
                     {
-                        bDidUndo = false;
+                        bNeedUndoPoint = false;
                         SetUndoPoint();
                     }
                     dn.Shape = Shape;
@@ -920,14 +920,14 @@ namespace BrainStormer
         }
         public void SetFillColor(Color FillColor)
         {
-            bool bDidUndo = true;
+            bool bNeedUndoPoint = true;
             foreach (dgmNode dn in dgmNodeList)
             {
                 if (dn.Selected)
                 {
-                    if (bDidUndo)
+                    if (bNeedUndoPoint)
                     {
-                        bDidUndo = false;
+                        bNeedUndoPoint = false;
                         SetUndoPoint();
                     }
                     dn.FillColor = FillColor;
@@ -937,14 +937,14 @@ namespace BrainStormer
 
         public void SetEdgeColor(Color EdgeColor)
         {
-            bool bDidUndo = true;
+            bool bNeedUndoPoint = true;
             foreach (dgmNode dn in dgmNodeList)
             {
                 if (dn.Selected)
                 {
-                    if (bDidUndo)
+                    if (bNeedUndoPoint)
                     {
-                        bDidUndo = false;
+                        bNeedUndoPoint = false;
                         SetUndoPoint();
                     }
                     dn.EdgeColor = EdgeColor;
@@ -954,14 +954,14 @@ namespace BrainStormer
 
         public void SetTextColor(Color TextColor)
         {
-            bool bDidUndo = true;
+            bool bNeedUndoPoint = true;
             foreach (dgmNode dn in dgmNodeList)
             {
                 if (dn.Selected)
                 {
-                    if (bDidUndo)
+                    if (bNeedUndoPoint)
                     {
-                        bDidUndo = false;
+                        bNeedUndoPoint = false;
                         SetUndoPoint();
                     }
                     dn.TextColor = TextColor;
@@ -971,14 +971,14 @@ namespace BrainStormer
 
         public void SetFont(Font font)
         {
-            bool bDidUndo = true;
+            bool bNeedUndoPoint = true;
             foreach (dgmNode dn in dgmNodeList)
             {
                 if (dn.Selected)
                 {
-                    if (bDidUndo)
+                    if (bNeedUndoPoint)
                     {
-                        bDidUndo = false;
+                        bNeedUndoPoint = false;
                         SetUndoPoint();
                     }
                     dn.TextFont = font;
@@ -994,7 +994,7 @@ namespace BrainStormer
         public void SetSelFontData(string fontName, short fontSize, short sBold,
             short sItalic, short sUnderlined)
         {
-            bool bDidUndo = true;
+            bool bNeedUndoPoint = true;
             string fn;
             short fs;
             FontStyle fsty;
@@ -1004,9 +1004,9 @@ namespace BrainStormer
             {
                 if (dn.Selected)
                 {
-                    if (bDidUndo)
+                    if (bNeedUndoPoint)
                     {
-                        bDidUndo = false;
+                        bNeedUndoPoint = false;
                         SetUndoPoint();
                     }
                     Font fnt;
