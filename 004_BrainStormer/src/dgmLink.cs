@@ -377,8 +377,8 @@ namespace BrainStormer {
         }
 
         /// <summary>
-        /// Hit test: the click must lie within 4 px of the line, measured along the minor axis. yi
-        /// holds the line's X at the click's Y, and xi holds its Y at the click's X.
+        /// Hit test: the click must lie within 4 px of the line, measured along the minor axis. lineX
+        /// holds the line's X at the click's Y, and lineY holds its Y at the click's X.
         /// </summary>
         private void dgmLink_MouseClick(object sender, MouseEventArgs e) {
             Point ParentPoint, ChildPoint;
@@ -389,11 +389,11 @@ namespace BrainStormer {
             int xd = ChildPoint.X - ParentPoint.X;
             int yd = ChildPoint.Y - ParentPoint.Y;
             if (Math.Abs(xd) < Math.Abs(yd)) {
-                int yi = ParentPoint.X + (int)((e.Y - ParentPoint.Y) * ((float)xd / (float)yd));
-                Selected = (Math.Abs(yi - e.X) < 4);
+                int lineX = ParentPoint.X + (int)((e.Y - ParentPoint.Y) * ((float)xd / (float)yd));
+                Selected = (Math.Abs(lineX - e.X) < 4);
             } else {
-                int xi = ParentPoint.Y + (int)((e.X - ParentPoint.X) * ((float)yd / (float)xd));
-                Selected = (Math.Abs(xi - e.Y) < 4);
+                int lineY = ParentPoint.Y + (int)((e.X - ParentPoint.X) * ((float)yd / (float)xd));
+                Selected = (Math.Abs(lineY - e.Y) < 4);
             }
 
             // A prototype link can never become selected.

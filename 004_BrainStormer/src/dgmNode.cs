@@ -647,13 +647,13 @@ namespace BrainStormer
                 return dNote.HighlightNextWord(lastWordPos);
             }
 
-            int wordEnd;
+            int wordNdPlus1;
             if (lastWordPos != -1)
             {
                 int start = lastWordPos;
                 if (start > 0)
                     start--;    // we need to check the first character too, for word transitions
-                if (CMUtil.GetNextWord(rtbCaption.Text, start, out StartPosHighlight, out EndPosHighlight, out wordEnd))
+                if (CMUtil.GetNextWord(rtbCaption.Text, start, out StartPosHighlight, out EndPosHighlight, out wordNdPlus1))
                 {
                     ChangeHighlight(true, StartPosHighlight, EndPosHighlight);
                     return rtbCaption.Text.Substring(StartPosHighlight, EndPosHighlight - StartPosHighlight + 1);
