@@ -1198,7 +1198,7 @@ namespace LoudRTB
         /// </summary>
         bool GetNextParagraph(out string sPar, ref int nPos)
         {
-            int iStopAt = (int)TextLength;
+            int iStopAt = TextLength;
             int i;
             for (i = 0; i < stopPoints.Count; i++)
                 if (this.SelectionStart < stopPoints[i])
