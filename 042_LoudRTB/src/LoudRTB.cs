@@ -2072,32 +2072,32 @@ namespace LoudRTB
 
             // Reverse Find searches from 0 to the caret. When the caret is already at a paragraph
             // start, the branch below moves one paragraph further back.
-            int ndParPos = FindParaMarkBefore(this.SelectionStart);
-            if (ndParPos < 0 || (ndParPos > iSavedStartPos))
-                ndParPos = 0;
+            int stParPos = FindParaMarkBefore(this.SelectionStart);
+            if (stParPos < 0 || (stParPos > iSavedStartPos))
+                stParPos = 0;
             else
-                ndParPos++;
-            int stParPos;
-            if (ndParPos != iSavedStartPos)
+                stParPos++;
+            int ndParPos;
+            if (stParPos != iSavedStartPos)
             {
-                stParPos = Find(ParaMarks, ndParPos);
-                if (stParPos < 0)
-                    stParPos = this.TextLength - 1;
+                ndParPos = Find(ParaMarks, stParPos);
+                if (ndParPos < 0)
+                    ndParPos = this.TextLength - 1;
             }
             else
             {
-                stParPos = ndParPos - 1;
-                if (stParPos > 0)
-                    ndParPos = FindParaMarkBefore(stParPos);
-                if (ndParPos < 0)
-                    ndParPos = 0;
+                ndParPos = stParPos - 1;
+                if (ndParPos > 0)
+                    stParPos = FindParaMarkBefore(ndParPos);
+                if (stParPos < 0)
+                    stParPos = 0;
             }
 
-            if (stParPos >= ndParPos)
+            if (ndParPos >= stParPos)
             {
-                if (stParPos >= 0)
+                if (ndParPos >= 0)
                 {
-                    String sPar = GetDelimitedText(ndParPos, stParPos);
+                    String sPar = GetDelimitedText(stParPos, ndParPos);
 
                     if (StringLooksReadable(sPar))
                         SaySomething(sPar);
@@ -2115,12 +2115,12 @@ namespace LoudRTB
             LockDisplay();
             int iSavedStartPos = this.SelectionStart;
             int iSavedSelectionLength = this.SelectionLength;
-            int stLinPos = GetLineFromCharIndex(SelectionStart);
+            int curLineNum = GetLineFromCharIndex(SelectionStart);
             SelectionStart = GetFirstCharIndexOfCurrentLine();
             int ndLinPos;
             for (ndLinPos = SelectionStart + 1; ndLinPos < TextLength; ndLinPos++)
             {
-                if (GetLineFromCharIndex(ndLinPos) != stLinPos)
+                if (GetLineFromCharIndex(ndLinPos) != curLineNum)
                     break;
             }
             int stPos, ndPos;
@@ -2133,7 +2133,7 @@ namespace LoudRTB
                 bGotOne = GetPreviousWord(out stPos, out ndPos);
             }
 
-            if ((!bGotOne) || (GetLineFromCharIndex(ndPos) != stLinPos))
+            if ((!bGotOne) || (GetLineFromCharIndex(ndPos) != curLineNum))
                 SaySomething(_MsgNewLine);
             else
             {
@@ -2172,10 +2172,10 @@ namespace LoudRTB
             int iSavedStartPos = this.SelectionStart;
             int iSavedSelectionLength = this.SelectionLength;
             SelectionStart = GetFirstCharIndexOfCurrentLine();
-            int stLinPos = GetLineFromCharIndex(SelectionStart);
+            int curLineNum = GetLineFromCharIndex(SelectionStart);
             int stPos, ndPos;
             GetNextWord(out stPos, out ndPos);
-            if (GetLineFromCharIndex(ndPos) != stLinPos)
+            if (GetLineFromCharIndex(ndPos) != curLineNum)
                 SaySomething(_MsgNewLine);
             else
             {
@@ -2193,10 +2193,10 @@ namespace LoudRTB
             int iSavedStartPos = this.SelectionStart;
             int iSavedSelectionLength = this.SelectionLength;
             SelectionStart = 0;
-            int stLinPos = GetLineFromCharIndex(SelectionStart);
+            int curLineNum = GetLineFromCharIndex(SelectionStart);
             int stPos, ndPos;
             GetNextWord(out stPos, out ndPos);
-            if (GetLineFromCharIndex(ndPos) != stLinPos)
+            if (GetLineFromCharIndex(ndPos) != curLineNum)
                 SaySomething(_MsgNewLine);
             else
             {
