@@ -216,11 +216,11 @@ namespace IndexedPictureDictionary
             string suffixlessEnders = @"\w*(b|c|g|l|r)(at|et|ut)\b";     // if it ends in location, operation, adjuration, regulation
             try
             {
-                Regex srx = new Regex(doubleEnderSuffixes, RegexOptions.IgnoreCase);
-                if (srx.Matches(restOfWord).Count > 0)
+                Regex doubleEnderRegex = new Regex(doubleEnderSuffixes, RegexOptions.IgnoreCase);
+                if (doubleEnderRegex.Matches(restOfWord).Count > 0)
                 {
-                    Regex srx2 = new Regex(suffixlessEnders, RegexOptions.IgnoreCase);
-                    if (srx2.Matches(restOfWord).Count > 0)
+                    Regex suffixlessEnderRegex = new Regex(suffixlessEnders, RegexOptions.IgnoreCase);
+                    if (suffixlessEnderRegex.Matches(restOfWord).Count > 0)
                     {
                         restOfWord += "e";    // add the e at the end
                     }
