@@ -123,7 +123,7 @@ namespace DALNELIO.DradeTec
                 var transport = new HttpsTransportBindingElement
                 {
                     AllowCookies = true,
-                    MaxReceivedMessageSize = 2147483647,
+                    MaxReceivedMessageSize = int.MaxValue,
                     MaxBufferPoolSize = 65536,
                 };
                 
@@ -179,7 +179,7 @@ namespace DALNELIO.DradeTec
 	            httpBinding.AllowCookies = true;
 	            httpBinding.MaxBufferPoolSize = 65536;
 	            httpBinding.MaxBufferSize = int.MaxValue;
-	            httpBinding.MaxReceivedMessageSize = 2147483647;
+	            httpBinding.MaxReceivedMessageSize = int.MaxValue;
 	            httpBinding.ReaderQuotas.MaxStringContentLength = 65536;
 	            httpBinding.ReaderQuotas.MaxDepth = 32;
 	            httpBinding.ReaderQuotas.MaxArrayLength = 65536;
