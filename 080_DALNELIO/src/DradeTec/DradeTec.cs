@@ -825,14 +825,14 @@ namespace DALNELIO.DradeTec
                 // that anything was copied.
                 if (fileSystemPrivileges.copyFromAllowed)
                 {
-                    var destList2 = destList.ToList();
-                    int totalFilesToCopy = destList2.Count;
+                    var destinations = destList.ToList();
+                    int totalFilesToCopy = destinations.Count;
                     // Destinations are sent to the service in batches of at most 100. For example,
                     // 250 destinations become three calls of 100, 100 and 50.
                     for (int index = 0; index < totalFilesToCopy; index += 100)
                     {
                         int filesToCopy = (100 < totalFilesToCopy - index) ? 100 : totalFilesToCopy - index;
-                        var nextset = destList2.GetRange(index, filesToCopy);
+                        var nextset = destinations.GetRange(index, filesToCopy);
                         
 
                         // Each batch returns the targets it could not copy, and these are gathered
