@@ -131,15 +131,10 @@ namespace K3000Stand
             }
             catch (Exception ex)
             {
-                reply = "<s:Fault><faultcode>s:Server</faultcode><faultstring>" + EscapeXml(ex.Message) + "</faultstring></s:Fault>";
+                reply = "<s:Fault><faultcode>s:Server</faultcode><faultstring>" + System.Security.SecurityElement.Escape(ex.Message) + "</faultstring></s:Fault>";
                 status = 500;
             }
             return reply;
-        }
-
-        static string EscapeXml(string s)
-        {
-            return System.Security.SecurityElement.Escape(s);
         }
 
         static T Fail<T>(T r, int code, string text) where T : ResponseType
