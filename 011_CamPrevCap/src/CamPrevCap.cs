@@ -197,7 +197,8 @@ namespace CamPrevCap
 		/// </summary>
 		public bool AcquireTIFF(string strFileName)
 		{
-			// An image left by an earlier AcquireJPEG would be saved in place of the new still.
+			// An image built by a frame after an earlier AcquireTIFF timed out would be saved in
+			// place of the new still.
 			_bmap_acquire = null;
 			if (!m_bRunning)
 				Start();
