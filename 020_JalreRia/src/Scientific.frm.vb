@@ -115,9 +115,7 @@ Partial Friend Class frmScientific
         If KeyCode = System.Windows.Forms.Keys.F1 Then
             modTTSApp.SpeakMessage(modUtlApp.GetMsg(1137))
         ElseIf KeyCode = System.Windows.Forms.Keys.Space Then 'change state
-            'UPGRADE_WARNING: Couldn't resolve default property of object cbHyp.CheckState. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-            cbHyp.CheckState = 1 - cbHyp.CheckState
-            cbHyp_CheckStateChanged(cbHyp, New System.EventArgs())
+            ' The checkbox toggles itself on Space and CheckStateChanged announces it.
         ElseIf KeyCode = System.Windows.Forms.Keys.F7 Then
             ' F7 repeats the label and state without changing it.
             cbHyp_CheckStateChanged(cbHyp, New System.EventArgs())
@@ -156,9 +154,7 @@ Partial Friend Class frmScientific
             modTTSApp.SpeakMessage(modUtlApp.GetMsg(1136))
         ElseIf KeyCode = System.Windows.Forms.Keys.Space Then
             'change state
-            'UPGRADE_WARNING: Couldn't resolve default property of object cbInv.CheckState. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-            cbInv.CheckState = 1 - cbInv.CheckState
-            cbInv_CheckStateChanged(cbInv, New System.EventArgs())
+            ' The checkbox toggles itself on Space and CheckStateChanged announces it.
         ElseIf KeyCode = System.Windows.Forms.Keys.F7 Then
             cbInv_CheckStateChanged(cbInv, New System.EventArgs())
         End If
@@ -227,17 +223,7 @@ Partial Friend Class frmScientific
             modTTSApp.SpeakMessage(buf)
         ElseIf KeyCode = System.Windows.Forms.Keys.Space Then
             'change state
-            'UPGRADE_WARNING: Couldn't resolve default property of object cbSpeak.CheckState. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-            cbSpeak.CheckState = 1 - cbSpeak.CheckState
-            If cbSpeak.CheckState = System.Windows.Forms.CheckState.Unchecked Then
-                lngMsg = 1602
-                buf = modUtlApp.GetMsg(lngMsg) & " " & modUtlApp.GetMsg(1135)
-                modTTSApp.SpeakMessage(buf)
-            Else
-                lngMsg = 1602
-                buf = modUtlApp.GetMsg(lngMsg) & " " & modUtlApp.GetMsg(1134)
-                modTTSApp.SpeakMessage(buf)
-            End If
+            ' The checkbox toggles itself on Space and CheckStateChanged announces it.
         ElseIf KeyCode = System.Windows.Forms.Keys.F7 Then
             If cbSpeak.CheckState = System.Windows.Forms.CheckState.Unchecked Then
                 lngMsg = 1602
@@ -613,9 +599,9 @@ Partial Friend Class frmScientific
                     oldValue = newValue
                 End If
                 strNewValue = Pi
-                ' The Pi string has more digits than a Double can hold. CDbl rounds it, while
+                ' The Pi string has more digits than a Double can hold. Parsing rounds it, while
                 ' the display keeps the full string.
-                newValue = CDbl(strNewValue)
+                newValue = Double.Parse(strNewValue, System.Globalization.CultureInfo.InvariantCulture)
                 txtDisplay.Text = strNewValue
                 intMsg = 1064
         End Select

@@ -92,15 +92,7 @@ Partial Friend Class frmBusiness
             sTmp = modUtlApp.GetMsg(1603)
             SpeakMessage(sTmp)
         ElseIf KeyCode = System.Windows.Forms.Keys.Space Then
-            ' Space flips the check state between 0 and 1 by hand, then speaks the new state.
-            cbSpeak.CheckState = (1 - cbSpeak.CheckState)
-            If cbSpeak.CheckState = 0 Then
-                sTmp = modUtlApp.GetMsg(1602) & " " & modUtlApp.GetMsg(1135)
-                SpeakMessage(sTmp)
-            Else
-                sTmp = modUtlApp.GetMsg(1602) & " " & modUtlApp.GetMsg(1134)
-                SpeakMessage(sTmp)
-            End If
+            ' The checkbox toggles itself on Space and CheckStateChanged announces it.
         ElseIf KeyCode = System.Windows.Forms.Keys.F7 Then
             If cbSpeak.CheckState = 0 Then
                 sTmp = modUtlApp.GetMsg(1602) & " " & modUtlApp.GetMsg(1135)

@@ -59,10 +59,7 @@ Friend Class frmCalculatorBase
         If KeyCode = System.Windows.Forms.Keys.F1 Then
             SpeakMessage(GetMsg(3030))
         ElseIf KeyCode = System.Windows.Forms.Keys.Space Then
-            ' Unchecked is 0 and Checked is 1, so subtracting from 1 flips between them, and the
-            ' assignment raises CheckStateChanged.
-            Me.cbInvertKeypad.CheckState = 1 - Me.cbInvertKeypad.CheckState
-            SpeakInvertKeypadState(Me.cbInvertKeypad.CheckState)
+            ' The checkbox toggles itself on Space and CheckStateChanged announces it.
         ElseIf KeyCode = System.Windows.Forms.Keys.F7 Then
             SpeakInvertKeypadState(Me.cbInvertKeypad.CheckState)
         End If

@@ -47,7 +47,7 @@ Partial Friend Class frmScientific
         '          4 if alt key down
 
 		If KeyCode = System.Windows.Forms.Keys.Space And TypeOf Me.ActiveControl Is CheckBox Then
-            ' Space is suppressed on a focused check box, so it cannot toggle the box.
+            ' Space is suppressed on a focused check box; the box still toggles when the key is released.
             boolSuppress = True
         End If
 

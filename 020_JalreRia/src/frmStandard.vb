@@ -109,16 +109,7 @@ Friend Class frmStandard
         If KeyCode = System.Windows.Forms.Keys.F1 Then 'F1
             SpeakMessage(GetMsg(1603)) 'This is the check box for turning speech on and off.
         ElseIf KeyCode = System.Windows.Forms.Keys.Space Then
-            ' 1 - CheckState flips Unchecked (0) and Checked (1); assigning it raises
-            ' cbSpeak_CheckStateChanged, which switches the voice.
-            cbSpeak.CheckState = 1 - cbSpeak.CheckState
-            If cbSpeak.CheckState = CheckState.Unchecked Then
-                strSpeak = GetMsg(1602) & " " & GetMsg(1135)
-                SpeakMessage(strSpeak)
-            Else
-                strSpeak = GetMsg(1602) & " " & GetMsg(1134)
-                SpeakMessage(strSpeak)
-            End If
+            ' The checkbox toggles itself on Space and CheckStateChanged announces it.
         ElseIf KeyCode = System.Windows.Forms.Keys.F7 Then 'F7
             If cbSpeak.CheckState = CheckState.Unchecked Then
                 strSpeak = GetMsg(1602) & " " & GetMsg(1135)

@@ -58,9 +58,7 @@ Friend Class frmStatistics
         If KeyCode = System.Windows.Forms.Keys.F1 Then
             modTTSApp.SpeakMessage(modUtlApp.GetMsg(1139))
         ElseIf KeyCode = System.Windows.Forms.Keys.Space Then
-            ' 1 - state flips between Unchecked (0) and Checked (1).
-            cbIgnoreZero.CheckState = CType(1 - cbIgnoreZero.CheckState, CheckState)
-            cbIgnoreZero_CheckStateChanged(cbIgnoreZero, New System.EventArgs())
+            ' The checkbox toggles itself on Space and CheckStateChanged announces it.
         ElseIf KeyCode = System.Windows.Forms.Keys.F7 Then
             cbIgnoreZero_CheckStateChanged(cbIgnoreZero, New System.EventArgs())
         End If
@@ -117,17 +115,7 @@ Friend Class frmStatistics
             strTemp = modUtlApp.GetMsg(1603)
             modTTSApp.SpeakMessage(strTemp)
         ElseIf KeyCode = System.Windows.Forms.Keys.Space Then
-            ' Setting CheckState here raises cbSpeak_CheckStateChanged, which applies the new
-            ' speech setting.
-            cbSpeak.CheckState = CType(1 - cbSpeak.CheckState, CheckState)
-
-            If cbSpeak.CheckState = CheckState.Unchecked Then
-                strTemp = modUtlApp.GetMsg(1602) & " " & modUtlApp.GetMsg(1135)
-                modTTSApp.SpeakMessage(strTemp)
-            Else
-                strTemp = modUtlApp.GetMsg(1602) & " " & modUtlApp.GetMsg(1134)
-                modTTSApp.SpeakMessage(strTemp)
-            End If
+            ' The checkbox toggles itself on Space and CheckStateChanged announces it.
         ElseIf KeyCode = System.Windows.Forms.Keys.F7 Then
             If cbSpeak.CheckState = CheckState.Unchecked Then
                 strTemp = modUtlApp.GetMsg(1602) & " " & modUtlApp.GetMsg(1135)
@@ -164,8 +152,7 @@ Friend Class frmStatistics
         If KeyCode = System.Windows.Forms.Keys.F1 Then
             modTTSApp.SpeakMessage(modUtlApp.GetMsg(1142))
         ElseIf KeyCode = System.Windows.Forms.Keys.Space Then
-            cbUseList2.CheckState = CType(1 - cbUseList2.CheckState, CheckState)
-            cbUseList2_CheckStateChanged(cbUseList2, New System.EventArgs())
+            ' The checkbox toggles itself on Space and CheckStateChanged announces it.
         ElseIf KeyCode = System.Windows.Forms.Keys.F7 Then
             cbUseList2_CheckStateChanged(cbUseList2, New System.EventArgs())
         End If
@@ -466,7 +453,7 @@ Friend Class frmStatistics
             Exit Sub
         End If
 
-        ' Space is left to the check boxes, whose KeyUp handlers do the toggling.
+        ' Space is left to the check boxes, which toggle themselves.
         If KeyCode = System.Windows.Forms.Keys.Space Then Exit Sub
 
         If KeyCode = System.Windows.Forms.Keys.ControlKey And Shift = &H2 Then Exit Sub
@@ -706,8 +693,8 @@ Friend Class frmStatistics
     Public Sub NotifyKeyDown(ByRef KeyCode As Short, ByRef Shift As Short, ByRef boolSuppress As Boolean)
         If boolInDialog = True Then Exit Sub
 
-        ' Space is suppressed on check boxes so the default toggle does not happen. The KeyUp
-        ' handlers toggle the box and announce it instead.
+        ' Space is suppressed on check boxes. A box still toggles when the key is released, and its
+        ' CheckStateChanged announces it.
         If KeyCode = Keys.Space And TypeOf Me.ActiveControl Is CheckBox Then
             boolSuppress = True
         End If

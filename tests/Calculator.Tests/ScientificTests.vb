@@ -20,6 +20,9 @@ Public Class ScientificTests
             ListKey(f.lltTrigMode, Keys.Down)                                    ' grads
             Press(f._cmdDigit_5, f._cmdDigit_0, f._cmdUOp_6)                     ' tan 50 grads
             Assert.Equal("1", f.txtDisplay.Text)
+            Dim hyp As Boolean = f.cbHyp.Checked
+            ListKey(f.cbHyp, Keys.Space)                                         ' Space flips Hyp once
+            Assert.NotEqual(hyp, f.cbHyp.Checked)
             f.Close()
         End Using
     End Sub

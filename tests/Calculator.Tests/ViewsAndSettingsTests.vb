@@ -8,7 +8,7 @@ Public Class ViewsAndSettingsTests
         Calc.Start()
         Assert.EndsWith("Calculator.ost", modVarApp.strCalcSetPath)
         Dim f As frmStandard = Calc.Open(New frmStandard())
-        ' (Mono raises CheckStateChanged only when CheckState itself is set, as the views' Space key does.)
+        ' (Mono raises CheckStateChanged only when CheckState itself is set.)
         f.cbInvertKeypad.CheckState = CheckState.Checked
         f.mnSci.PerformClick()                                  ' F5: Scientific
         Assert.True(f.IsDisposed)
