@@ -177,7 +177,6 @@ Partial Friend Class frmScientific
         Else
             lngMsg = 1602
             buf = modUtlApp.GetMsg(lngMsg) & " " & modUtlApp.GetMsg(1134)
-            modTTSApp.SpeakMessage(buf)
             modVarApp.boolDontSpeak = False
         End If
 
@@ -186,6 +185,7 @@ Partial Friend Class frmScientific
         If modVarApp.boolDontSpeak = False Then
             modTTSApp.SetupVoice(modVarApp.strVoiceName, modVarApp.strVoiceManuf, modVarApp.strVoiceProduct, modVarApp.intVoiceLang)
             VoiceControls()
+            modTTSApp.SpeakMessage(buf)
         Else
             SilenceControls()
             modTTSApp.DestroyVoice()

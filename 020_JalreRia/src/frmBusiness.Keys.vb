@@ -63,12 +63,12 @@ Partial Friend Class frmBusiness
             boolDontSpeak = True
         Else
             sTmp = modUtlApp.GetMsg(1602) & " " & modUtlApp.GetMsg(1134)
-            SpeakMessage(sTmp)
             boolDontSpeak = False
         End If
         If boolDontSpeak = False Then
             SetupVoice(strVoiceName, strVoiceManuf, strVoiceProduct, intVoiceLang)
             VoiceControls()
+            SpeakMessage(sTmp)
         Else
             SilenceControls()
             DestroyVoice()

@@ -83,11 +83,11 @@ Friend Class frmStandard
             boolDontSpeak = True
         Else
             strSpeak = GetMsg(1602) & " " & GetMsg(1134)
-            SpeakMessage(strSpeak)
             boolDontSpeak = False
         End If
         If Not boolDontSpeak Then
             SetupVoice(strVoiceName, strVoiceManuf, strVoiceProduct, intVoiceLang)
+            SpeakMessage(strSpeak)
         Else
             DestroyVoice()
         End If

@@ -79,13 +79,13 @@ Friend Class frmStatistics
             boolDontSpeak = True
         Else
             strTemp = modUtlApp.GetMsg(1602) & " " & modUtlApp.GetMsg(1134)
-            modTTSApp.SpeakMessage(strTemp)
             boolDontSpeak = False
         End If
 
         If Not boolDontSpeak Then
             SetupVoice(strVoiceName, strVoiceManuf, strVoiceProduct, intVoiceLang)
             VoiceControls()
+            modTTSApp.SpeakMessage(strTemp)
         Else
             ' Controls are detached from the voice before the voice is destroyed.
             SilenceControls()

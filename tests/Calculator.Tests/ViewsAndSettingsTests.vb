@@ -20,6 +20,8 @@ Public Class ViewsAndSettingsTests
             Assert.False(modVarApp.boolSwitchingView)            ' each view's Load clears it
             s.cbInvertKeypad.CheckState = CheckState.Unchecked
             s.cbSpeak.CheckState = CheckState.Unchecked                           ' speech off
+            Assert.Contains("TTS: Speech check box checked", Listen(Sub() s.cbSpeak.CheckState = CheckState.Checked))
+            s.cbSpeak.CheckState = CheckState.Unchecked
             s.mnBsn.PerformClick()                              ' F9: Business
         End Using
         Assert.Equal("3", Saved("CalcView"))
