@@ -200,6 +200,10 @@ Partial Friend Class frmBusiness
     Private Sub cmdCE_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCE.Click
         cmdCE.Focus()
         SpeakMessage(GetMsg(1077)) ' Speak "E N T R Y  C L E A R E D" and Display "0".
+        If strLastOpType = "biop" Then
+            strOldValue = strNewValue
+            oldValue = newValue
+        End If
         strNewValue = "0"
         newValue = 0.0#
         boolDecimal = False

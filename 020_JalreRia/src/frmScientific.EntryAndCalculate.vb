@@ -58,6 +58,10 @@ Partial Friend Class frmScientific
         ' CE clears only the current entry. The left operand and the pending operator are kept.
         cmdCE.Focus()
         SpeakMessage(GetMsg(1077))
+        If strLastOpType = "biop" Then
+            strOldValue = strNewValue
+            oldValue = newValue
+        End If
         strNewValue = "0"
         newValue = 0
         boolDecimal = False

@@ -631,6 +631,10 @@ Error_Renamed:
     Private Sub cmdCE_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCE.Click
         cmdCE.Focus()
         SpeakMessage(GetMsg(1077)) 'CE - clear entry button
+        If strLastOpType = "biop" Then
+            strOldValue = strNewValue
+            oldValue = newValue
+        End If
         strNewValue = "0"
         newValue = 0
         boolDecimal = False

@@ -51,6 +51,8 @@ Public Class StandardTests
         Using f As frmStandard = Calc.Open(New frmStandard())
             Press(f._cmdDigit_5, f._cmdBiOp_3, f._cmdDigit_3, f.cmdCE, f._cmdDigit_4, f.cmdEqual)
             Assert.Equal("9", f.txtDisplay.Text)
+            Press(f._cmdDigit_5, f._cmdBiOp_3, f.cmdCE, f._cmdDigit_4, f.cmdEqual)   ' CE right after the operator
+            Assert.Equal("9", f.txtDisplay.Text)
             Press(f._cmdDigit_1, f._cmdDigit_2, f.cmdBackspace)
             Assert.Equal("1", f.txtDisplay.Text)
             Press(f._cmdMemory_4)
