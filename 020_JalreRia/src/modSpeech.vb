@@ -18,7 +18,7 @@ Module modSpeech
 	Public Sub LvwKeyDown(ByRef lvw As System.Windows.Forms.ListView, ByRef KeyCode As Short, ByRef Shift As Short)
 		Dim strMsg, strFocusedItem As String
 		'
-		If lvw.Items.Count = 0 Then Exit Sub
+		If lvw.Items.Count = 0 Or lvw.FocusedItem Is Nothing Then Exit Sub
         strFocusedItem = DisplaySpeech(lvw.FocusedItem.Text)
 		boolShiftDown = CBool(Shift And 1)
 		' The item is spoken on key up, after the ListView has moved focus.
@@ -80,9 +80,15 @@ Module modSpeech
 			
 			If CBool(Shift And 1) Then
 				SaySelDiff(strText, idx, CShort(tBox.SelectionLength), intOldSelStart, intOldSelLength, objVoice, objReferee)
+				intOldSelStart = idx
+				intOldSelLength = CShort(tBox.SelectionLength)
 			ElseIf CBool(Shift And 2) Then 
 				SayNextWord(strText, idx, objReferee)
+				intOldSelStart = idx
+				intOldSelLength = CShort(tBox.SelectionLength)
 			Else
+				intOldSelStart = idx
+				intOldSelLength = CShort(tBox.SelectionLength)
 				If KeyCode = 36 Or KeyCode = 35 Then 
 					strMsg = tBox.Text
 					SpeakMessage(strMsg)
