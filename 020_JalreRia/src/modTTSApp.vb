@@ -310,7 +310,7 @@ ERR_SetupVoice:
         Dim idxOfStringToStart As Integer = strIn.IndexOf(strDecimalPoint)
         If idxOfStringToStart <> -1 Then
             Dim strFirstPart As String = strIn.Substring(0, idxOfStringToStart)
-            Dim strSecondPart As String = strIn.Substring(idxOfStringToStart + 1)
+            Dim strSecondPart As String = strIn.Substring(idxOfStringToStart + strDecimalPoint.Length)
             Dim strResult As String = "" ' The final result
 
             Dim boolInDigits As Boolean = True
