@@ -369,8 +369,12 @@ ERR_SafeKill:
 
         ' Determine our parent MenuStrip.
         If TypeOf menuItem.Owner Is System.Windows.Forms.ToolStripDropDownMenu Then
-            ' A drop down menu: use the MenuStrip that owns its parent item
-            menuStrip = CType(CType(menuItem.Owner, ToolStripDropDownMenu).OwnerItem.Owner, System.Windows.Forms.MenuStrip)
+            ' A drop down menu: climb through nested drop downs to the MenuStrip that owns the top item
+            Dim objDropDown As ToolStripDropDownMenu = CType(menuItem.Owner, ToolStripDropDownMenu)
+            Do While TypeOf objDropDown.OwnerItem.Owner Is ToolStripDropDownMenu
+                objDropDown = CType(objDropDown.OwnerItem.Owner, ToolStripDropDownMenu)
+            Loop
+            menuStrip = CType(objDropDown.OwnerItem.Owner, System.Windows.Forms.MenuStrip)
 
         ElseIf TypeOf menuItem.Owner Is System.Windows.Forms.MenuStrip Then
             ' If parent is a MenuStrip, use that
@@ -384,16 +388,16 @@ ERR_SafeKill:
         If Not boolDontSpeak AndAlso TypeOf ourControl Is ToolStripMenuItem Then
             strMsg = ourControl.Text
             strMsg = Replace(strMsg, "&", "")
-            If (menuItem.ShowShortcutKeys AndAlso menuItem.ShortcutKeys <> Nothing) Then
-                If menuItem.ShortcutKeys.HasFlag(Keys.Control) Then
+            If (ourControl.ShowShortcutKeys AndAlso ourControl.ShortcutKeys <> Nothing) Then
+                If ourControl.ShortcutKeys.HasFlag(Keys.Control) Then
                     strMsg = strMsg & " " & GetMsg(20S)  'control
                 End If
 
-                If menuItem.ShortcutKeys.HasFlag(Keys.Shift) Then
+                If ourControl.ShortcutKeys.HasFlag(Keys.Shift) Then
                     strMsg = strMsg & " " & GetMsg(21S) & " "  'shift
                 End If
 
-                Dim strKey As String = menuItem.ShortcutKeys.ToString
+                Dim strKey As String = ourControl.ShortcutKeys.ToString
                 Dim nIndex As Integer = strKey.IndexOf(",")
                 If nIndex > 0 Then
                     strMsg = strMsg & " " & strKey.Substring(0, strKey.IndexOf(","))
