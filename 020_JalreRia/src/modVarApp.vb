@@ -94,8 +94,7 @@ Module modVarApp
 		strSettingsPath = GetSettingsPath
 		GetSetPathByProgram()
 		LoadK3000Settings()
-		' strCalcSetPath is assigned only in GetSettingsPath when the suite's settings directory
-		' exists, so this load depends on that branch.
+		' strCalcSetPath is assigned in GetSettingsPath, beside the K3000 settings.
 		LoadK3000CalcSettings()
 		strDocPath = GetK3000DocDirPath
 		
@@ -201,10 +200,10 @@ Module modVarApp
 			' "LocalService" is swapped for the logon name, so GetLogonUserName must have run
 			' first.
 			GetSettingsPath = Replace(GetSettingsPath, "LocalService", strUserName)
-
-			'The K Cal settings are in the same directory as the K3000 settings
-			strCalcSetPath = Path.ChangeExtension(Path.Combine(GetSettingsPath, GetMsg(6)), ".ost")
 		End If
+
+		'The K Cal settings are in the same directory as the K3000 settings
+		strCalcSetPath = Path.ChangeExtension(Path.Combine(GetSettingsPath, GetMsg(6)), ".ost")
 	End Function
 	
 	Private Function GetK3000DocDirPath() As String
@@ -317,8 +316,8 @@ errHandler:
 		Dim intMsgOn, intMsgOff As Short
 
 		intCounter = GetKeyState(KeyCode)
-		' Only a result of exactly 1 is treated as on.
-		If intCounter = 1 Then
+		' The low-order bit gives the toggle state; the pressed bit is ignored.
+		If (intCounter And 1) = 1 Then
 			'The key is on
 			If KeyCode = 144 Then
 				intMsgOn = 61
