@@ -183,20 +183,19 @@ Module Module1
                 ElseIf (args(i) = "/s" Or args(i) = "-s") And i < UBound(args) Then
                     i = CShort(i + 1)
                     ' The range is tested on the double before CShort rounds it, so 14.6 is stored
-                    ' as 15 while 15.6 is ignored; non-numeric text makes CDbl throw, which is not
-                    ' caught here.
-                    If (CDbl(args(i)) >= COLOR_BLACK And CDbl(args(i)) <= COLOR_WHITE) Then
+                    ' as 15 while 15.6 is ignored; non-numeric text is ignored too.
+                    If IsNumeric(args(i)) AndAlso (CDbl(args(i)) >= COLOR_BLACK And CDbl(args(i)) <= COLOR_WHITE) Then
                         SentColor = CShort(args(i))
                     End If
                 ElseIf (args(i) = "/w" Or args(i) = "-w") And i < UBound(args) Then
                     i = CShort(i + 1)
-                    If (CDbl(args(i)) >= COLOR_BLACK And CDbl(args(i)) <= COLOR_WHITE) Then
+                    If IsNumeric(args(i)) AndAlso (CDbl(args(i)) >= COLOR_BLACK And CDbl(args(i)) <= COLOR_WHITE) Then
                         WordColor = CShort(args(i))
                     End If
                 ElseIf (args(i) = "/r" Or args(i) = "-r") And i < UBound(args) Then
                     i = CShort(i + 1)
-                    ' No range check; CShort throws on non-numeric text or values above 32767.
-                    ReadingSpeed = CShort(args(i))
+                    ' Non-numeric text or values outside the Short range are ignored.
+                    If FitsShort(args(i)) Then ReadingSpeed = CShort(args(i))
                 ElseIf (args(i) = "/q" Or args(i) = "-q") Then
                     Quiet = True
                     'suppress this arg; it's for Java (c:\program files\ozhelp\ozhelp.jar) only
@@ -204,9 +203,9 @@ Module Module1
                     'do nothing
                 ElseIf (args(i) = "/v" Or args(i) = "-v") And i < UBound(args) Then
                     i = CShort(i + 1)
-                    VoiceIndex = CShort(args(i))
-                Else 
-                    ' Any unrecognised token becomes the help file, so the last such token wins.
+                    If FitsShort(args(i)) Then VoiceIndex = CShort(args(i))
+                ElseIf args(i) <> "" Then
+                    ' Any unrecognised non-empty token becomes the help file, so the last such token wins.
                     HelpFile = args(i)
                 End If
             Next
@@ -218,6 +217,10 @@ Module Module1
 
         End If
 	End Sub
+	
+	Private Function FitsShort(ByVal s As String) As Boolean
+		Return IsNumeric(s) AndAlso Math.Round(CDbl(s)) >= Short.MinValue AndAlso Math.Round(CDbl(s)) <= Short.MaxValue
+	End Function
 	
 	''' <summary>
 	''' Cuts at the first null character, e.g. "abc" &amp; Chr(0) &amp; "xy" becomes "abc"; being

@@ -33,6 +33,9 @@ Public Class ParseArgumentsTests
         Assert.Equal(3S, WordColor)
         Assert.True(Quiet)
         Assert.Equal("home.htm", HomeURL)
+        Parse("k.chm", "/t", "a.htm", "/q", "/s", "red", "/w", "3", "/r", "fast")   ' text, not numbers
+        Assert.Equal(-1S, SentColor)
+        Assert.Equal(0S, ReadingSpeed)
     End Sub
 
 End Class
