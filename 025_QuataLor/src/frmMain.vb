@@ -251,10 +251,14 @@ Friend Class frmMain
             ' navigation can start meanwhile.
             Me.Enabled = False
             Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-            CHMIndex.EnsureIndexExists(nqHelpFile)
-            Dim searchResult As CHMINDEXLib.CHMPages = CHMIndex.SearchCHMFile(nqHelpFile, sKeyword)
-            Me.Cursor = System.Windows.Forms.Cursors.Default
-            Me.Enabled = True
+            Dim searchResult As CHMINDEXLib.CHMPages = Nothing
+            Try
+                CHMIndex.EnsureIndexExists(nqHelpFile)
+                searchResult = CHMIndex.SearchCHMFile(nqHelpFile, sKeyword)
+            Finally
+                Me.Cursor = System.Windows.Forms.Cursors.Default
+                Me.Enabled = True
+            End Try
 
             If Not searchResult Is Nothing Then
                 If searchResult.Count = 0 Then
@@ -289,16 +293,19 @@ Friend Class frmMain
                     ' Two temporary pages are written. The first is a frameset with a 31%/69%
                     ' split, and the second is the result list that its navFrame loads.
                     Dim nqTempFile As String = System.IO.Path.Combine(System.IO.Path.GetTempPath, Guid.NewGuid.ToString & ".htm")
-                    FileOpen(1, nqTempFile, OpenMode.Output)
                     Dim nqTempFile2 As String = System.IO.Path.Combine(System.IO.Path.GetTempPath, Guid.NewGuid.ToString & ".htm")
-                    PrintLine(1, "<html><head></head><frameset cols=31%,69% frameborder=0>" & crLf)
-                    PrintLine(1, "<frame name=" & q & "navFrame" & q & " src=" & q & nqTempFile2 & q & " scrolling=auto>" & crLf)
-                    PrintLine(1, "<frame name=" & q & "contentFrame" & q & " scrolling=auto>" & crLf)
-                    PrintLine(1, "</frameset></html>")
-                    FileClose(1)
-                    FileOpen(1, nqTempFile2, OpenMode.Output)
-                    PrintLine(1, result)
-                    FileClose(1)
+                    Try
+                        FileOpen(1, nqTempFile, OpenMode.Output)
+                        PrintLine(1, "<html><head></head><frameset cols=31%,69% frameborder=0>" & crLf)
+                        PrintLine(1, "<frame name=" & q & "navFrame" & q & " src=" & q & nqTempFile2 & q & " scrolling=auto>" & crLf)
+                        PrintLine(1, "<frame name=" & q & "contentFrame" & q & " scrolling=auto>" & crLf)
+                        PrintLine(1, "</frameset></html>")
+                        FileClose(1)
+                        FileOpen(1, nqTempFile2, OpenMode.Output)
+                        PrintLine(1, result)
+                    Finally
+                        FileClose(1)
+                    End Try
 
                     ' Navigation happens only after both files are closed, so the frameset never
                     ' loads a half-written list.
