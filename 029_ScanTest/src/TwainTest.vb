@@ -228,7 +228,7 @@ Friend Class TwainTest
 		' Any error from here on, such as CreateObject failing, jumps to GetFileError and ends the
 		' handler without a message.
 		On Error GoTo GetFileError
-		OpenDlgOpen.ShowDialog()
+		If OpenDlgOpen.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 		Dim objSTI As Object
 		objSTI = CreateObject("TWAINInterface.STIInterface", "")
 		objSTI.RegisterSTILaunch(OpenDlgOpen.FileName, OpenDlgOpen.FileName)
@@ -237,7 +237,7 @@ GetFileError:
 	
 	Sub STIUnregister_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles STIUnregister.Click
 		On Error GoTo GetFileError
-		OpenDlgOpen.ShowDialog()
+		If OpenDlgOpen.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 		Dim objSTI As Object
 		objSTI = CreateObject("TWAINInterface.STIInterface", "")
 		objSTI.UnregisterSTILaunch(OpenDlgOpen.FileName)
