@@ -396,12 +396,14 @@ Partial Public Class LoudComboBox
         SelectedIndex() = 0
       End If
       KeyCode = 0
+      e.Handled = True
     End If
     ' Up on the first item wraps to the last. An empty list has SelectedIndex -1, so it never
     ' wraps.
     If KeyCode = Keys.Up And SelectedIndex() = 0 Then
       SelectedIndex() = Items.Count - 1
       KeyCode = 0
+      e.Handled = True
     End If
     ' Saved before the key acts so that KeyUp can speak only the change in selection.
     intOldSelStart = SelectionStart
@@ -491,7 +493,7 @@ Partial Public Class LoudComboBox
       KeyAscii = 0
     End If
     RaiseEvent KeyPress(Me, New KeyPressEventArgs(KeyAscii))
-    e.KeyChar = Chr(KeyAscii)
+    If KeyAscii <> Asc(e.KeyChar) Then e.KeyChar = Chr(KeyAscii)
     ' A zero code marks the key handled so the control codes are not inserted into the text.
     If KeyAscii = 0 Then
       e.Handled = True

@@ -498,7 +498,7 @@ Public Class LoudListView
             FocusedItem.Text = strText
             KeyAscii = 0
         End If
-        e.KeyChar = Chr(KeyAscii)
+        If KeyAscii <> Asc(e.KeyChar) Then e.KeyChar = Chr(KeyAscii)
         ' A handled key never reaches the ListView's own typing search.
         If KeyAscii = 0 Then e.Handled = True
 

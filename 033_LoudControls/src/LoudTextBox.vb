@@ -518,7 +518,7 @@ Public Class LoudTextBox
             KeyAscii = 0
         End If
         RaiseEvent KeyPress(Me, New KeyPressEventArgs(KeyAscii))
-        e.KeyChar = Chr(KeyAscii)
+        If KeyAscii <> Asc(e.KeyChar) Then e.KeyChar = Chr(KeyAscii)
         ' The spell and say-selection keys are swallowed so that they never reach the text.
         If KeyAscii = 0 Then e.Handled = True
     End Sub

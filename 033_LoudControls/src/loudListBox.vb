@@ -750,6 +750,7 @@ Public Class LoudListBox
             SelectedIndex + 1 = Items.Count Then
             If boolCircular = True Then
                 SelectedIndex = 0
+                e.Handled = True
             Else
                 Dim strT As String
 
@@ -761,6 +762,7 @@ Public Class LoudListBox
         ElseIf KeyCode = Keys.Up And SelectedIndex = 0 Then
             If boolCircular = True Then
                 SelectedIndex = Items.Count - 1
+                e.Handled = True
             Else
                 Dim strT As String
 
@@ -960,7 +962,7 @@ Public Class LoudListBox
         End If
         ' Zeroing KeyChar and setting Handled keeps the base ListBox from acting on a consumed
         ' key. Other keys pass through unchanged and are also raised as the custom KeyPress.
-        e.KeyChar = Chr(KeyAscii)
+        If KeyAscii <> Asc(e.KeyChar) Then e.KeyChar = Chr(KeyAscii)
         'No drop through keys if we handled this key event.
         If KeyAscii = 0 Then e.Handled = True
     End Sub

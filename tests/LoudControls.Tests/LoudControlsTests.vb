@@ -69,6 +69,8 @@ Public Class LoudControlsTests
         Type(box, "hi there ")
         Assert.Equal("hi there ", box.Text)
         Assert.Equal({"Name, blank", "hi", "there"}, Said())
+        Type(box, "ł")                                          ' outside the ANSI code page
+        Assert.Equal("hi there ł", box.Text)
     End Sub
 
     <Fact>
@@ -103,6 +105,9 @@ Public Class LoudControlsTests
         Press(list, Keys.Down)
         Assert.Equal(1, list.SelectedIndex)
         Assert.Equal({"Angles in degrees, item 1 of 2", "Radians, item 2 of 2", "End of list."}, Said())
+        list.Circular = True
+        Press(list, Keys.Down)                                   ' wraps to the first item and stays there
+        Assert.Equal(0, list.SelectedIndex)
     End Sub
 
     <Fact>
