@@ -332,7 +332,7 @@ Public Class LoudListView
         ' Runs before the empty-list check so help keys still work on an empty list.
         HandleHelpKeyDown(KeyCode, Shift, strHelp, strMnemonic, 2)
         Dim strText As String
-        If Items.Count = 0 Then
+        If Items.Count = 0 Or FocusedItem Is Nothing Then
             Exit Sub
         End If
         If KeyCode = Keys.Space And Shift = 0 Then
@@ -351,6 +351,7 @@ Public Class LoudListView
         ElseIf KeyCode = Keys.Down And FocusedItem.Index + 1 = Items.Count Then
             If boolCircular Then
                 FocusedItem = Items(0)
+                e.Handled = True
             Else
                 intMsgIdx = 10
                 strText = GetMessage(intMsgIdx)
@@ -360,6 +361,7 @@ Public Class LoudListView
         ElseIf KeyCode = Keys.Up And FocusedItem.Index = 0 Then
             If boolCircular Then
                 FocusedItem = Items(Items.Count - 1)
+                e.Handled = True
             Else
                 intMsgIdx = 11
                 strText = GetMessage(intMsgIdx)
