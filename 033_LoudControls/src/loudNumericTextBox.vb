@@ -385,7 +385,7 @@ Partial Public Class LoudNumericTextBox
                 Else
                     If rValue > intMaximum Then rValue = intMaximum
                 End If
-                MyBase.Text = String.Format(rValue, strFloatFormat)
+                MyBase.Text = Strings.Format(rValue, strFloatFormat)
             Else
                 intS = CShort(MyBase.Text)
                 intS = intS + intStepI
@@ -516,7 +516,7 @@ Partial Public Class LoudNumericTextBox
                         KeyAscii = 0
                     End If
                 Else
-                    If CShort(Val(Text & Chr(KeyAscii))) > intMaximum Then
+                    If Val(Text & Chr(KeyAscii)) > intMaximum Then
                         Beep()
                         KeyAscii = 0
                     End If
@@ -628,9 +628,9 @@ Partial Public Class LoudNumericTextBox
             Dim rValue As Double
             rValue = Val(MyBase.Text)
             If rValue < intMinimum Then
-                MyBase.Text = String.Format(intMinimum, strFloatFormat)
+                MyBase.Text = Strings.Format(intMinimum, strFloatFormat)
             ElseIf rValue > intMaximum Then
-                MyBase.Text = String.Format(intMaximum, strFloatFormat)
+                MyBase.Text = Strings.Format(intMaximum, strFloatFormat)
             End If
         Else
             intS = CShort(MyBase.Text)

@@ -125,5 +125,11 @@ Public Class LoudControlsTests
         Type(box, "3")
         Assert.Equal("12", box.Text)
         Assert.Equal({"Month 20", "12", "Month 12", "12"}, Said())
+        Dim wide As New LoudNumericTextBox With {.Maximum = 20000, .Text = "9999"}
+        host.Controls.Add(wide)
+        Focus(wide)
+        Press(wide, Keys.End)
+        Type(wide, "9")                                         ' 99999 is refused, not an overflow
+        Assert.Equal("9999", wide.Text)
     End Sub
 End Class
