@@ -47,6 +47,10 @@ Friend Class frmStartup
         Catch ex As Exception
             strStatus = String.Format("Exception stopping DALNELIO Taskbar : {0}", ex.Message)
             LogAction(strStatus)
+        Finally
+            If p IsNot Nothing Then
+                p.Dispose()
+            End If
         End Try
     End Sub
 
@@ -57,7 +61,7 @@ Friend Class frmStartup
             IncrementProgressBar()
             LogAction("Starting DALNELIO patcher.")
             startInfo = New System.Diagnostics.ProcessStartInfo()
-            startInfo.FileName = "Patcher.exe"
+            startInfo.FileName = System.IO.Path.Combine(Application.StartupPath, "Patcher.exe")
             If Not String.IsNullOrEmpty(gCommandLine) Then
                 startInfo.Arguments = gCommandLine
             End If

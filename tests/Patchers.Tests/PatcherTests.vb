@@ -24,9 +24,13 @@ Public Class PatcherTests
             key.SetValue("", Path.Combine(install, "Welnemex 3000.exe"))
             key.Flush()
         End Using
+        ' The pre-patcher ships beside the patcher and is started from another working directory.
+        For Each name As String In {"PrePatcher.exe", "PrePatcher.exe.config", "PatcherCommon.dll"}
+            File.Copy(Path.Combine(Path.GetDirectoryName(GetType(PatcherTests).Assembly.Location), name), Path.Combine(package, name))
+        Next
         Try
-            Dim start As New ProcessStartInfo("mono", """" & Path.Combine(Path.GetDirectoryName(GetType(PatcherTests).Assembly.Location), "PrePatcher.exe") & """ Standard K3000Patch -k3")
-            start.WorkingDirectory = package
+            Dim start As New ProcessStartInfo("mono", """" & Path.Combine(package, "PrePatcher.exe") & """ Standard K3000Patch -k3")
+            start.WorkingDirectory = root
             start.UseShellExecute = False
             Using p As Process = Process.Start(start)
                 Assert.True(p.WaitForExit(60000))
