@@ -439,9 +439,9 @@ Friend Class frmPatcher
                 MyCopyFile("SwitchUI\fr\SwitchUILanguage.resources.dll", IO.Path.Combine(SwitchUILanguageDir, "fr"))
                 MyCopyFile("SwitchUI\nl\SwitchUILanguage.resources.dll", IO.Path.Combine(SwitchUILanguageDir, "nl"))
 
-                MyCopyFile("Dutch\TipListMUI.txt", strAssetsTips)
-                MyCopyFile("French\TipListMUI.txt", strAssetsTips)
-                MyKillFile("C:\Program Files\Welnemex Educational Systems\Welnemex 3000\Dutch\Voorbeelddocumenten\2_Secundair - Voortgezet onderwijs\Nederlands\Slecht kunnen lezen maar toch naar het vwo (vb studiehulpmiddelen).telsavia")
+                If PatchType = "Dutch" Then MyCopyFile("Dutch\TipListMUI.txt", strAssetsTips)
+                If PatchType = "French" Then MyCopyFile("French\TipListMUI.txt", strAssetsTips)
+                MyKillFile(IO.Path.Combine(frK3000Dir, "Dutch\Voorbeelddocumenten\2_Secundair - Voortgezet onderwijs\Nederlands\Slecht kunnen lezen maar toch naar het vwo (vb studiehulpmiddelen).telsavia"))
 
             Case "Standard"
                 ' Target folders are created first, because MyCopyFile does not create
@@ -919,7 +919,9 @@ err_handler:
             Dim vErrMsg As String = String.Format("Error number {0} {1} ({2})", Err.Number, Err.Description, Err.Source)
 
 
-            KClientLogger.SetUpdateFailed(updateName, vErrMsg)
+            If KClientLogger IsNot Nothing Then
+                KClientLogger.SetUpdateFailed(updateName, vErrMsg)
+            End If
             lbl_OneLineStatus.Text = "Patch failed."
             If Not SilentUpdate Then
                 MsgBox(vErrMsg)
@@ -1031,12 +1033,15 @@ err_handler:
         FileCopy(strFile, strToFile)
         'If we can't copy because the file is locked, copy it next to the target and replace it on the next reboot
         If Err.Number = 70 Then
+            Err.Clear()
             strOldFilename = strToFile.Substring(0, strToFile.Length - 4) & "1"
             FileCopy(strFile, strOldFilename)
-            Me.patcher.MoveFile(strOldFilename, strToFile)
-            boolRebootNeeded = True
-            Call LogAction(String.Format("A Reboot will be required to install {0}.", strToFile))
-            Err.Clear()
+            If Err.Number = 0 Then
+                Me.patcher.MoveFile(strOldFilename, strToFile)
+                boolRebootNeeded = True
+                Call LogAction(String.Format("A Reboot will be required to install {0}.", strToFile))
+                Err.Clear()
+            End If
         End If
 
         ' Any error other than the handled locked-file case marks the whole patch as failed. The
