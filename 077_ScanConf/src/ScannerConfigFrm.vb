@@ -95,6 +95,7 @@ L0:
 		Dim frm As New HelpFrm
 		frm.ShowDialog()
 		frm.Close()
+		frm.Dispose()
 	End Sub
 	
 	Private Sub HoldScannerCombo_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles HoldScannerCombo.SelectedIndexChanged
@@ -157,7 +158,7 @@ L0:
 		If PlatenHeight.Enabled = True Then
 			' Val takes the leading number of the text, so blank or non-numeric input stores 0.
 			' Example: "8.5" stores 85.
-			TWAIN.SetOverrideValue(Scanner, "PlatenHeight", CInt(Val(PlatenHeight.Text) * 10))
+			TWAIN.SetOverrideValue(Scanner, "PlatenHeight", CInt(Val(Replace(PlatenHeight.Text, System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, ".")) * 10))
 		End If
 	End Sub
 	
@@ -177,7 +178,7 @@ L0:
 	
 	Private Sub PlatenWidth_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PlatenWidth.TextChanged
 		If PlatenWidth.Enabled = True Then
-			TWAIN.SetOverrideValue(Scanner, "PlatenWidth", CInt(Val(PlatenWidth.Text) * 10))
+			TWAIN.SetOverrideValue(Scanner, "PlatenWidth", CInt(Val(Replace(PlatenWidth.Text, System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, ".")) * 10))
 		End If
 	End Sub
 	
@@ -206,6 +207,13 @@ L0:
 		' Sources2 is 1-based while the list is 0-based, hence the +1. IgnoreScanner is read and
 		' written under this name, while every other override uses the combo item text in Scanner.
 		Scanner2 = TWAIN.Sources2(ScannerSelection.SelectedIndex + 1)
+		
+		' These stay disabled while this scanner's values load, so the loads are not written back.
+		InitTimeout.Enabled = False
+		PlatenDefaultSize.Enabled = False
+		PlatenSetSize.Enabled = False
+		PlatenWidth.Enabled = False
+		PlatenHeight.Enabled = False
 		
 		' Reads use -1 as the fallback, so a scanner with no override lands on index 0, "Default".
 		ScannerReadyCombo.SelectedIndex = TWAIN.GetOverrideValue(Scanner, "ScannerReady", -1) + 1
