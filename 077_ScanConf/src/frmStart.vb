@@ -44,7 +44,7 @@ Friend Class frmStart
 		' handle case where path is empty or blank
 		If jstart = 0 Or PathName = "\" Then
 			DirName = ""
-			PathName = ""
+			FileName = ""
 			Exit Sub
 		End If
 
