@@ -150,8 +150,8 @@ Friend Class EmphasisDlg
     Private Sub OKButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OKButton.Click
         Dim emphasisMode As Integer
 
-        My.Forms.SpchTest.ActiveVoice.Pitch = pitchTrackBar.Value
-        My.Forms.SpchTest.ActiveVoice.Speed = speedTrackBar.Value
+        If pitchTrackBar.Enabled Then My.Forms.SpchTest.ActiveVoice.Pitch = pitchTrackBar.Value
+        If speedTrackBar.Enabled Then My.Forms.SpchTest.ActiveVoice.Speed = speedTrackBar.Value
 
         'no emphasis is chosen as default
         Dim modeValue As Object = Nothing
@@ -178,6 +178,7 @@ Friend Class EmphasisDlg
 
             'assign the selected item from the voice list
             ' NOTE: item indices in Windows start at 0 rather than 1!
+            On Error GoTo SetEmphasisMode_Err
             modeValue = voiceChoices.Item(VoiceList.SelectedIndex + 1)
 
         End If
