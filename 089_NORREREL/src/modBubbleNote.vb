@@ -106,7 +106,7 @@ Module modBubbleNote
 			'now check whether next character is a digit
 			'digit => version number so is a modern bn not an old, unencoded bn
 			tempStr = Mid(NoteStr, magicLen + 1, 1)
-			If Char.IsDigit(tempStr.Chars(0)) Then
+			If tempStr <> "" AndAlso Char.IsDigit(tempStr.Chars(0)) Then
 				noteIsBubbleNote = True
 			End If
 		End If
@@ -468,8 +468,9 @@ failed:
 		' strURL is set before the remaining checks, so it can hold a value even when False is
 		' returned.
 		strURL = strWork.Substring(0, lngurl)
-		If strWork.Chars(lngurl + 1) <> ">"c Then Return False
+		If lngurl + 1 >= strWork.Length OrElse strWork.Chars(lngurl + 1) <> ">"c Then Return False
 		'Chop the sting to just the ending tag
+		If strWork.Length < 4 Then Return False
 		strWork = strWork.Substring(strWork.Length - 4)
 		' The closing tag is compared case-sensitively, the opening one case-insensitively.
 		If String.Compare(strWork, "</a>", False) <> 0 Then Return False

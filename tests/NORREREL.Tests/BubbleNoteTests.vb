@@ -45,6 +45,8 @@ Public Class BubbleNoteTests
         Dim failure As String = Nothing
         Assert.Null(DecodeBubbleNote("12345,1,1,10,4,1,0,0,0,4,0;text", failure))
         Assert.Equal("text", failure)
+        Assert.False(noteIsBubbleNote("29830,"))
+        Assert.False(IsBubbleKeyWordURL("<a href="""">", Nothing))
     End Sub
 
 End Class
