@@ -239,6 +239,7 @@ namespace FileBackedQueue
                 Logger.LogInfo ("FBQueue.ReadQueue - Deserializing into queue.");
 
                 BinaryFormatter qFormatter = new BinaryFormatter ();
+                qFormatter.Binder = new QueueBinder ();
 
                 foreach (var item in (FBQueue<T>)qFormatter.Deserialize (qUnEncryptedStream))
                 {
@@ -253,5 +254,20 @@ namespace FileBackedQueue
                 throw e;
             }
         }   // private void ReadQueue ()
+
+        // Binds only the types that a queue of T is written with: the queue, T and the enums that T's
+        // assembly declares. A file that names any other type is refused before it is created.
+        private sealed class QueueBinder : SerializationBinder
+        {
+            public override Type BindToType (string assemblyName, string typeName)
+            {
+                Type type = Type.GetType (typeName + ", " + assemblyName);
+                if (type != null && (type == typeof (FBQueue<T>) || type == typeof (T) || (type.IsEnum && type.Assembly == typeof (T).Assembly)))
+                {
+                    return type;
+                }
+                throw new SerializationException ("FBQueue.ReadQueue - the queue file holds a type that a queue of " + typeof (T).Name + " does not: " + typeName);
+            }
+        }
     }   // public class FBQueue<T> : Queue<T>
 }   // namespace FileBackedQueue

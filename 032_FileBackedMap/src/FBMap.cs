@@ -134,6 +134,7 @@ namespace FileBackedMap
                     Byte[] l_DecryptedData = ProtectedData.Unprotect(l_EncryptedData, m_EntropyBytes, DataProtectionScope.LocalMachine);
                     MemoryStream l_MemStrm = new System.IO.MemoryStream(l_DecryptedData);
                     BinaryFormatter l_Formatter = new BinaryFormatter();
+                    l_Formatter.Binder = new MapBinder();
                     FBMap<TK,TV> l_Map = (FBMap<TK,TV>)l_Formatter.Deserialize(l_MemStrm);
                     //sync Map with what was read
                     Dictionary<TK,TV>.Enumerator l_Enumr = l_Map.GetEnumerator();
@@ -155,6 +156,21 @@ namespace FileBackedMap
         {
             0, 0, 0, 0, 0, 0, 0
         };
+
+        //binds only the types a map of TK to TV is written with: the map, its pairs, the default comparer of TK,
+        //TK and TV; a file that names any other type is refused before it is created
+        private sealed class MapBinder : SerializationBinder
+        {
+            public override Type BindToType(string assemblyName, string typeName)
+            {
+                Type type = Type.GetType(typeName + ", " + assemblyName);
+                if (type != null && (type == typeof(FBMap<TK,TV>) || type == typeof(KeyValuePair<TK,TV>) || type == EqualityComparer<TK>.Default.GetType() || type == typeof(TK) || type == typeof(TV)))
+                {
+                    return type;
+                }
+                throw new SerializationException("The map file holds a type that a map of " + typeof(TK).Name + " to " + typeof(TV).Name + " does not: " + typeName);
+            }
+        }
 
     }
 }

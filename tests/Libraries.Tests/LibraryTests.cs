@@ -50,6 +50,27 @@ public class LibraryTests
         Assert.False(reloaded.ContainsKey("words"));
     }
 
+    [Serializable]
+    class OtherRecord : System.Runtime.Serialization.IDeserializationCallback
+    {
+        public static bool Built;
+        public void OnDeserialization(object sender) { Built = true; }
+    }
+
+    [Fact]
+    public void QueueAndMapFilesThatNameAnotherTypeAreRefusedBeforeItIsBuilt()
+    {
+        // a file written the way both classes write theirs, holding a record of another type
+        var file = Path.Combine(NewFolder(), "other.dat");
+        var stream = new MemoryStream();
+        new System.Runtime.Serialization.Formatters.Binary.BinaryFormatter().Serialize(stream, new OtherRecord());
+        File.WriteAllBytes(file, System.Security.Cryptography.ProtectedData.Protect(stream.ToArray(), new byte[7], System.Security.Cryptography.DataProtectionScope.LocalMachine));
+
+        Assert.Throws<System.Runtime.Serialization.SerializationException>(() => new FBQueue<string>(file));
+        Assert.Throws<System.Runtime.Serialization.SerializationException>(() => new FBMap<string, int>(file));
+        Assert.False(OtherRecord.Built);
+    }
+
     [Fact]
     public void PictureDictionaryFindsByKeywordStemAndSynonym()
     {
