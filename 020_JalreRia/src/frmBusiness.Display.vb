@@ -66,7 +66,7 @@ Partial Friend Class frmBusiness
         Dim Shift As Short = eventArgs.KeyData \ &H10000
         If KeyCode = System.Windows.Forms.Keys.F1 Then
             SpeakMessage(GetMsg(1200))   'txtDisplay
-        ElseIf KeyCode = System.Windows.Forms.Keys.C And (Shift And System.Windows.Forms.Keys.Control) = 0 Then
+        ElseIf KeyCode = System.Windows.Forms.Keys.C And (Shift And 2) <> 0 Then
             SpeakMessage(GetMsg(50))   'Copy
         End If
     End Sub

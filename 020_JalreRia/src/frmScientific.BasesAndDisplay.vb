@@ -351,7 +351,7 @@ Partial Friend Class frmScientific
         If KeyCode = System.Windows.Forms.Keys.F1 Then
             strOutput = (GetMsg(1200))
             SpeakMessage(strOutput)
-        ElseIf KeyCode = System.Windows.Forms.Keys.C And (Shift And System.Windows.Forms.Keys.Control) = 0 Then
+        ElseIf KeyCode = System.Windows.Forms.Keys.C And (Shift And 2) <> 0 Then
             'Copy  function
             strOutput = (GetMsg(50))
             SpeakMessage(strOutput)

@@ -920,7 +920,7 @@ Error_Renamed:
         Dim Shift As Short = eventArgs.KeyData \ &H10000
         If KeyCode = System.Windows.Forms.Keys.F1 Then 'F1
             SpeakMessage(GetMsg(1200)) 'display number
-        ElseIf KeyCode = System.Windows.Forms.Keys.C And (Shift And 131072) = 0 Then 'C key
+        ElseIf KeyCode = System.Windows.Forms.Keys.C And (Shift And 2) <> 0 Then 'C key
             SpeakMessage(GetMsg(50))
         End If
     End Sub
@@ -960,9 +960,9 @@ Error_Renamed:
         Dim Shift As Short = eventArgs.KeyData \ &H10000
         If KeyCode = System.Windows.Forms.Keys.F1 Then 'F1
             SpeakMessage(GetMsg(1601)) 'delimits the arithmetic strings
-        ElseIf KeyCode = System.Windows.Forms.Keys.C And (Shift And 131072) = 0 Then 'C key
+        ElseIf KeyCode = System.Windows.Forms.Keys.C And (Shift And 2) <> 0 Then 'C key
             SpeakMessage(GetMsg(50))
-        ElseIf KeyCode = System.Windows.Forms.Keys.A And (Shift And 131072) = 0 Then 'A key
+        ElseIf KeyCode = System.Windows.Forms.Keys.A And (Shift And 2) <> 0 Then 'A key
             txtResult.SelectionStart = 0
             txtResult.SelectionLength = Len(txtResult.Text)
             SpeakMessage(GetMsg(1600)) 'history text box

@@ -1155,7 +1155,7 @@ L0:
         Dim Shift As Short = CShort(eventArgs.KeyData \ &H10000)
         If KeyCode = System.Windows.Forms.Keys.F1 Then
             modTTSApp.SpeakMessage(modUtlApp.GetMsg(1200))
-        ElseIf KeyCode = System.Windows.Forms.Keys.C And (Shift And System.Windows.Forms.Keys.Control) = 0 Then
+        ElseIf KeyCode = System.Windows.Forms.Keys.C And (Shift And 2) <> 0 Then
             modTTSApp.SpeakMessage(modUtlApp.GetMsg(50))
         End If
 
