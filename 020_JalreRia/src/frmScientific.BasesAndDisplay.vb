@@ -33,15 +33,15 @@ Partial Friend Class frmScientific
 			Case 1 'decimal
 				Select Case intNewBase
 					Case 0 'hexadecimal
-						' Decimal input goes through CShort, so it must lie within -32768 to 32767
-						' or the conversion throws an overflow.
-						strNewValue = Hex(Fix(CShort(strNewValue)))
+						' Decimal input goes through CInt, as in the other bases' conversions, so it
+						' must lie within the 32-bit range.
+						strNewValue = Hex(Fix(CInt(strNewValue)))
 						
 					Case 2 'octal
 						
-						strNewValue = Oct(Fix(CShort(strNewValue)))
+						strNewValue = Oct(Fix(CInt(strNewValue)))
 					Case 3 'binary
-                        strNewValue = Hex(Fix(CShort(strNewValue)))
+                        strNewValue = Hex(Fix(CInt(strNewValue)))
                         strNewValue = HexToBin(strNewValue)
 				End Select
 				
@@ -209,7 +209,7 @@ Partial Friend Class frmScientific
 			Next intRunPos
 			'if in fraction, temporarily reduce the length of the number by
 			'1 so that the count for the zeros after the decimal point are removed
-			If InStr(strValue, GetMsg(1081)) <> 0 And Fix(CShort(strValue)) <> 0 Then intEndPos = intEndPos - 1
+			If InStr(strValue, GetMsg(1081)) <> 0 And Fix(CDbl(strValue)) <> 0 Then intEndPos = intEndPos - 1
 			'if an integer, remove its trailing zeros
 			If InStr(strValue, GetMsg(1081)) = 0 And strValue <> "0" Then
 				intTrailingZeroCount = 0
