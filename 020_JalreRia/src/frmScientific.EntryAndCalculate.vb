@@ -403,7 +403,7 @@ Partial Friend Class frmScientific
                 If cbInv.CheckState = System.Windows.Forms.CheckState.Unchecked Then
                     newValue = y ^ 3
                 Else
-                    newValue = y ^ (1 / 3)
+                    newValue = Math.Sign(y) * Math.Abs(y) ^ (1 / 3)
                     cbInv.CheckState = System.Windows.Forms.CheckState.Unchecked
                 End If
 
