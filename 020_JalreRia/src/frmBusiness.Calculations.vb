@@ -467,7 +467,7 @@ err_main:
         Else
             nc_d = dd2
             strDate = Str(nc_m) & "/" & nc_d & "/" & nc_y
-            If Not IsDate(strDate) Then
+            If Not Date.TryParse(strDate, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.AllowWhiteSpaces, Nothing) Then
                 If IsLeapYear(nc_y) Then
                     nc_d = 29
                 Else
@@ -475,7 +475,7 @@ err_main:
                 End If
             End If
         End If
-        dt1 = Str(nc_m) & "/" & nc_d & "/" & nc_y
+        dt1 = Date.Parse(Str(nc_m) & "/" & nc_d & "/" & nc_y, Globalization.CultureInfo.InvariantCulture)
         '--- CoupDaysNC in date number (differernce days)
         CoupDaysNC = DateDiff(DateInterval.Day, date1, dt1)
         '--- CoupDaysLC ( CoupPCD) and CoupDaysNC (Next CNCD)
@@ -492,7 +492,7 @@ err_main:
         Else
             bs_d = dd2
             strDate = Str(bs_m) & "/" & bs_d & "/" & bs_y
-            If Not IsDate(strDate) Then
+            If Not Date.TryParse(strDate, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.AllowWhiteSpaces, Nothing) Then
                 If IsLeapYear(bs_y) Then
                     bs_d = 29
                 Else
@@ -500,7 +500,7 @@ err_main:
                 End If
             End If
         End If
-        dt2 = Str(bs_m) & "/" & bs_d & "/" & bs_y
+        dt2 = Date.Parse(Str(bs_m) & "/" & bs_d & "/" & bs_y, Globalization.CultureInfo.InvariantCulture)
         CoupDaysBS = DateDiff(DateInterval.Day, dt2, date1)
 
         ' After this block CoupDaysNC + CoupDaysBS is always 182.5. A settlement on a coupon date
@@ -522,9 +522,9 @@ err_renamed:
     End Sub
 
     Private Function IsLeapYear(ByRef intYear As Short) As Boolean
-        ' The test string is month/day/year, so this and the dates built in CoupDays assume a
-        ' culture that reads the month first.
-        IsLeapYear = IsDate("2/29/" & intYear)
+        ' The test string is month/day/year, so this and the dates built in CoupDays are read in
+        ' the invariant culture, which reads the month first, whatever the user's culture is.
+        IsLeapYear = Date.TryParse("2/29/" & intYear, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Nothing)
     End Function
 
     Private Function IsEndofMonth(ByRef intDay As Short, ByRef intMonth As Short, ByRef intYear As Short) As Boolean

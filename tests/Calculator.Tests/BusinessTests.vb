@@ -102,6 +102,23 @@ Public Class BusinessTests
             Typed(f, "1.012031") : Press(f._cmdFinancial_10)
             Press(f._cmdUOp_13)
             Assert.InRange(CDbl(f.txtDisplay.Text), 99.5, 100.5)
+            ' A day-first culture, with the dates typed in its order, gives the price the month-first one does.
+            Typed(f, "6") : Press(f._cmdFinancial_3)
+            Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+            Dim price As String
+            Try
+                Typed(f, "15.032026") : Press(f._cmdFinancial_9)
+                Typed(f, "20.092031") : Press(f._cmdFinancial_10)
+                Press(f._cmdUOp_13)
+                price = f.txtDisplay.Text
+            Finally
+                Threading.Thread.CurrentThread.CurrentCulture = culture
+            End Try
+            Typed(f, "3.152026") : Press(f._cmdFinancial_9)
+            Typed(f, "9.202031") : Press(f._cmdFinancial_10)
+            Press(f._cmdUOp_13)
+            Assert.Equal(f.txtDisplay.Text, price)
             f.Close()
         End Using
     End Sub
