@@ -48,8 +48,8 @@ Friend Module Calc
                           Next
                       End Sub)
     End Function
-    ''' <summary>The view's own KeyDown handler, as a key press on the form raises it.</summary>
-    Public Sub Key(ByVal f As Form, ByVal k As Keys)
+    ''' <summary>The view's (or a box's) own KeyDown handler, as a key press on it raises it.</summary>
+    Public Sub Key(ByVal f As Control, ByVal k As Keys)
         f.GetType().GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {New KeyEventArgs(k)})
         Application.DoEvents()
     End Sub

@@ -42,6 +42,11 @@ Public Class ScientificTests
             Assert.Equal("14", f.txtDisplay.Text)
             Press(f._cmdDigit_5, f._cmdDigit_7, f._cmdUOp_13)                    ' F-E: scientific notation
             Assert.Equal("5.7e+1", f.txtDisplay.Text)
+            Press(f._cmdDigit_4, f._cmdDigit_0, f._cmdDigit_0, f._cmdDigit_0, f._cmdDigit_0, f._cmdUOp_13)
+            Assert.Equal("4e+4", f.txtDisplay.Text)
+            f.cbInv.CheckState = CheckState.Checked
+            Press(f._cmdDigit_8, f._cmdUOp_1, f._cmdUOp_10)                      ' cube root of -8
+            Assert.Equal("-2", f.txtDisplay.Text)
             f.Close()
         End Using
     End Sub
@@ -85,6 +90,16 @@ Public Class ScientificTests
             Assert.Equal(1, spoken.Split({"TTS: Bin"}, StringSplitOptions.None).Length - 1)
             ListKey(f.lltNumBase, Keys.Up) : ListKey(f.lltNumBase, Keys.Up)
             Assert.Equal("255", f.txtDisplay.Text)
+            ' Only Ctrl+C in the display speaks Copy.
+            Assert.DoesNotContain("TTS: Copy", Listen(Sub() Key(f.txtDisplay, Keys.C)))
+            Assert.Contains("TTS: Copy", Listen(Sub() Key(f.txtDisplay, Keys.C Or Keys.Control)))
+            f.Close()
+        End Using
+        Using f As frmScientific = Calc.Open(New frmScientific())
+            Press(f._cmdDigit_4, f._cmdDigit_0, f._cmdDigit_0, f._cmdDigit_0, f._cmdDigit_0)
+            Key(f, Keys.B Or Keys.Control)
+            ListKey(f.lltNumBase, Keys.Up)
+            Assert.Equal("9C40", f.txtDisplay.Text)
             f.Close()
         End Using
     End Sub
