@@ -784,7 +784,7 @@ errhand:
 			
 			TrimPage(posFirstChar, posFinalChar)
 			CorrectPositions(intStartBM, intFinalBM, "B", objFile.Marks("BookMark"))
-			CorrectPositions(intStartLinkSource, intFinalLinkSource, "S", objFile.Marks("linksource"))
+			CorrectPositions(intStartLinkSource, intFinalLinkSource, "L", objFile.Marks("linksource"))
 			CorrectPositions(intStartLinkDest, intFinalLinkDest, "D", objFile.Marks("linkdest"))
 			CorrectPositions(intStartILink, intFinalILink, "I", objFile.Marks("ImageLink"))
 			CorrectPositions(intStartNote, intFinalNote, "N", objFile.Marks("TextNote"))
