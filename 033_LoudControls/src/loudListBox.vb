@@ -493,7 +493,8 @@ Public Class LoudListBox
         ' 10/10/2002
         '  Checked with ODL source to make sure it's the same.
         '******************************************************************************************************
-        If boolIgnoreChanges = True Then Exit Sub
+        ' A cleared selection (index -1) has no item to report.
+        If boolIgnoreChanges = True Or SelectedIndex = -1 Then Exit Sub
         ' The base ListBox moves the selection by its own rules for PageUp, PageDown and letter
         ' keys. When it lands somewhere other than the index computed in KeyDown, this overrides
         ' it. Setting SelectedIndex raises this event again; on that pass the indices match, so
@@ -776,7 +777,7 @@ Public Class LoudListBox
 
             ' Speaks the item's display text after HandleHelpKeyDown has already spoken the
             ' mnemonic.
-            strT = Me.Items(SelectedIndex).ToString
+            strT = Convert.ToString(Me.SelectedItem)
             SpeakMessage(strT)
             KeyCode = 0
         End If
@@ -946,13 +947,13 @@ Public Class LoudListBox
         ' intAscSpell and intAscSaySelection are set in InitializeComponent. Shift held at the
         ' preceding KeyDown selects phonetic spelling of the selected item's text.
         If KeyAscii = intAscSpell Then  'Spell & return on terminate (control key, enter key).
-            Dim strItemText As String = Me.Items(SelectedIndex).ToString
+            Dim strItemText As String = Convert.ToString(Me.SelectedItem)
             SpellString(strItemText, boolShiftDown)
             KeyAscii = 0
         Else
             If KeyAscii = intAscSaySelection Then
                 ' Active listboxes report the name of the object to be chosen.
-                Dim strItemText As String = Items(SelectedIndex).ToString()
+                Dim strItemText As String = Convert.ToString(SelectedItem)
                 SpeakMessage(strItemText) 'Quickly report the activity.
                 KeyAscii = 0 ' Eat that key
             End If

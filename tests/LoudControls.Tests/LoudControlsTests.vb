@@ -108,6 +108,11 @@ Public Class LoudControlsTests
         list.Circular = True
         Press(list, Keys.Down)                                   ' wraps to the first item and stays there
         Assert.Equal(0, list.SelectedIndex)
+        list.SelectedIndex = -1                                  ' nothing selected: nothing to say or spell
+        Press(list, Keys.F7)
+        Press(list, Keys.L, ChrW(12))
+        Press(list, Keys.Y, ChrW(25))
+        Assert.Equal(-1, list.SelectedIndex)
     End Sub
 
     <Fact>
