@@ -901,6 +901,9 @@ namespace LoudRTB
 
         void StartReading(string txtToRead)
         {
+            // Without a marker there is nothing to read with, as in DoStartOrStopReading.
+            if (_InsertMarks == null)
+                return;
             // Sets the marker's options and source text before reading MarkedText. The marked text
             // depends on these values, so setting them afterwards would mark the wrong text.
             _InsertMarks.RepeatLimit = 4;

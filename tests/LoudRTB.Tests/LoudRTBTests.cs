@@ -114,6 +114,12 @@ namespace LoudRTB.Tests
             Press(Keys.F8);
             Press(Keys.F8);
             Assert.Equal(new[] { "Line one.", "Line three." }, Said());
+            // With no marker given, the reading keys still move the caret and read nothing.
+            rtb.InsertMarks = null;
+            rtb.SelectionStart = 0;
+            Press(Keys.F8);
+            Assert.Equal(11, rtb.SelectionStart);
+            Assert.Equal(2, Said().Length);
         }
 
         [Fact]
