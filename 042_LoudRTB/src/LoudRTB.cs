@@ -1347,11 +1347,16 @@ namespace LoudRTB
         {
             int pos1, pos2;
             pos1 = sBlock.IndexOf("\\mrk=", stPos, StringComparison.InvariantCultureIgnoreCase);
+            // With no further "\mrk=" the rest of the block is copied as it is and the offset stays.
+            if (pos1 < 0)
+            {
+                nwPos = sBlock.Length;
+                return;
+            }
             pos1 += 5;
             pos2 = sBlock.IndexOf("\\", pos1);
             // Takes the position that follows "\mrk=" as the control offset of the next word, up
-            // to the next backslash. If the block holds no further "\mrk=", IndexOf returns -1 and
-            // pos1 becomes 4, so the offset is read from the start of the block.
+            // to the next backslash.
             rtbPos = Convert.ToInt32(sBlock.Substring(pos1, pos2 - pos1));
             // Sets nwPos to the first non-white-space character after the mark. The text from
             // sbStart up to nwPos, including the mark itself, is then copied to the output
