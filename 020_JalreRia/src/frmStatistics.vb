@@ -1266,6 +1266,13 @@ L1:
             End If
 
         End While
+        ' As Add does, the first item is made focused so Remove and the list's Enter announcement
+        ' have a FocusedItem to read.
+        If cbUseList2.CheckState = CheckState.Unchecked Then
+            If lvwData.Items.Count > 0 Then lvwData.FocusedItem = lvwData.Items.Item(0)
+        Else
+            If lvwData2.Items.Count > 0 Then lvwData2.FocusedItem = lvwData2.Items.Item(0)
+        End If
 
         FileClose(CInt(fid))
 

@@ -14,9 +14,12 @@ Public Class StatisticsTests
         File.WriteAllText(data, "2" & vbCrLf & "4" & vbCrLf & "4" & vbCrLf & "0" & vbCrLf & "6" & vbCrLf)
         Using f As New frmStatistics()
             f.cbIgnoreZero.CheckState = CheckState.Checked
+            Assert.NotEqual(IntPtr.Zero, f.lvwData.Handle)                        ' the list's window, as on the shown form
             Run(f, "PopulateDataList", data)
             Assert.Equal(4, f.lvwData.Items.Count)                               ' the 0 is left out
             Run(f, "Calculate")
+            Run(f, "cmdRemove_Click", f.cmdRemove, EventArgs.Empty)           ' Remove right after the import
+            Assert.Equal({"4", "4", "6"}, f.lvwData.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
         End Using
         File.Delete(data)
         Dim result As String = File.ReadAllText(Path.Combine(modVarApp.strTempDirPath, "Result.txt"))
