@@ -164,9 +164,9 @@ namespace KClientUpdateLogger
             foreach (var key in keys)
             {
                 var entry = Retrieve(key);
-                // Entries already written are skipped, so repeated calls do not duplicate lines in
-                // the log file.
-                if (!entry.LogFileEntryGenerated)
+                // Entries already written, and an ID the collection does not hold, are skipped, so
+                // repeated calls do not duplicate lines in the log file.
+                if (entry != null && !entry.LogFileEntryGenerated)
                 {
                     entries.Add(entry.ToLogEntry());
                     // Stores the record with its flag now set, so it is not logged again after a
