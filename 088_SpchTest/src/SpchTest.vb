@@ -189,12 +189,13 @@ Partial Friend Class SpchTest
     Private Sub TTS_SpeechStopped(ByVal eventSender As System.Object, ByVal eventArgs As AxTTSLib._DTTSEvents_SpeechStoppedEvent) Handles TTS.SpeechStopped
         EventList.Items.Add("Speech Stopped at " & eventArgs.voice.EventTime)
         ShutUpBtn.Enabled = False
-        If ActiveVoice.DestinationDevice <> 0 Then
+        ' The voice that stopped is the one the event names, which after a swap is no longer ActiveVoice.
+        If eventArgs.voice.DestinationDevice <> 0 Then
             Dim fInput As String
-            fInput = ActiveVoice.DestinationFile
+            fInput = eventArgs.voice.DestinationFile
             ' The file name is cleared before the save dialog opens, so the temporary file is no
             ' longer the voice's destination.
-            ActiveVoice.DestinationFile = ""
+            eventArgs.voice.DestinationFile = ""
             On Error GoTo ErrorHandler
             Dim bRepeat As Boolean
 Repeat:

@@ -123,6 +123,16 @@ Public Class SpchTestTests
                      form.EventList.Items.Clear() ' so that Speak waits for this speech's stop
                      OnNextDialog(Sub(d) d.DialogResult = DialogResult.Cancel)
                      Speak("and do not keep this one")
+                     ' The voice is swapped out before its speech stops; its own recording is still handled.
+                     form.EventList.Items.Clear()
+                     OnNextDialog(Sub(d) d.DialogResult = DialogResult.Cancel)
+                     form.SpeakText.Text = "swapped while speaking"
+                     form.SpeakBtn.PerformClick()
+                     Dim temp = v.DestinationFile
+                     form.SwapVoices.PerformClick()
+                     WaitFor(Function() Events().Any(Function(e) e.StartsWith("Speech Stopped")))
+                     Assert.Equal("", v.DestinationFile)
+                     Assert.False(File.Exists(temp))
                  End Sub)
         Try
             Assert.Equal("RIFF", Text.Encoding.ASCII.GetString(saved, 0, 4))
