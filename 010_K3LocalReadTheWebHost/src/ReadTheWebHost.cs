@@ -36,6 +36,7 @@ namespace K3LocalReadTheWebHost
         static private AuthorizedEntity _authCredentials = null;
 
         static private Int32 _maxMessageToWebAppMessageSize = 1048500;
+        static private readonly object _webAppOutputLock = new object();
         static private Int32 _maxFailedConnections = 20;
         static private Int32 _failedConnectionCount = 0;
         static private Int32 _maxIncomingWebAppMessageLength = Int32.MaxValue - 1;
@@ -281,6 +282,9 @@ namespace K3LocalReadTheWebHost
 
             var chunks = msg.GeneratedChunkedResponse(_maxMessageToWebAppMessageSize);
             Log(LogWriter.LogEventType.DEBUG, "There were {0} Chunked Responses Generated.", chunks.Count);
+            // The main thread and the listener thread both answer the web app; one message's chunks
+            // are written whole before the other thread writes.
+            lock (_webAppOutputLock)
             foreach (var jsonObject in chunks)
             {
                 var str = Encoding.UTF8.GetBytes(jsonObject.ToString(Formatting.None));
