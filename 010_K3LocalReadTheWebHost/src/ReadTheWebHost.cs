@@ -538,7 +538,7 @@ namespace K3LocalReadTheWebHost
             return Encoding.UTF8.GetBytes(message + _eofTerminator);
         }
 
-        private static string TranslateK3Message(byte[] bytes, Int32 byteCount)
+        private static string TranslateK3Message(byte[] bytes, Int32 byteCount, Decoder decoder)
         {
             if (bytes.Count() == 0)
             {
@@ -547,7 +547,9 @@ namespace K3LocalReadTheWebHost
 
             //If the message contains Unicode, the byte count will be different to the string length (because one character can comprise multiple bytes).
             //To ensure consistent behaviour, don't base logic on a string length, use the byteCount instead.
-            string str = Encoding.UTF8.GetString(bytes, 0, byteCount);
+            //The message's decoder keeps the bytes of a character split between two receives for the next one.
+            var chars = new char[decoder.GetCharCount(bytes, 0, byteCount)];
+            string str = new string(chars, 0, decoder.GetChars(bytes, 0, byteCount, chars, 0));
 
             Log(LogWriter.LogEventType.DEBUG, "Translate message has {0} byte count", byteCount);
             if (string.IsNullOrEmpty(str))
@@ -566,6 +568,7 @@ namespace K3LocalReadTheWebHost
             //     the message.
             var bytes = new byte[sender.ReceiveBufferSize + 2];
             var theMessage = String.Empty;
+            var decoder = Encoding.UTF8.GetDecoder();
             Int32 indexOfTerminator;
             try
             {
@@ -575,7 +578,7 @@ namespace K3LocalReadTheWebHost
                 {
                     Log(LogWriter.LogEventType.DEBUG, "Received {0} bytes of incoming K3 message.", byteCount);
 
-                    if (ProcessIncomingK3MessageSegment(bytes, byteCount, messageSpans))
+                    if (ProcessIncomingK3MessageSegment(bytes, byteCount, messageSpans, decoder))
                     {
                         break;
                     }
@@ -598,14 +601,14 @@ namespace K3LocalReadTheWebHost
             return theMessage;
         }
 
-        private static bool ProcessIncomingK3MessageSegment(byte[] bytes, Int32 byteCount, IList<string> data)
+        private static bool ProcessIncomingK3MessageSegment(byte[] bytes, Int32 byteCount, IList<string> data, Decoder decoder)
         {
             if (data == null)
             {
                 throw new ArgumentException("A string list is required to process incoming message segments.", "data");
             }
 
-            var messageSpan = TranslateK3Message(bytes, byteCount);
+            var messageSpan = TranslateK3Message(bytes, byteCount, decoder);
             Log(LogWriter.LogEventType.DEBUG, "SEG: '{0}'", messageSpan);
             var indexOfTerminator = messageSpan.IndexOf(_eofTerminator);
             if (indexOfTerminator >  0)

@@ -143,6 +143,11 @@ public class HostTests
             var error = Receive(host);
             Assert.Equal("6", (string)error["msgId"]);
             Assert.Equal(280, (int)error["error"]["code"]);
+
+            // an answer of many receives, of characters three bytes long, comes back whole
+            var word = new string('\u20AC', 100000);
+            Send(host, "{\"msgId\":\"7\",\"action\":\"GetDefinition\",\"data\":{\"word\":\"" + word + "\",\"dictionary\":\"d\"}}");
+            Assert.Equal(word + ": a word of 100000 letters.", (string)Data(Receive(host))["definition"]);
         }
         finally { Stop(host, app); }
     }
