@@ -119,6 +119,9 @@ namespace DradeTec.Tests
             Assert.Equal("hello", File.ReadAllText(Path.Combine(root, "store", "42", "New", "c.txt")));
             List<string> failed = ul.CopyToMultipleDestinations(Me + @"\Books\a.txt", "given.txt", "Handouts", new[] { "43", "100" }, LORNETIXCopyToMultipleRequestAnnotationType.Owner, false);
             Assert.Equal(new[] { "100" }, failed);
+            // a source in no library this member may read copies to no target
+            Assert.Equal(new[] { "43" }, ul.CopyToMultipleDestinations(@"\Unknown\a.txt", "given.txt", "Handouts", new[] { "43" }, LORNETIXCopyToMultipleRequestAnnotationType.Owner, false));
+            Assert.StartsWith("CLTSCOPYTOMULTERR", Error());
             Assert.True(File.Exists(Path.Combine(root, "store", "43", "Handouts", "given.txt")));
             Assert.False(ul.DeleteDirectory(Me + @"\New"));
             Assert.StartsWith("CLTFSDDNEERR", Error());

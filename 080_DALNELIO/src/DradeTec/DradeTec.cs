@@ -820,9 +820,8 @@ namespace DALNELIO.DradeTec
                 var ulAnotationsType = (copyToMultipleRequestAnnotationType) annotationsType;
                 var sourceFileSystemNode = CreateFileSystemNodeFromPath(source);
                 var fileSystemPrivileges = m_UniLib20Client.getFileSystemPrivileges(AccessKey, sourceFileSystemNode);
-                // When copying from the source is not allowed, no call is made and an empty list
-                // is returned with no error set. An empty list therefore does not by itself prove
-                // that anything was copied.
+                // When copying from the source is not allowed, no call is made, the error is set as
+                // in Copy and every target is returned as not copied.
                 if (fileSystemPrivileges.copyFromAllowed)
                 {
                     var destinations = destList.ToList();
@@ -844,6 +843,12 @@ namespace DALNELIO.DradeTec
                             failedList.AddRange(result);
                         }
                     }
+                }
+                else
+                {
+                    m_ErrorID = "CLTSCOPYTOMULTERR";
+                    m_ErrorMsg = String.Format("Not allowed to copy from {0}", source);
+                    failedList.AddRange(destList);
                 }
             }
             catch (Exception ex)
