@@ -563,7 +563,7 @@ errhand:
 			End If
 		Next i
 		
-		SkipStartingBlankPage(intChapterStart, lngPosStart)
+		If intChapterStart <> -1 Then SkipStartingBlankPage(intChapterStart, lngPosStart)
 		
 		' Only when a following chapter exists; a final chapter with no h1 keeps an empty name.
 		If intChapterEnd <> -1 And Len(strName) = 0 Then
