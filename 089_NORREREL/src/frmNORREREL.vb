@@ -981,10 +981,10 @@ errhand:
 	End Sub
 	
 	''' <summary>
-	''' Called for the last bookmark on a page. It scans the next page for its first h tag; if that
-	''' tag's digit equals objBM.Level + 1, its text becomes the description. Another h level or a
-	''' level tag ends the scan. An empty description then falls back to the first words of the next
-	''' page, read through atxBox2.
+	''' Called for the last bookmark on a page. It scans the next page for its first h tag with a
+	''' digit; if that digit equals objBM.Level + 1, its text becomes the description. Another h
+	''' level or a level tag ends the scan. An empty description then falls back to the first words
+	''' of the next page, read through atxBox2.
 	''' </summary>
 	Private Sub CheckNextPageForOrphanedHeader(ByVal intPage As Short, ByVal objBM As Object)
 		'Header tags whose markup gets scrambled in ATX.
@@ -1011,7 +1011,7 @@ errhand:
 			If objIDPos.pageNumber = intPage + 1 Then
 				strTag = objIDPos.Tag
 				If Len(strTag) > 1 Then
-					If StrComp(Strings.Left(strTag, 1), "h", CompareMethod.Text) = 0 Then
+					If StrComp(Strings.Left(strTag, 1), "h", CompareMethod.Text) = 0 And IsNumeric(Mid(strTag, 2, 1)) Then
 						intFoundLevel = CShort(Mid(strTag, 2, 1))
 						If intFoundLevel <> intExpectedLevel Then
 							Exit For
